@@ -1,0 +1,534 @@
+Imports System.IO
+Partial Public Class FormCirDown
+    Inherits System.Windows.Forms.Form
+
+    Private Sub btnExe_Click(sender As Object, e As EventArgs) Handles btnExe.Click
+
+        Dim I As Integer
+        Dim Zf As Double
+        Dim ZUpStr As String
+        Dim DwellsAll As String
+        Dim KnymBest As Double
+        Dim ArcMove As Double
+        Dim D2451 As Double = 1.41421356
+        Try
+            ' Nothing is written unless analysis(1) returns True.
+            If analysis(1) = False Then
+                Exit Sub
+            End If
+
+            ' One prompt covers all three files; OK overwrites all of them.
+            If File.Exists(FilePath) Or File.Exists(FilePath2) Or File.Exists(FilePath3) Then
+                If English = True Then
+                    If MessageBox.Show("NC File is already exist.  Over Write? ", "Confirmation", MessageBoxButtons.OKCancel) = DialogResult.Cancel Then
+                        Exit Sub
+                    End If
+                Else
+                    If MessageBox.Show("ＮＣファイル名が既に存在します。上書きしますか？", "確認", MessageBoxButtons.OKCancel) = DialogResult.Cancel Then
+                        Exit Sub
+                    End If
+                End If
+            End If
+
+            Dim ZPicth As Double
+            Dim ZNum As Double
+            Dim ZSS As Double
+            Dim DeepModeN As Integer
+            Dim J As Integer
+
+            '正---------------------------------------------------------------------------------
+            Dim x As StreamWriter = New StreamWriter(FilePath)
+
+            x.WriteLine("%")
+            x.WriteLine("(CIRCLE CUT DEEP. Z IS UP  --G41)")
+            If Herical = 1 Then
+                x.WriteLine("(HERICAL CUT)")
+            Else
+                x.WriteLine("(CONSTANT INTERVAL CUT)")
+            End If
+            If DeepMode = 1 Then
+                x.WriteLine("(CUT DEEP INTERMITTENT MODE)")
+            End If
+            x.WriteLine("(------------------------------------------)")
+            x.WriteLine("(TOOL " & Format(CutD, "0.00") & " PAI  D" & Format(OfsD, "0") & ")")
+            x.WriteLine("(RAPID MOVE Z HEIGHT " & Format(RapidZ, "0.00") & ")")
+
+            If DeepMode = 1 Then
+                If ZUpFlag = 1 Then
+                    ZUpStr = Format(Zup, "0.00") & " UP"
+                Else
+                    ZUpStr = "RAPID MOVE Z HEIGHT"
+                End If
+                DwellsAll = ""
+                If DwellFlag = 1 Then
+                    ' DwellStr is used from index 1 to ListCount, the same lines that are inserted
+                    ' after each retract.
+                    For I = 1 To ListCount
+                        DwellsAll = DwellsAll & " " & DwellStr(I)
+                    Next
+                Else
+                    DwellsAll = " NONE"
+                End If
+                x.WriteLine("(DEPTH AT 1 TIME: " & Format(DepthPich, "0.00") & "  Z UP POINT: " & ZUpStr & "  INSERT:" & DwellsAll & " )")
+            End If
+
+            ' G92 makes the current position X0 Y0 with Z equal to RapidZ, so the closing G00X0Y0
+            ' returns to the start point. Otherwise the program starts with an absolute rapid to
+            ' RapidZ.
+            If G92 = 1 Then
+                x.WriteLine("G90G92X0Y0Z" & Format(RapidZ, "0.000"))
+            Else
+                x.WriteLine("G90G00Z" & Format(RapidZ, "0.000"))
+                If X0Y0 = 1 Then
+                    x.WriteLine("G00X0Y0")
+                End If
+            End If
+
+            x.WriteLine("S" & Format(Speed, "0"))
+
+            x.WriteLine("F" & Format(Feed, "0"))
+            x.WriteLine("M03")
+
+            For I = 0 To Num - 1
+                ' Columns 0 to 4 hold X, Y, top Z, diameter and depth. Rows 0 to Num-1 are read.
+                Xv = DataGridView1.Item(0, I).Value
+                Yv = DataGridView1.Item(1, I).Value
+                Zv = DataGridView1.Item(2, I).Value
+                Dv = DataGridView1.Item(3, I).Value
+                Hv = DataGridView1.Item(4, I).Value
+                Rv = Dv / 2
+                ArcMove = Rv - MinusRr    '円をＭＶする距離
+                ' D2451 is the square root of 2, so KnymBest is the 45 degree X and Y share of
+                ' ArcMove. The lead-in point (Xv+KnymBest, Yv+MinusRr+KnymBest) lies ArcMove away
+                ' from the arc centre (Xv, Yv+MinusRr). Example: Dv 20 and MinusRr 4 give Rv 10,
+                ' ArcMove 6 and KnymBest about 4.243.
+                KnymBest = ArcMove / D2451
+                x.WriteLine("(----  NO " & Format(I + 1, "0") & "  ----)")
+                x.WriteLine("(X " & Format(Xv, "0.000") & "  Y " & Format(Yv, "0.000") & "  Z " & Format(Zv, "0.000") & ")")
+                x.WriteLine("(CIRCLE " & Format(Dv, "0.000") & " PAI  DEPTH " & Format(Hv, "0.000") & _
+                            "  APPROACH " & Format(ArcMove, "0.000") & " R)")
+
+                x.WriteLine("G00X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
+                ZPicth = Pitch
+                ZSS = DepthPich
+                ZNum = Zv
+                DeepModeN = DeepMode
+                ' When one depth step already reaches the full depth, intermittent mode is dropped
+                ' for this hole and it is cut in one go.
+                If DeepMode = 1 And ZSS >= Hv Then DeepModeN = 0
+
+                If DeepModeN = 1 Then           '間欠あり-------------------------------------------
+
+                    ' ZSS is the bottom of the current depth step. It grows by DepthPich and is
+                    ' clamped to Hv by the same rule as ZPicth, so the last step ends exactly at
+                    ' Hv.
+                    While ZSS <= Hv
+
+                        ' ZPicth is not reset between depth steps, so each step resumes one Pitch
+                        ' below the previous step's bottom. This clamp stops that first pass from
+                        ' going past ZSS when Pitch exceeds DepthPich. Example with DepthPich 3,
+                        ' Pitch 2 and Hv 7: passes at 2 and 3, then 5 and 6, then 8 is clamped to
+                        ' 7.
+                        If ZPicth > ZSS Then ZPicth = ZSS
+
+                        ' With ZFchange above zero, the fast move stops ZFchange above the target
+                        ' and the last stretch is a G01 at the modal feed, which is Feed at this
+                        ' point.
+                        If ZFchange > 0 Then
+                            Zf = ZNum + ZFchange
+                        Else
+                            Zf = ZNum
+                        End If
+
+                        If G01Mode = 1 Then
+                            ' ZFeed applies only to this plunge; the next line sets Feed again for
+                            ' the contour moves.
+                            x.WriteLine("G01Z" & Format(Zf, "0.000") & "F" & Format(ZFeed, "0"))
+                            x.WriteLine("F" & Format(Feed, "0"))
+                        Else
+                            x.WriteLine("G00Z" & Format(Zf, "0.000"))
+                        End If
+
+                        If ZFchange > 0 Then
+                            x.WriteLine("G01Z" & Format(ZNum, "0.000"))
+                        End If
+
+                        If Herical = 1 Then
+                            ' G41 with offset number OfsD is switched on during this straight
+                            ' move, and G40 is switched off on the straight move back to the
+                            ' centre. So the compensated path never starts or ends on an arc.
+                            x.WriteLine("G01G41X" & Format(Xv + KnymBest, "0.000") & "Y" & Format(Yv + MinusRr + KnymBest, "0.000") & "D" & Format(OfsD, "0"))
+                            ' The lead-in arc has its centre at (Xv, Yv+MinusRr) and radius
+                            ' ArcMove, and ends at the top of the hole (Xv, Yv+Rv). It only has a
+                            ' positive radius while MinusRr is less than Rv.
+                            x.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I" & Format(-1 * KnymBest, "0.000") & "J" & Format(-1 * KnymBest, "0.000"))
+                            While ZPicth <= ZSS
+                                ' Each full circle ends at the next depth, so the helix drops one
+                                ' step per turn.
+                                x.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-1 * Rv, "0.000") & "Z" & Format(Zv - ZPicth, "0.000"))
+                                ' Add Pitch while more than one Pitch remains, otherwise land
+                                ' exactly on ZSS; once ZPicth equals ZSS, adding Pitch ends the
+                                ' loop. Example with ZSS 5 and Pitch 2: passes at 2, 4 and 5.
+                                ' Pitch must be above zero or this loop never ends.
+                                If ZSS - ZPicth > Pitch Then
+                                    ZPicth += Pitch
+                                Else
+                                    If ZSS = ZPicth Then
+                                        ZPicth += Pitch
+                                    Else
+                                        ZPicth = ZSS
+                                    End If
+                                End If
+                            End While
+                            ' One more full circle at the final depth with no Z move, so the floor
+                            ' is level after the ramp.
+                            x.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-1 * Rv, "0.000"))
+                            x.WriteLine("G03X" & Format(Xv - KnymBest, "0.000") & "Y" & Format(Yv + MinusRr + KnymBest, "0.000") & "I0J" & Format(-1 * ArcMove, "0.000"))
+                            x.WriteLine("G01G40X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
+
+                        Else
+                            While ZPicth <= ZSS
+                                ' Stepped cut: plunge at the centre to each depth, then cut one
+                                ' full compensated contour there with its own lead-in and
+                                ' lead-out.
+                                x.WriteLine("G01Z" & Format(Zv - ZPicth, "0.000"))
+                                x.WriteLine("G01G41X" & Format(Xv + KnymBest, "0.000") & "Y" & Format(Yv + MinusRr + KnymBest, "0.000") & "D" & Format(OfsD, "0"))
+                                x.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I" & Format(-1 * KnymBest, "0.000") & "J" & Format(-1 * KnymBest, "0.000"))
+                                x.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-1 * Rv, "0.000"))
+                                x.WriteLine("G03X" & Format(Xv - KnymBest, "0.000") & "Y" & Format(Yv + MinusRr + KnymBest, "0.000") & "I0J" & Format(-1 * ArcMove, "0.000"))
+                                x.WriteLine("G01G40X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
+                                If ZSS - ZPicth > Pitch Then
+                                    ZPicth += Pitch
+                                Else
+                                    If ZSS = ZPicth Then
+                                        ZPicth += Pitch
+                                    Else
+                                        ZPicth = ZSS
+                                    End If
+                                End If
+                            End While
+                        End If
+
+                        ' Retract and inserted lines come only between depth steps. On the last
+                        ' step ZSS equals Hv, so the tool goes straight to the final RapidZ
+                        ' retract.
+                        If ZSS < Hv Then
+                            If ZUpFlag = 1 Then
+                                x.WriteLine("G00Z" & Format(Zv + Zup, "0.000"))
+                            Else
+                                x.WriteLine("G00Z" & Format(RapidZ, "0.000"))
+                            End If
+                            If DwellFlag = 1 Then
+                                For J = 1 To ListCount
+                                    x.WriteLine(DwellStr(J))
+                                Next
+                            End If
+                        End If
+
+                        ' ZNum is where the next step re-enters: Zv minus the finished steps times
+                        ' DepthPich. With Zv 0 and DepthPich 3 the second step re-enters at -3.
+                        ZNum -= DepthPich
+
+                        If Hv - ZSS > DepthPich Then
+                            ZSS += DepthPich
+                        Else
+                            If ZSS = Hv Then
+                                ZSS += DepthPich
+                            Else
+                                ZSS = Hv
+                            End If
+                        End If
+                    End While
+
+                Else                            '間欠なし-------------------------------------------
+                    If ZFchange > 0 Then
+                        Zf = Zv + ZFchange
+                    Else
+                        Zf = Zv
+                    End If
+                    If G01Mode = 1 Then
+                        x.WriteLine("G01Z" & Format(Zf, "0.000") & "F" & Format(ZFeed, "0"))
+                        x.WriteLine("F" & Format(Feed, "0"))
+                    Else
+                        x.WriteLine("G00Z" & Format(Zf, "0.000"))
+                    End If
+
+                    If ZFchange > 0 Then
+                        x.WriteLine("G01Z" & Format(Zv, "0.000"))
+                    End If
+
+                    If Herical = 1 Then
+                        x.WriteLine("G01G41X" & Format(Xv + KnymBest, "0.000") & "Y" & Format(Yv + MinusRr + KnymBest, "0.000") & "D" & Format(OfsD, "0"))
+                        x.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I" & Format(-1 * KnymBest, "0.000") & "J" & Format(-1 * KnymBest, "0.000"))
+                        ' If Pitch exceeds Hv this loop does not run, and only the level circle at
+                        ' Zv is cut.
+                        While ZPicth <= Hv
+                            x.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-1 * Rv, "0.000") & "Z" & Format(Zv - ZPicth, "0.000"))
+                            If Hv - ZPicth > Pitch Then
+                                ZPicth += Pitch
+                            Else
+                                If Hv = ZPicth Then
+                                    ZPicth += Pitch
+                                Else
+                                    ZPicth = Hv
+                                End If
+                            End If
+                        End While
+                        x.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-1 * Rv, "0.000"))
+                        x.WriteLine("G03X" & Format(Xv - KnymBest, "0.000") & "Y" & Format(Yv + MinusRr + KnymBest, "0.000") & "I0J" & Format(-1 * ArcMove, "0.000"))
+                        x.WriteLine("G01G40X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
+                    Else
+                        While ZPicth <= Hv
+                            x.WriteLine("G01Z" & Format(Zv - ZPicth, "0.000"))
+                            x.WriteLine("G01G41X" & Format(Xv + KnymBest, "0.000") & "Y" & Format(Yv + MinusRr + KnymBest, "0.000") & "D" & Format(OfsD, "0"))
+                            x.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I" & Format(-1 * KnymBest, "0.000") & "J" & Format(-1 * KnymBest, "0.000"))
+                            x.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-1 * Rv, "0.000"))
+                            x.WriteLine("G03X" & Format(Xv - KnymBest, "0.000") & "Y" & Format(Yv + MinusRr + KnymBest, "0.000") & "I0J" & Format(-1 * ArcMove, "0.000"))
+                            x.WriteLine("G01G40X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
+                            If Hv - ZPicth > Pitch Then
+                                ZPicth += Pitch
+                            Else
+                                If Hv = ZPicth Then
+                                    ZPicth += Pitch
+                                Else
+                                    ZPicth = Hv
+                                End If
+                            End If
+                        End While
+                    End If
+
+                End If
+
+                ' Every hole ends at RapidZ, so the XY rapid to the next hole is made at that
+                ' height.
+                x.WriteLine("G00Z" & Format(RapidZ, "0.000"))
+            Next I
+
+            ' Return to X0Y0 only when the start was made the origin by G92 or the program itself
+            ' moved to X0Y0.
+            If G92 = 1 Or X0Y0 = 1 Then
+                x.WriteLine("G00X0Y0")
+            End If
+
+            x.WriteLine("M05")
+            x.WriteLine("M02")
+            x.WriteLine("%")
+            x.Close()
+
+            '副---------------------------------------------------------------------------------
+            Dim F As StreamWriter = New StreamWriter(FilePath2)
+
+            ' First confirmation program: the same holes with lead-in, one full contour and
+            ' lead-out at Zv only, with no descent and no depth steps.
+            F.WriteLine("%")
+            F.WriteLine("(CONFIRMATION.  CIRCLE CUT DEEP.  Z IS UP  --G41)")
+            If Herical = 1 Then
+                F.WriteLine("(HERICAL CUT)")
+            Else
+                F.WriteLine("(CONSTANT INTERVAL CUT)")
+            End If
+
+            F.WriteLine("(------------------------------------------)")
+            F.WriteLine("(TOOL " & Format(CutD, "0.00") & " PAI  D" & Format(OfsD, "0") & ")")
+            F.WriteLine("(RAPID MOVE Z HEIGHT " & Format(RapidZ, "0.00") & ")")
+            If G92 = 1 Then
+                F.WriteLine("G90G92X0Y0Z" & Format(RapidZ, "0.000"))
+            Else
+                F.WriteLine("G90G00Z" & Format(RapidZ, "0.000"))
+                If X0Y0 = 1 Then
+                    F.WriteLine("G00X0Y0")
+                End If
+            End If
+
+            F.WriteLine("S" & Format(Speed, "0"))
+            F.WriteLine("F" & Format(Feed, "0"))
+            F.WriteLine("M03")
+
+            For I = 0 To Num - 1
+                Xv = DataGridView1.Item(0, I).Value
+                Yv = DataGridView1.Item(1, I).Value
+                Zv = DataGridView1.Item(2, I).Value
+                Dv = DataGridView1.Item(3, I).Value
+                Hv = DataGridView1.Item(4, I).Value
+                Rv = Dv / 2
+                ArcMove = Rv - MinusRr
+                KnymBest = ArcMove / D2451
+
+                If ZFchange > 0 Then
+                    Zf = Zv + ZFchange
+                Else
+                    Zf = Zv
+                End If
+
+                F.WriteLine("(----  NO " & Format(I + 1, "0") & "  ----)")
+                F.WriteLine("(X " & Format(Xv, "0.000") & "  Y " & Format(Yv, "0.000") & "  Z " & Format(Zv, "0.000") & ")")
+                F.WriteLine("(CIRCLE " & Format(Dv, "0.000") & " PAI  DEPTH " & Format(Hv, "0.000") & _
+                            "  APPROACH " & Format(ArcMove, "0.000") & " R)")
+                F.WriteLine("G00X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
+
+                If G01Mode = 1 Then
+                    F.WriteLine("G01Z" & Format(Zf, "0.000") & "F" & Format(ZFeed, "0"))
+                    F.WriteLine("F" & Format(Feed, "0"))
+                Else
+                    F.WriteLine("G00Z" & Format(Zf, "0.000"))
+                End If
+
+                If ZFchange > 0 Then
+                    F.WriteLine("G01Z" & Format(Zv, "0.000"))
+                End If
+
+                ' Optional stop at each hole before the contour; M03 is given again after the
+                ' stop.
+                F.WriteLine("M01")
+                F.WriteLine("M03")
+
+                F.WriteLine("G01G41X" & Format(Xv + KnymBest, "0.000") & "Y" & Format(Yv + MinusRr + KnymBest, "0.000") & "D" & Format(OfsD, "0"))
+                F.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I" & Format(-1 * KnymBest, "0.000") & "J" & Format(-1 * KnymBest, "0.000"))
+                F.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-1 * Rv, "0.000"))
+                F.WriteLine("G03X" & Format(Xv - KnymBest, "0.000") & "Y" & Format(Yv + MinusRr + KnymBest, "0.000") & "I0J" & Format(-1 * ArcMove, "0.000"))
+                F.WriteLine("G01G40X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
+
+                F.WriteLine("G00Z" & Format(RapidZ, "0.000"))
+            Next I
+
+            If G92 = 1 Or X0Y0 = 1 Then
+                F.WriteLine("G00X0Y0")
+            End If
+
+            F.WriteLine("M05")
+            F.WriteLine("M02")
+            F.WriteLine("%")
+            F.Close()
+
+            '再---------------------------------------------------------------------------------
+
+            Dim K As StreamWriter = New StreamWriter(FilePath3)
+
+            ' Second confirmation program: like the main program without depth steps, but every
+            ' hole goes to NumUp instead of its own depth Hv. The DEPTH in the header shows NumUp
+            ' too.
+            K.WriteLine("%")
+            K.WriteLine("(CONFIRMATION2.  CIRCLE CUT DEEP. Z IS UP  --G41)")
+            If Herical = 1 Then
+                K.WriteLine("(HERICAL CUT)")
+            Else
+                K.WriteLine("(CONSTANT INTERVAL CUT)")
+            End If
+
+            K.WriteLine("(------------------------------------------)")
+            K.WriteLine("(TOOL " & Format(CutD, "0.00") & " PAI  D" & Format(OfsD, "0") & ")")
+            K.WriteLine("(RAPID MOVE Z HEIGHT " & Format(RapidZ, "0.00") & ")")
+
+            If G92 = 1 Then
+                K.WriteLine("G90G92X0Y0Z" & Format(RapidZ, "0.000"))
+            Else
+                K.WriteLine("G90G00Z" & Format(RapidZ, "0.000"))
+                If X0Y0 = 1 Then
+                    K.WriteLine("G00X0Y0")
+                End If
+            End If
+
+            K.WriteLine("S" & Format(Speed, "0"))
+            K.WriteLine("F" & Format(Feed, "0"))
+            K.WriteLine("M03")
+
+            For I = 0 To Num - 1
+                Xv = DataGridView1.Item(0, I).Value
+                Yv = DataGridView1.Item(1, I).Value
+                Zv = DataGridView1.Item(2, I).Value
+                Dv = DataGridView1.Item(3, I).Value
+                Hv = DataGridView1.Item(4, I).Value
+                Rv = Dv / 2
+                ArcMove = Rv - MinusRr
+                KnymBest = ArcMove / D2451
+                K.WriteLine("(----  NO " & Format(I + 1, "0") & "  ----)")
+                K.WriteLine("(X " & Format(Xv, "0.000") & "  Y " & Format(Yv, "0.000") & "  Z " & Format(Zv, "0.000") & ")")
+                K.WriteLine("(CIRCLE " & Format(Dv, "0.000") & " PAI  DEPTH " & Format(NumUp, "0.000") & _
+                            "  APPROACH " & Format(ArcMove, "0.000") & " R)")
+
+                K.WriteLine("G00X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
+
+                ZPicth = Pitch
+                If ZFchange > 0 Then
+                    Zf = Zv + ZFchange
+                Else
+                    Zf = Zv
+                End If
+                If G01Mode = 1 Then
+                    K.WriteLine("G01Z" & Format(Zf, "0.000") & "F" & Format(ZFeed, "0"))
+                    K.WriteLine("F" & Format(Feed, "0"))
+                Else
+                    K.WriteLine("G00Z" & Format(Zf, "0.000"))
+                End If
+
+                If ZFchange > 0 Then
+                    K.WriteLine("G01Z" & Format(Zv, "0.000"))
+                End If
+
+                If Herical = 1 Then
+                    K.WriteLine("G01G41X" & Format(Xv + KnymBest, "0.000") & "Y" & Format(Yv + MinusRr + KnymBest, "0.000") & "D" & Format(OfsD, "0"))
+                    K.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I" & Format(-1 * KnymBest, "0.000") & "J" & Format(-1 * KnymBest, "0.000"))
+                    While ZPicth <= NumUp
+                        K.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-1 * Rv, "0.000") & "Z" & Format(Zv - ZPicth, "0.000"))
+                        If NumUp - ZPicth > Pitch Then
+                            ZPicth += Pitch
+                        Else
+                            If NumUp = ZPicth Then
+                                ZPicth += Pitch
+                            Else
+                                ZPicth = NumUp
+                            End If
+                        End If
+                    End While
+                    K.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-1 * Rv, "0.000"))
+                    K.WriteLine("G03X" & Format(Xv - KnymBest, "0.000") & "Y" & Format(Yv + MinusRr + KnymBest, "0.000") & "I0J" & Format(-1 * ArcMove, "0.000"))
+                    K.WriteLine("G01G40X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
+
+                Else
+                    While ZPicth <= NumUp
+                        K.WriteLine("G01Z" & Format(Zv - ZPicth, "0.000"))
+                        K.WriteLine("G01G41X" & Format(Xv + KnymBest, "0.000") & "Y" & Format(Yv + MinusRr + KnymBest, "0.000") & "D" & Format(OfsD, "0"))
+                        K.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I" & Format(-1 * KnymBest, "0.000") & "J" & Format(-1 * KnymBest, "0.000"))
+                        K.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-1 * Rv, "0.000"))
+                        K.WriteLine("G03X" & Format(Xv - KnymBest, "0.000") & "Y" & Format(Yv + MinusRr + KnymBest, "0.000") & "I0J" & Format(-1 * ArcMove, "0.000"))
+                        K.WriteLine("G01G40X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
+                        If NumUp - ZPicth > Pitch Then
+                            ZPicth += Pitch
+                        Else
+                            If NumUp = ZPicth Then
+                                ZPicth += Pitch
+                            Else
+                                ZPicth = NumUp
+                            End If
+                        End If
+                    End While
+                End If
+
+                K.WriteLine("G00Z" & Format(RapidZ, "0.000"))
+            Next I
+
+            If G92 = 1 Or X0Y0 = 1 Then
+                K.WriteLine("G00X0Y0")
+            End If
+
+            K.WriteLine("M05")
+            K.WriteLine("M02")
+            K.WriteLine("%")
+            K.Close()
+
+
+            If English = True Then
+                MessageBox.Show("finished!", "Confirmation")
+            Else
+                MessageBox.Show("完了！", "確認")
+            End If
+
+        Catch ex As Exception
+            ' Any failure stops all further output and only shows the message, including a grid
+            ' value that cannot be converted to Double. Files written before that point are left
+            ' as they are.
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+End Class
