@@ -2590,4 +2590,89 @@ Module DispModule
         Return Math.Sqrt(gg * gg + hh * hh)
     End Function
 
+    ''' <summary>
+    ''' Plots the NC program into File10 for FormGraphCircle, offset by the tool radius CutR that the
+    ''' calling window's analysis has just stored, with approach moves as arrows. Returns 0, or 1 on
+    ''' any error.
+    ''' </summary>
+    Public Function ncplotC(ByVal FilePath As String) As Integer
+        Dim ireccod As Integer
+        Try
+            Ssw = New StreamWriter(Curdr & "\File10")
+            ireccod = ncplot(FilePath, CutR, 1, NcTani)
+            Ssw.WriteLine("-9999")
+            Ssw.Close()
+            Return ireccod
+        Catch ex As Exception
+            MsgBox(ex.Message)
+            If Ssw IsNot Nothing Then Ssw.Close()
+            Return 1
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Plots the NC program Nnm into Ssw, which the caller opens and closes, without offset. Os scales
+    ''' numbers without a decimal point. Plot 1 starts a fresh Area1; later plots widen it.
+    ''' </summary>
+    Public Function ncplotX(ByVal ii As Integer, ByVal Os As Double, ByVal Nnm As String) As Integer
+        If ii = 1 Then Area1.clear()
+        Return ncplot(Nnm, 0, 0, Os)
+    End Function
+
+    ''' <summary>
+    ''' Reads the program as GetNcTime does and hands every moving block to tk300, which writes the
+    ''' plot records to Ssw. A full circle also gets a 1014 record with its centre and radius.
+    ''' </summary>
+    Private Function ncplot(ByVal FilePathX As String, ByVal off As Double, ByVal iar As Integer, ByVal tani As Double) As Integer
+        Dim rdline As String
+        Dim cir(3) As Double
+        Try
+            Ssr = New StreamReader(FilePathX)
+            igx(1) = 0
+            igx(2) = 17
+            igx(3) = 0
+            igx(4) = 90
+            Pmd(1) = 0 : Pmd(2) = 0 : Pmd(3) = 0
+            iofc = 0 : iofs = 0 : itype = 1
+            LL1 = New Line : AA1 = New Arc
+            oz = 0 : az = 0 : bz = 0
+            Do
+                rdline = Ssr.ReadLine
+                If rdline Is Nothing Then Exit Do
+                ncLen = Len(rdline)
+                If ncLen < 1 Then Continue Do
+                If rdline.StartsWith("%") Or rdline.StartsWith("(") Then Continue Do
+
+                Call Tka62(tani, rdline)
+                If igx(17) = 0 Then Continue Do
+                If igx(5) = 92 Then
+                    Pmd(1) = out(1) : Pmd(2) = out(2)
+                    If out(3) <> 0 Then Pmd(3) = out(3)
+                    bz = Pmd(3)
+                    Continue Do
+                End If
+                ' 全円: the end is the start, so the centre is the start plus I and J.
+                If igx(1) >= 2 And igx(14) = 0 And Math.Abs(out(1) - Pmd(1)) < 0.001 And Math.Abs(out(2) - Pmd(2)) < 0.001 Then
+                    cir(1) = Pmd(1) + out(4)
+                    cir(2) = Pmd(2) + out(5)
+                    cir(3) = Math.Sqrt(out(4) * out(4) + out(5) * out(5))
+                    Area1.Crcl(cir)
+                    Ssw.WriteLine("1014")
+                    Ssw.WriteLine(cir(1) & " " & cir(2) & " " & out(3) & " " & cir(3) & " 1")
+                End If
+                If tk300(off, iar, 1, 0, off, off) = 1 Then
+                    Ssr.Close()
+                    Return 1
+                End If
+                movf(3, out, Pmd)
+            Loop
+            Ssr.Close()
+            Return 0
+        Catch ex As Exception
+            MsgBox(ex.Message)
+            If Ssr IsNot Nothing Then Ssr.Close()
+            Return 1
+        End Try
+    End Function
+
 End Module
