@@ -137,7 +137,7 @@ Partial Public Class FormCirDown
 
         ' The path is wrapped in double quotes so that spaces survive. UseEditor is passed as it
         ' stands.
-        Shell(UseEditor & " " & Chr(34) & FilePath & Chr(34) & " ", AppWinStyle.NormalFocus)
+        Shell(UseEditor & " " & Chr(34) & FilePath.Replace("\", IO.Path.DirectorySeparatorChar) & Chr(34) & " ", AppWinStyle.NormalFocus)
 
     End Sub
 
@@ -154,7 +154,7 @@ Partial Public Class FormCirDown
 
         FilePath2 = txtDir.Text & "\" & txtFile2.Text
 
-        Shell(UseEditor & " " & Chr(34) & FilePath2 & Chr(34) & " ", AppWinStyle.NormalFocus)
+        Shell(UseEditor & " " & Chr(34) & FilePath2.Replace("\", IO.Path.DirectorySeparatorChar) & Chr(34) & " ", AppWinStyle.NormalFocus)
 
     End Sub
 
@@ -171,7 +171,7 @@ Partial Public Class FormCirDown
 
         FilePath3 = txtDir.Text & "\" & txtFile3.Text
 
-        Shell(UseEditor & " " & Chr(34) & FilePath3 & Chr(34) & " ", AppWinStyle.NormalFocus)
+        Shell(UseEditor & " " & Chr(34) & FilePath3.Replace("\", IO.Path.DirectorySeparatorChar) & Chr(34) & " ", AppWinStyle.NormalFocus)
 
     End Sub
 

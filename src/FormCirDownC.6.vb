@@ -129,7 +129,7 @@ Partial Public Class FormCirDownC
             FilePath = txtDir.Text & "\" & txtFile.Text
             ' The path is quoted so that folders or names with spaces reach the editor as one
             ' argument.
-            Shell(UseEditor & " """ & FilePath & """ ", AppWinStyle.NormalFocus)
+            Shell(UseEditor & " """ & FilePath.Replace("\", IO.Path.DirectorySeparatorChar) & """ ", AppWinStyle.NormalFocus)
         End If
     End Sub
 
@@ -144,7 +144,7 @@ Partial Public Class FormCirDownC
             End If
         Else
             FilePath2 = txtDir.Text & "\" & txtFile2.Text
-            Shell(UseEditor & " """ & FilePath2 & """ ", AppWinStyle.NormalFocus)
+            Shell(UseEditor & " """ & FilePath2.Replace("\", IO.Path.DirectorySeparatorChar) & """ ", AppWinStyle.NormalFocus)
         End If
     End Sub
 
@@ -159,7 +159,7 @@ Partial Public Class FormCirDownC
             End If
         Else
             FilePath3 = txtDir.Text & "\" & txtFile3.Text
-            Shell(UseEditor & " """ & FilePath3 & """ ", AppWinStyle.NormalFocus)
+            Shell(UseEditor & " """ & FilePath3.Replace("\", IO.Path.DirectorySeparatorChar) & """ ", AppWinStyle.NormalFocus)
         End If
     End Sub
 

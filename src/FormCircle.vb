@@ -1072,7 +1072,7 @@ Partial Public Class FormCircle
         FilePath = txtDir.Text & "\" & txtFile.Text
         ' The path is wrapped in quotes so that a folder or file name with spaces reaches the
         ' editor as a single argument.
-        Shell(UseEditor & " " & """" & FilePath & """ ", AppWinStyle.NormalFocus)
+        Shell(UseEditor & " " & """" & FilePath.Replace("\", IO.Path.DirectorySeparatorChar) & """ ", AppWinStyle.NormalFocus)
     End Sub
 
     Private Sub btnEditC_Click(sender As Object, e As EventArgs) Handles btnEditC.Click
@@ -1085,7 +1085,7 @@ Partial Public Class FormCircle
             Exit Sub
         End If
         FilePath2 = txtDir.Text & "\" & txtFile2.Text
-        Shell(UseEditor & " " & """" & FilePath2 & """ ", AppWinStyle.NormalFocus)
+        Shell(UseEditor & " " & """" & FilePath2.Replace("\", IO.Path.DirectorySeparatorChar) & """ ", AppWinStyle.NormalFocus)
     End Sub
 
     Private Sub BtnTimeA_Click(sender As Object, e As EventArgs) Handles BtnTimeA.Click

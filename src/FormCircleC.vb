@@ -1002,7 +1002,7 @@ Public Class FormCircleC
 
         FilePath = txtDir.Text & "\" & txtFile.Text
         ' The path is quoted so that a folder with spaces reaches the editor as one argument.
-        Shell(UseEditor & " """ & FilePath & """ ", AppWinStyle.NormalFocus)
+        Shell(UseEditor & " """ & FilePath.Replace("\", IO.Path.DirectorySeparatorChar) & """ ", AppWinStyle.NormalFocus)
 
     End Sub
 
@@ -1018,7 +1018,7 @@ Public Class FormCircleC
 
         FilePath2 = txtDir.Text & "\" & txtFile2.Text
         ' The path is quoted so that a folder with spaces reaches the editor as one argument.
-        Shell(UseEditor & " """ & FilePath2 & """ ", AppWinStyle.NormalFocus)
+        Shell(UseEditor & " """ & FilePath2.Replace("\", IO.Path.DirectorySeparatorChar) & """ ", AppWinStyle.NormalFocus)
 
     End Sub
 

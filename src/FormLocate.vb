@@ -540,7 +540,7 @@ Public Class FormLocate
 		FilePath = txtDir.Text & "\" & txtFile.Text
 		' The path is quoted so that folder or file names with spaces reach the editor as one
 		' argument.
-		Shell(UseEditor & " """ & FilePath & """ ", AppWinStyle.NormalFocus)
+		Shell(UseEditor & " """ & FilePath.Replace("\", IO.Path.DirectorySeparatorChar) & """ ", AppWinStyle.NormalFocus)
 	End Sub
 
 End Class

@@ -25,6 +25,7 @@ Partial Class FormMain
         Me.Panel1 = New System.Windows.Forms.Panel()
         Me.Label2 = New System.Windows.Forms.Label()
         Me.btnExeSita = New System.Windows.Forms.Button()
+        Me.btnExeUe = New System.Windows.Forms.Button()
         Me.btnMainte = New System.Windows.Forms.Button()
         Me.btnEnglish = New System.Windows.Forms.Button()
         Me.Panel2 = New System.Windows.Forms.Panel()
@@ -61,7 +62,7 @@ Partial Class FormMain
         '
         Me.btnEnd.BackColor = System.Drawing.Color.FromArgb(CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer))
         Me.btnEnd.Font = New System.Drawing.Font("MS UI Gothic", 14.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.btnEnd.Location = New System.Drawing.Point(164, 408)
+        Me.btnEnd.Location = New System.Drawing.Point(164, 441)
         Me.btnEnd.Name = "btnEnd"
         Me.btnEnd.Size = New System.Drawing.Size(137, 33)
         Me.btnEnd.TabIndex = 7
@@ -112,6 +113,17 @@ Partial Class FormMain
         Me.btnExeSita.TabIndex = 5
         Me.btnExeSita.Text = "ヘリカル　Ｚ上面"
         Me.btnExeSita.UseVisualStyleBackColor = False
+        '
+        'btnExeUe
+        '
+        Me.btnExeUe.BackColor = System.Drawing.Color.FromArgb(CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer))
+        Me.btnExeUe.Font = New System.Drawing.Font("MS UI Gothic", 14.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.btnExeUe.Location = New System.Drawing.Point(16, 103)
+        Me.btnExeUe.Name = "btnExeUe"
+        Me.btnExeUe.Size = New System.Drawing.Size(156, 29)
+        Me.btnExeUe.TabIndex = 6
+        Me.btnExeUe.Text = "ヘリカル　Ｚ下面"
+        Me.btnExeUe.UseVisualStyleBackColor = False
         '
         'btnMainte
         '
@@ -198,7 +210,7 @@ Partial Class FormMain
         '
         Me.btnExePos.BackColor = System.Drawing.Color.FromArgb(CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer))
         Me.btnExePos.Font = New System.Drawing.Font("MS UI Gothic", 14.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.btnExePos.Location = New System.Drawing.Point(41, 369)
+        Me.btnExePos.Location = New System.Drawing.Point(41, 402)
         Me.btnExePos.Name = "btnExePos"
         Me.btnExePos.Size = New System.Drawing.Size(134, 32)
         Me.btnExePos.TabIndex = 13
@@ -225,7 +237,7 @@ Partial Class FormMain
         '
         Me.btnDispNC.BackColor = System.Drawing.Color.FromArgb(CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer))
         Me.btnDispNC.Font = New System.Drawing.Font("MS UI Gothic", 14.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.btnDispNC.Location = New System.Drawing.Point(235, 369)
+        Me.btnDispNC.Location = New System.Drawing.Point(235, 402)
         Me.btnDispNC.Name = "btnDispNC"
         Me.btnDispNC.Size = New System.Drawing.Size(200, 32)
         Me.btnDispNC.TabIndex = 15
@@ -259,11 +271,12 @@ Partial Class FormMain
         Me.Panel5.BackColor = System.Drawing.Color.LightSeaGreen
         Me.Panel5.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
         Me.Panel5.Controls.Add(Me.Label4)
+        Me.Panel5.Controls.Add(Me.btnExeUe)
         Me.Panel5.Controls.Add(Me.btnExeSita)
         Me.Panel5.Controls.Add(Me.btnExe)
         Me.Panel5.Location = New System.Drawing.Point(23, 250)
         Me.Panel5.Name = "Panel5"
-        Me.Panel5.Size = New System.Drawing.Size(193, 113)
+        Me.Panel5.Size = New System.Drawing.Size(193, 146)
         Me.Panel5.TabIndex = 19
         '
         'Label4
@@ -287,7 +300,7 @@ Partial Class FormMain
         Me.Panel6.Font = New System.Drawing.Font("MS UI Gothic", 15.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.Panel6.Location = New System.Drawing.Point(234, 250)
         Me.Panel6.Name = "Panel6"
-        Me.Panel6.Size = New System.Drawing.Size(200, 113)
+        Me.Panel6.Size = New System.Drawing.Size(200, 146)
         Me.Panel6.TabIndex = 20
         '
         'Label5
@@ -307,7 +320,7 @@ Partial Class FormMain
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.AutoScroll = True
         Me.BackColor = System.Drawing.Color.NavajoWhite
-        Me.ClientSize = New System.Drawing.Size(454, 453)
+        Me.ClientSize = New System.Drawing.Size(454, 486)
         Me.Controls.Add(Me.Panel6)
         Me.Controls.Add(Me.Panel5)
         Me.Controls.Add(Me.btnDispNC)
@@ -340,6 +353,7 @@ Partial Class FormMain
     Friend WithEvents Panel1 As Panel
     Friend WithEvents Label2 As Label
     Friend WithEvents btnExeSita As Button
+    Friend WithEvents btnExeUe As Button
     Friend WithEvents btnMainte As Button
     Friend WithEvents btnEnglish As Button
     Friend WithEvents Panel2 As Panel

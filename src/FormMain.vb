@@ -137,6 +137,15 @@ Public Class FormMain
         End If
     End Sub
 
+    Private Sub btnExeUe_Click(sender As System.Object, e As System.EventArgs) Handles btnExeUe.Click
+        '円切削サイクル●アップＺ
+        Dim f As New FormCirUp
+        '　操作権判定
+        If RightCheck.CheckRight() Then
+            f.ShowDialog()
+        End If
+    End Sub
+
     Private Sub btnExePos_Click(sender As System.Object, e As System.EventArgs) Handles btnExePos.Click
         ' 位置決め
         Dim f As New FormLocate
@@ -190,6 +199,7 @@ Public Class FormMain
             Label5.Text = "Tool Center"
             btnExe.Text = "Fixed Cycle"
             btnExeSita.Text = "Herical Z is Up"
+            btnExeUe.Text = "Herical Z is Down"
             btnExeC.Text = "Fixed Cycle"
             btnExeSitaC.Text = "Herical Z is Up"
             btnExePos.Text = "Positioning"
@@ -209,6 +219,7 @@ Public Class FormMain
             Label5.Text = "工具中心"
             btnExe.Text = "円固定 サイクル"
             btnExeSita.Text = "ヘリカル　Ｚ上面"
+            btnExeUe.Text = "ヘリカル　Ｚ下面"
             btnExeC.Text = "円固定 サイクル"
             btnExeSitaC.Text = "ヘリカル　Ｚ上面"
             btnExePos.Text = "位置決め"
