@@ -951,7 +951,7 @@ Module DispModule
                     j2 = 6
                 ElseIf i = 82 Then 'R
                     ' Stores 99 in the M slot igx(8) and skips the three letters.
-                    If StrLine.Substring(icx + 1, 1) = "T" And StrLine.Substring(icx + 2, 1) = "S" Then
+                    If StrLine.Substring(icx + 1).StartsWith("TS") Then
                         igx(8) = 99
                         icx += 3
                         Continue Do

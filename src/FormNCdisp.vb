@@ -311,7 +311,7 @@ Public Class FormNCdisp
         fLen = Nnm.Length
         ' Cuts the path down to the file name, e.g. "C:\nc\a.nc": length 10, last "\" at 5, fPos
         ' 6, fLen 4 gives "a.nc". With no "\", fPos is 0 and the whole text is kept.
-        fPos = Nnm.LastIndexOf("\") + 1
+        fPos = Nnm.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1
         fLen = fLen - fPos
         Nctimef.LblFile.Text = Nnm.Substring(fPos, fLen)
         Nctimef.ShowDialog()
@@ -350,7 +350,7 @@ Public Class FormNCdisp
         End If
         Nnm = TxtName2.Text
         fLen = Nnm.Length
-        fPos = Nnm.LastIndexOf("\") + 1
+        fPos = Nnm.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1
         fLen = fLen - fPos
         Nctimef.LblFile.Text = Nnm.Substring(fPos, fLen)
         Nctimef.ShowDialog()

@@ -17,7 +17,7 @@ Public Class CircleTests
     Public Sub FormCircle_Job()
         Dim work = Boxes.Start()
         Dim f As New FormCircle
-        f.Show()
+        Boxes.Show(f)
         Fill(f, work)
         Boxes.Run(Sub() f.btnExe.PerformClick())
         Dim cut = File.ReadAllLines(Path.Combine(work, "cut.nc"))
@@ -69,7 +69,7 @@ Public Class CircleTests
         f.Close()
 
         Dim g As New FormCircle
-        g.Show()
+        Boxes.Show(g)
         Assert.Equal("6", g.txtDia.Text)
         Assert.Equal(work, g.txtDir.Text)
         Assert.Equal(30.0, CDbl(g.DataGridView1(3, 0).Value))

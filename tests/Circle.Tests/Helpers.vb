@@ -9,8 +9,9 @@ Public Class Boxes
     Public Shared Shown As New List(Of String)
     Public Shared Windows As New List(Of Form)
 
-    Public Shared Sub Run(action As Action)
+    Public Shared Sub Run(action As Action, Optional keep As Form = Nothing)
         Dim before = Application.OpenForms.Cast(Of Form)().ToList()
+        before.Add(keep)
         Dim t As New Timer With {.Interval = 100}
         AddHandler t.Tick, Sub()
                                For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
@@ -51,6 +52,13 @@ Public Class Boxes
         Directory.CreateDirectory(work)
         Return work
     End Function
+
+    ''' <summary>
+    ''' Shows a window, closing any box its Load opens.
+    ''' </summary>
+    Public Shared Sub Show(f As Form)
+        Run(Sub() f.Show(), f)
+    End Sub
 
     Public Shared Sub WaitFor(condition As Func(Of Boolean))
         Dim until = DateTime.Now.AddSeconds(5)

@@ -9,7 +9,7 @@ Public Class StartTests
         File.WriteAllLines(Curdr & "\Language.ini", {"ENGLISH", "ON"})
         File.WriteAllLines(Curdr & "\Parameter.ini", {"/usr/bin/touch", "8000", "7000", "3000", "0.5", "0.25", "1"})
         Dim f As New FormMain
-        Boxes.Run(Sub() f.Show())
+        Boxes.Show(f)
         Assert.True(English)
         Assert.True(f.btnEnglish.Visible)
         Assert.Equal("Herical Z is Down", f.btnExeUe.Text)
@@ -50,7 +50,7 @@ Public Class StartTests
         Assert.Contains("Circle: ソフトの有効期限を過ぎました。", Boxes.Shown)
 
         Dim m As New FormMain
-        m.Show()
+        Boxes.Show(m)
         Boxes.Run(Sub() m.btnExeUe.PerformClick())
         Assert.Equal(2, Boxes.Shown.Where(Function(s) s.Contains("有効期限")).Count())
         Assert.DoesNotContain("FormCirUp", Boxes.Shown)
@@ -58,7 +58,7 @@ Public Class StartTests
 
         ' Job 4: maintenance lists the dates and the management files' contents.
         Dim mt As New FormMaintenance
-        mt.Show()
+        Boxes.Show(mt)
         Assert.Contains("使用終了日 : " & RightCheck.MaxLimit.ToLongDateString, mt.ListBox1.Items.Cast(Of String)())
         Assert.Contains("バージョン　　　 : Ver2", mt.ListBox1.Items.Cast(Of String)())
         mt.Close()
@@ -72,7 +72,7 @@ Public Class StartTests
         Boxes.Start()
         UseEditor = "/usr/bin/touch"
         Dim f As New FormSet
-        f.Show()
+        Boxes.Show(f)
         Assert.Equal("6000", f.txtFastX.Text)
         f.txtFastX.Text = "9000"
         f.txtG00.Text = "1.5"
@@ -92,7 +92,7 @@ Public Class StartTests
     Public Sub Link_OpensFormWeb()
         Boxes.Start()
         Dim m As New FormMain
-        m.Show()
+        Boxes.Show(m)
         Dim click = GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
         click.Invoke(m.LinkLabel1, {New LinkLabelLinkClickedEventArgs(m.LinkLabel1.Links(0))})
         Dim w = Application.OpenForms.OfType(Of FormWeb)().Single()

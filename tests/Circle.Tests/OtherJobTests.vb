@@ -1,0 +1,109 @@
+Public Class OtherJobTests
+    ''' <summary>
+    ''' Job 7: FormCircleC writes tool-centre programs (no G41) and previews and times them.
+    ''' </summary>
+    <Fact>
+    Public Sub FormCircleC_Job()
+        Dim work = Boxes.Start()
+        Dim f As New FormCircleC
+        Boxes.Show(f)
+        f.txtDia.Text = "6" : f.txtD.Text = "0.5" : f.txtKaisu.Text = "1" : f.txtFeed.Text = "600"
+        f.txtSpeed.Text = "1000" : f.txtZrapid.Text = "50" : f.txtRr.Text = "2"
+        f.txtZFchange.Text = "0" : f.txtConfirm.Text = "10"
+        f.txtDir.Text = work : f.txtFile.Text = "c.nc" : f.txtFile2.Text = "c2.nc"
+        f.rbnG00.Checked = True
+        f.DataGridView1.Rows.Clear()
+        f.DataGridView1.Rows.Add(10.0, 20.0, 0.0, 20.0)
+        Boxes.Run(Sub() f.btnExe.PerformClick())
+        Dim cut = File.ReadAllLines(Path.Combine(work, "c.nc"))
+        Assert.Contains("G03X10.000Y26.500I0J-6.500", cut)
+        For Each b In {f.BtnDisp, f.btnKakunin, f.BtnTimeA}
+            Boxes.Shown.Clear()
+            Boxes.Run(Sub() b.PerformClick())
+            Assert.Single(Boxes.Shown)
+        Next
+        ' No offset here: the lap is drawn where it is programmed.
+        Assert.Contains(Boxes.Records(Curdr & "\File10"), Function(r) r.Item1 = -9988 AndAlso r.Item2(2) = 6.5)
+        f.Close()
+        Dim g As New FormCircleC
+        Boxes.Show(g)
+        Assert.Equal("0.5", g.txtD.Text)
+        g.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Job 11: FormLocate writes the point table between the saved header and trailer, and previews
+    ''' it.
+    ''' </summary>
+    <Fact>
+    Public Sub FormLocate_Job()
+        Dim work = Boxes.Start()
+        Dim f As New FormLocate
+        Boxes.Show(f)
+        f.txtDir.Text = work : f.txtFile.Text = "pos.nc"
+        f.rbnXYZ.Checked = True
+        f.TextPre.Text = "G90G00"
+        f.TextPost.Text = "M30"
+        f.DataGridView1.Rows.Clear()
+        f.DataGridView1.Rows.Add(10.0, 20.0, 5.0)
+        f.DataGridView1.Rows.Add(30.0, 40.0, 5.0)
+        Boxes.Run(Sub() f.btnExe.PerformClick())
+        Assert.Equal({"G90G00", "X10.000Y20.000Z5.000", "X30.000Y40.000Z5.000", "M30"}, File.ReadAllLines(Path.Combine(work, "pos.nc")))
+        Boxes.Run(Sub() f.BtnDisp.PerformClick())
+        Assert.Contains("FormGraphCircle", Boxes.Shown)
+        Assert.Contains(Boxes.Records(Curdr & "\File10"), Function(r) r.Item1 = 1012 AndAlso r.Item2(3) = 30 AndAlso r.Item2(4) = 40)
+        UseEditor = "touch"
+        f.txtFile.Text = "posedit.nc"
+        f.btnEditF.PerformClick()
+        Boxes.WaitFor(Function() File.Exists(Path.Combine(work, "posedit.nc")))
+        f.Close()
+        Dim g As New FormLocate
+        Boxes.Show(g)
+        Assert.Equal("G90G00", g.TextPre.Text)
+        Assert.Equal(30.0, CDbl(g.DataGridView1(0, 1).Value))
+        g.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Job 12 and 13: FormNCdisp draws two files in their units into one view, times each, and keeps
+    ''' DispNC.ini; the viewer redraws every view and toggle.
+    ''' </summary>
+    <Fact>
+    Public Sub FormNCdisp_Job()
+        Dim work = Boxes.Start()
+        File.WriteAllLines(Path.Combine(work, "a.nc"), {"%", "G90G00X0Y0Z10", "G01Z0F600", "G01X100000Y0", "G02X100000Y0I-50000J0", "M30"})
+        File.WriteAllLines(Path.Combine(work, "b.nc"), {"G00X-50.Y-20.", "G03X-30.Y-20.R10."})
+        Dim f As New FormNCdisp
+        Boxes.Show(f)
+        f.TxtName1.Text = Path.Combine(work, "a.nc") : f.rbn1000.Checked = True : f.CkbNC1.Checked = True
+        f.TxtName2.Text = Path.Combine(work, "b.nc") : f.rbn1b.Checked = True : f.CkbNC2.Checked = True
+        ColorNC1 = Color.Lime : ColorNC2 = Color.Magenta
+        Boxes.Run(Sub() f.btnExe.PerformClick())
+        Assert.Equal({"FormGraphDispNC"}, Boxes.Shown)
+        Dim a = Boxes.Records(Curdr & "\File30")
+        Assert.Contains(a, Function(r) r.Item1 = 1011 AndAlso r.Item2(3) = 100)
+        Assert.Contains(Boxes.Records(Curdr & "\File40"), Function(r) r.Item1 = 1012 AndAlso r.Item2(3) = -50)
+        ' Both files fit the one view.
+        Assert.Equal(-50.0, Area1.Xmin)
+        Assert.Equal(100.0, Area1.Xmax)
+
+        Boxes.Run(Sub() f.btnTime.PerformClick())
+        Assert.Equal("a.nc", Boxes.Windows.OfType(Of FormNcTime)().Last().LblFile.Text)
+        Assert.Equal(0.01 + 0.01 + 100 + Math.PI * 100, NcLeng, 6)
+        f.Close()
+        Dim g As New FormNCdisp
+        Boxes.Show(g)
+        Assert.True(g.rbn1000.Checked)
+        Assert.Equal(Color.Magenta.ToArgb(), ColorNC2.ToArgb())
+        g.Close()
+
+        DispNC1 = True : DispNC2 = True
+        Dim v As New FormGraphDispNC
+        Boxes.Show(v)
+        For Each b As ToolStripItem In {v.ToolXY, v.ToolXZ, v.ToolYZ, v.ToolView1, v.ToolView1a, v.ToolView2, v.ToolView3, v.ToolView3a, v.ToolView4, v.ToolBtnCarline, v.ToolBtnCentLine, v.ToolBtnAxis, v.ToolBNC1, v.ToolBNC2, v.ToolDisplay}
+            Boxes.Run(Sub() b.PerformClick())
+        Next
+        Assert.Empty(Boxes.Shown.Skip(2))
+        v.Close()
+    End Sub
+End Class
