@@ -1,13 +1,18 @@
 Public Class CircleTests
-    Private Shared Sub Fill(f As FormCircle, work As String)
+    ''' <summary>
+    ''' FormCircle open with its fields filled and an empty table.
+    ''' </summary>
+    Friend Shared Function NewCircle(work As String) As FormCircle
+        Dim f As New FormCircle
+        Boxes.Show(f)
         f.txtDia.Text = "6" : f.txtD.Text = "1" : f.txtKaisu.Text = "1" : f.txtFeed.Text = "600"
         f.txtSpeed.Text = "1000" : f.txtZrapid.Text = "50" : f.txtRr.Text = "5"
         f.txtZFchange.Text = "0" : f.txtConfirm.Text = "10"
         f.txtDir.Text = work : f.txtFile.Text = "cut.nc" : f.txtFile2.Text = "check.nc"
         f.rbnG00.Checked = True
         f.DataGridView1.Rows.Clear()
-        f.DataGridView1.Rows.Add(10.0, 20.0, 0.0, 20.0)
-    End Sub
+        Return f
+    End Function
 
     ''' <summary>
     ''' Job 6: FormCircle writes both programs, previews them as the tool-centre path, times them,
@@ -16,9 +21,8 @@ Public Class CircleTests
     <Fact>
     Public Sub FormCircle_Job()
         Dim work = Boxes.Start()
-        Dim f As New FormCircle
-        Boxes.Show(f)
-        Fill(f, work)
+        Dim f = NewCircle(work)
+        f.DataGridView1.Rows.Add(10.0, 20.0, 0.0, 20.0)
         Boxes.Run(Sub() f.btnExe.PerformClick())
         Dim cut = File.ReadAllLines(Path.Combine(work, "cut.nc"))
         Assert.Contains("G01G41X13.536Y28.536D1", cut)

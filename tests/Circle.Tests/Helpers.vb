@@ -38,12 +38,15 @@ Public Class Boxes
     End Sub
 
     ''' <summary>
-    ''' A fresh start folder state: Curdr as FormMain_Load sets it, rapid speeds as in Parameter.ini.
+    ''' A fresh start folder state: Curdr as FormMain_Load sets it, no Language.ini or Parameter.ini,
+''' rapid speeds as Parameter.ini would set them.
     ''' </summary>
     Public Shared Function Start() As String
         Shown.Clear()
         Windows.Clear()
         Curdr = Application.StartupPath
+        File.Delete(Curdr & "\Language.ini")
+        File.Delete(Curdr & "\Parameter.ini")
         English = False
         FastX = 6000 : FastY = 6000 : FastZ = 3000
         G00Hosei = 0 : G01Hosei = 0

@@ -13,6 +13,10 @@ Public Class StartTests
         Assert.True(English)
         Assert.True(f.btnEnglish.Visible)
         Assert.Equal("Herical Z is Down", f.btnExeUe.Text)
+        Dim c As New FormCirUp
+        Boxes.Show(c)
+        Assert.Equal("Cut Deep Z is Down  ( Offset G41 )", c.Text)
+        c.Close()
         Assert.Equal(7000, FastY)
         Assert.Equal(0.25, G01Hosei)
         f.btnEnglish.PerformClick()
@@ -29,7 +33,6 @@ Public Class StartTests
         Assert.Contains(": すでにアプリケーションが起動しています。", Boxes.Shown)
         f.Close()
         Assert.Equal({"/usr/bin/touch", "8000", "7000", "2500", "0.5", "0.25", "1"}, File.ReadAllLines(Curdr & "\Parameter.ini"))
-        File.Delete(Curdr & "\Language.ini")
     End Sub
 
     ''' <summary>
