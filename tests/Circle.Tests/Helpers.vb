@@ -3,7 +3,8 @@
 ''' <summary>
 ''' Closes every message box and window that the program opens while Run is going, and keeps the
 ''' texts of the boxes and the names of the windows, so a modal window never stops a test; a file
-''' dialog is answered with the name it was given. Also sets up the start folder as FormMain_Load does.
+''' dialog is answered with the name it was given. Start sets up the start folder as FormMain_Load
+''' does.
 ''' </summary>
 Public Class Boxes
     Public Shared Shown As New List(Of String)
@@ -39,7 +40,7 @@ Public Class Boxes
 
     ''' <summary>
     ''' A fresh start folder state: Curdr as FormMain_Load sets it, no Language.ini or Parameter.ini,
-''' rapid speeds as Parameter.ini would set them.
+    ''' rapid speeds as Parameter.ini would set them.
     ''' </summary>
     Public Shared Function Start() As String
         Shown.Clear()
