@@ -66,18 +66,20 @@ Public Class OtherJobTests
 
     ''' <summary>
     ''' Job 12 and 13: FormNCdisp draws two files in their units into one view, times each, and keeps
-    ''' DispNC.ini; the viewer redraws every view and toggle.
+    ''' DispNC.ini, shipped with the program; the viewer redraws every view and toggle.
     ''' </summary>
     <Fact>
     Public Sub FormNCdisp_Job()
         Dim work = Boxes.Start()
+        File.Copy(Path.Combine(Path.GetDirectoryName(New Uri(GetType(FormNCdisp).Assembly.CodeBase).LocalPath), "DispNC.ini"), Curdr & "\DispNC.ini", True)
         File.WriteAllLines(Path.Combine(work, "a.nc"), {"%", "G90G00X0Y0Z10", "G01Z0F600", "G01X100000Y0", "G02X100000Y0I-50000J0", "M30"})
         File.WriteAllLines(Path.Combine(work, "b.nc"), {"G00X-50.Y-20.", "G03X-30.Y-20.R10."})
         Dim f As New FormNCdisp
         Boxes.Show(f)
+        Assert.True(f.rbn1.Checked And f.rbn1b.Checked And f.CkbNC1.Checked And f.CkbNC2.Checked)
+        Assert.Equal(Color.Cyan.ToArgb(), f.PnlNC1.BackColor.ToArgb())
         f.TxtName1.Text = Path.Combine(work, "a.nc") : f.rbn1000.Checked = True : f.CkbNC1.Checked = True
         f.TxtName2.Text = Path.Combine(work, "b.nc") : f.rbn1b.Checked = True : f.CkbNC2.Checked = True
-        ColorNC1 = Color.Lime : ColorNC2 = Color.Magenta
         Boxes.Run(Sub() f.btnExe.PerformClick())
         Assert.Equal({"FormGraphDispNC"}, Boxes.Shown)
         Dim a = Boxes.Records(Curdr & "\File30")
@@ -94,12 +96,18 @@ Public Class OtherJobTests
         Dim g As New FormNCdisp
         Boxes.Show(g)
         Assert.True(g.rbn1000.Checked)
-        Assert.Equal(Color.Magenta.ToArgb(), ColorNC2.ToArgb())
+        Assert.Equal(Color.Cyan.ToArgb(), ColorNC2.ToArgb())
         g.Close()
 
         DispNC1 = True : DispNC2 = True
         Dim v As New FormGraphDispNC
         Boxes.Show(v)
+        Boxes.Run(Sub() v.ToolDisplay.PerformClick())
+        ' The cutting moves are on the screen in the colour read from DispNC.ini.
+        Dim seen = Rectangle.Intersect(v.PictureBox1.RectangleToScreen(v.PictureBox1.ClientRectangle), Screen.PrimaryScreen.Bounds)
+        Dim shot As New Bitmap(seen.Width, seen.Height)
+        Graphics.FromImage(shot).CopyFromScreen(seen.Location, Point.Empty, seen.Size)
+        Assert.Contains(Enumerable.Range(0, shot.Width * shot.Height), Function(k) shot.GetPixel(k Mod shot.Width, k \ shot.Width).ToArgb() = Color.Cyan.ToArgb())
         For Each b As ToolStripItem In {v.ToolXY, v.ToolXZ, v.ToolYZ, v.ToolView1, v.ToolView1a, v.ToolView2, v.ToolView3, v.ToolView3a, v.ToolView4, v.ToolBtnCarline, v.ToolBtnCentLine, v.ToolBtnAxis, v.ToolBNC1, v.ToolBNC2, v.ToolDisplay}
             Boxes.Run(Sub() b.PerformClick())
         Next
