@@ -318,12 +318,13 @@ Public Class Arc
         Dim p2 As New Pnt
         ' The line from pnt1 through the centre meets the circle at its nearest and farthest
         ' points. Results 4 and 5 are read as one or two usable points in p1 and p2; any other
-        ' result falls back to the nearer end point.
+        ' result falls back to the nearer end point. With result 4 the point on the arc may be the
+        ' farthest one, and then an end point is nearer.
         Dim L1 As New Line(pnt1, Cpnt)
         Dim dist1, dist2 As Double
         Select Case L1.intLA(Me, p1, p2)
             Case 4
-                dist = pnt1.Leng(p1)
+                dist = Math.Min(pnt1.Leng(p1), Math.Min(pnt1.Leng(SPnt), pnt1.Leng(EPnt)))
             Case 5
                 dist1 = pnt1.Leng(p1)
                 dist2 = pnt1.Leng(p2)

@@ -223,13 +223,15 @@ Public Class Area
         Vsi = LineV.Ang                                  '計算直線のθ０
         VEi = LineCpE.Ang                                '計算直線の終わりの角度
         '
-        If VEi - Vsi < 0.0 Then VEi = VEi + 2.0 * Math.PI      ' 第４Ｑ
+        ' A start equal to the end is a full circle. VEi can reach nearly 3π, so the sweep runs
+        ' from -π to 5π/2.
+        If VEi - Vsi <= 0.0 Then VEi = VEi + 2.0 * Math.PI      ' 第４Ｑ
         '
         J = Math.PI / 2.0
         Sigma_End = -Math.PI
 
         '
-        For Hnsu = 1 To 7
+        For Hnsu = 1 To 8
             If Sigma_End > VEi Then Exit For
             If Sigma_End > Vsi Then
                 x1 = arc1(1) + arc1(3) * Math.Cos(Sigma_End)

@@ -755,7 +755,7 @@ Module DispModule
         DrawStr("X", sb1, fnt, v1)
         DrawStr("Y", sb1, fnt, v2)
         DrawStr("Z", sb1, fnt, v3)
-
+        sb.Dispose() : sb1.Dispose() : fnt.Dispose()
     End Sub
 
     Public Sub movf(ByVal n As Integer, ByRef a() As Double, ByRef b() As Double)
@@ -1967,7 +1967,7 @@ Module DispModule
             hpp(1) = 0
             hpp(2) = 0
             hpp(3) = 0
-            movf(2, hpp, Pmd)
+            movf(3, hpp, Pmd)
 
             Do
                 FILE_NAMEx = Ssr.ReadLine
@@ -2122,7 +2122,7 @@ Module DispModule
             hpp(1) = 0
             hpp(2) = 0
             hpp(3) = 0
-            movf(2, hpp, Pmd)
+            movf(3, hpp, Pmd)
 
             Do
                 FILE_NAMEx = Ssr.ReadLine
@@ -2360,7 +2360,7 @@ Module DispModule
             hpp(1) = 0
             hpp(2) = 0
             hpp(3) = 0
-            movf(2, hpp, Pmd)
+            movf(3, hpp, Pmd)
 
             Do
                 FILE_NAMEx = Ssr.ReadLine

@@ -15,6 +15,7 @@ Public Class FormGraphCircle
     Private startPoint As Point  ' be drawn Rectangle first point
     Private endPoint As Point    ' be drawn Rectangle end point 
     Dim Pos1, Pos2 As System.Drawing.Point
+    Dim plotErr As Boolean       ' the plot file could not be drawn and that has been shown
 
     Private Sub FormGraphCirlce_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         icl = True
@@ -93,7 +94,9 @@ Public Class FormGraphCircle
             ncplot20()
 
         Catch ex As Exception
-            MsgBox(ex.Message)
+            If Ssr IsNot Nothing Then Ssr.Close()
+            ' Told once: closing the box repaints the picture, which would fail and tell it again.
+            If Not plotErr Then plotErr = True : MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -101,7 +104,8 @@ Public Class FormGraphCircle
     ''' <summary>
     ''' Reads records in pairs: a line holding the record number, then a line of numbers separated
     ''' by single spaces that fill P from index 1. A doubled space gives an empty field that CDbl
-    ''' rejects, and more than 10 numbers overrun P. Either error reaches the MsgBox in CirclePlot.
+    ''' rejects, and more than 10 numbers overrun P. Either error reaches the Catch in CirclePlot,
+    ''' which closes the file.
     ''' </summary>
     Private Sub ncplot20()
         Dim rdline As String           'line data from file #10x
@@ -322,6 +326,8 @@ Public Class FormGraphCircle
         Dim p1 As Control = CType(sender, Control)
         ' Stored in screen coordinates because DrawReversibleFrame works in screen coordinates.
         startPoint = p1.PointToScreen(New Point(e.X, e.Y))
+        ' The end of an earlier drag that did not zoom is forgotten.
+        endPoint = New Point(0, 0)
     End Sub
 
     Private Sub PictureBox1_MouseMove(sender As Object, e As MouseEventArgs) Handles PictureBox1.MouseMove
@@ -374,8 +380,9 @@ Public Class FormGraphCircle
             Pheight = PictureBox1.Height
             Dim Pcenx As Integer = Pwidth / 2
             Dim PcenY As Integer = Pheight / 2
-            Dim ox = (Pos2.X - Pos1.X) / Pwidth
-            Dim oy = (Pos2.Y - Pos1.Y) / Pheight
+            ' A box may be dragged in any direction, so the fractions are taken as sizes.
+            Dim ox = Math.Abs(Pos2.X - Pos1.X) / Pwidth
+            Dim oy = Math.Abs(Pos2.Y - Pos1.Y) / Pheight
             Dim oxy As Double
             ' The larger fraction is used so the whole box fits. Example: a 190 × 72 box in a 953
             ' × 719 picture gives ox ≈ 0.2 and oy ≈ 0.1, so Scal grows about 5 times.
@@ -396,7 +403,8 @@ Public Class FormGraphCircle
             yp = PcenY + ymid * Scal
             grp = PictureBox1.CreateGraphics()
             CirclePlot(0)
-            ' Reset to (0, 0) so a later click without a drag cannot zoom again.
+            ' Reset to (0, 0) so a later click without a drag cannot zoom again; MouseDown also
+            ' clears the end point when a drag ended without a zoom.
             startPoint = New Point(0, 0)
             endPoint = New Point(0, 0)
 

@@ -16,6 +16,7 @@ Public Class FormGraphDispNC
     Dim endPoint As Point
     Dim Pos1 As Point
     Dim Pos2 As Point
+    Dim plotErr As Boolean         'the NC data could not be drawn and that has been shown
 
     Private Sub FormGraphDispNC_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         icl = True
@@ -90,7 +91,9 @@ Public Class FormGraphDispNC
                 ncplot40()
             End If
         Catch ex As Exception
-            MsgBox(ex.Message)
+            If Ssr IsNot Nothing Then Ssr.Close()
+            ' Told once: closing the box repaints the picture, which would fail and tell it again.
+            If Not plotErr Then plotErr = True : MsgBox(ex.Message)
         End Try
     End Sub
     Sub ncplot30()
@@ -108,7 +111,8 @@ Public Class FormGraphDispNC
             aline = Ssr.ReadLine
             If aline Is Nothing Then Exit Do
             ' Each record is a line with a code, then a line of numbers separated by single
-            ' spaces. An empty field makes CDbl throw, and the message box in NCPlot shows it.
+            ' spaces. An empty field makes CDbl throw, and the Catch in NCPlot closes the file and
+            ' shows it.
             kod = CInt(aline)
             ' -9999 ends the data even if more lines follow.
             If kod = -9999 Then Exit Do
@@ -324,6 +328,8 @@ Public Class FormGraphDispNC
         End If
         Dim myControl As Control = CType(sender, Control)
         startPoint = myControl.PointToScreen(New Point(e.X, e.Y))
+        ' The end of an earlier drag that did not zoom is forgotten.
+        endPoint = New Point(0, 0)
     End Sub
 
     Private Sub PictureBox1_MouseMove(sender As Object, e As MouseEventArgs) Handles PictureBox1.MouseMove
@@ -383,8 +389,8 @@ Public Class FormGraphDispNC
             yp = cy + yp0a * Scal
             grp = PictureBox1.CreateGraphics()
             NCPlot(0)
-            ' These points are cleared only after a zoom is done. An early exit above leaves them
-            ' set.
+            ' These points are cleared after a zoom is done. After an early exit above, MouseDown
+            ' clears the end point.
             startPoint = New Point(0, 0)
             endPoint = New Point(0, 0)
         Catch ex As Exception

@@ -63,36 +63,36 @@ Public Class FormNCdisp
         Try
             Curdr = Application.StartupPath
             If System.IO.File.Exists(Curdr & "\DispNC.ini") = True Then
-                Dim sr As New System.IO.StreamReader(Curdr & "\DispNC.ini")
-                Dim i As Integer
-                TxtName1.Text = sr.ReadLine
-                TxtName2.Text = sr.ReadLine
-                ' The line is converted from text to Integer by Visual Basic; a value other than
-                ' 1, 2 or 3 leaves the designer default checked.
-                i = sr.ReadLine
-                If i = 1 Then
-                    rbn1.Checked = True
-                ElseIf i = 2 Then
-                    rbn1000.Checked = True
-                ElseIf i = 3 Then
-                    rbn100.Checked = True
-                End If
-                i = sr.ReadLine
-                If i = 1 Then
-                    rbn1b.Checked = True
-                ElseIf i = 2 Then
-                    rbn1000b.Checked = True
-                ElseIf i = 3 Then
-                    rbn100b.Checked = True
-                End If
-                ' The saved "TRUE"/"FALSE" text is converted to Boolean by Visual Basic.
-                CkbNC1.Checked = sr.ReadLine
-                CkbNC2.Checked = sr.ReadLine
-                ColorNC1 = Color.FromArgb(CInt(sr.ReadLine))
-                PnlNC1.BackColor = ColorNC1
-                ColorNC2 = Color.FromArgb(CInt(sr.ReadLine))
-                PnlNC2.BackColor = ColorNC2
-                sr.Close()
+                Using sr As New System.IO.StreamReader(Curdr & "\DispNC.ini")
+                    Dim i As Integer
+                    TxtName1.Text = sr.ReadLine
+                    TxtName2.Text = sr.ReadLine
+                    ' The line is converted from text to Integer by Visual Basic; a value other
+                    ' than 1, 2 or 3 leaves the designer default checked.
+                    i = sr.ReadLine
+                    If i = 1 Then
+                        rbn1.Checked = True
+                    ElseIf i = 2 Then
+                        rbn1000.Checked = True
+                    ElseIf i = 3 Then
+                        rbn100.Checked = True
+                    End If
+                    i = sr.ReadLine
+                    If i = 1 Then
+                        rbn1b.Checked = True
+                    ElseIf i = 2 Then
+                        rbn1000b.Checked = True
+                    ElseIf i = 3 Then
+                        rbn100b.Checked = True
+                    End If
+                    ' The saved "TRUE"/"FALSE" text is converted to Boolean by Visual Basic.
+                    CkbNC1.Checked = sr.ReadLine
+                    CkbNC2.Checked = sr.ReadLine
+                    ColorNC1 = Color.FromArgb(CInt(sr.ReadLine))
+                    PnlNC1.BackColor = ColorNC1
+                    ColorNC2 = Color.FromArgb(CInt(sr.ReadLine))
+                    PnlNC2.BackColor = ColorNC2
+                End Using
             End If
             If English Then
                 Me.Text = "Display NC Data."

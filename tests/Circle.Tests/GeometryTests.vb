@@ -56,6 +56,32 @@ Public Class GeometryTests
     End Sub
 
     ''' <summary>
+    ''' Arc.MinDist: from a point below an upper half circle only the far crossing through the
+    ''' centre is on the arc, and the nearer end point is the nearest.
+    ''' </summary>
+    <Fact>
+    Public Sub ArcMinDist_FarCrossingOnly()
+        Dim d As Double, upper As New Arc(0, 0, 10, 3, 10, 0, -10, 0)
+        upper.MinDist(New Pnt(0, -20), d)
+        Assert.Equal(Math.Sqrt(500), d, 9)
+    End Sub
+
+    ''' <summary>
+    ''' Area.Arc takes the quadrant points that an arc passes, after the angle wraps too, and all
+    ''' four of a full circle.
+    ''' </summary>
+    <Fact>
+    Public Sub AreaArc_QuadrantPoints()
+        Dim a170 = 170 * Math.PI / 180, a100 = 100 * Math.PI / 180
+        Area1.clear()
+        Area1.Arc(New Double() {0, 0, 0, 10, 3, 10 * Math.Cos(a170), 10 * Math.Sin(a170), 10 * Math.Cos(a100), 10 * Math.Sin(a100)})
+        Assert.Equal({-10.0, -10.0, 10.0, 10.0}, {Area1.Xmin, Area1.Ymin, Area1.Xmax, Area1.Ymax})
+        Area1.clear()
+        Area1.Arc(New Double() {0, 50, 0, 50, 2, 100, 0, 100, 0})
+        Assert.Equal({0.0, -50.0, 100.0, 50.0}, {Area1.Xmin, Area1.Ymin, Area1.Xmax, Area1.Ymax})
+    End Sub
+
+    ''' <summary>
     ''' Line.Intsec: the crossing point, its parameters along both lines and the status code.
     ''' </summary>
     <Fact>

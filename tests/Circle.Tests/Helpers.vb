@@ -73,6 +73,13 @@ Public Class Boxes
     End Sub
 
     ''' <summary>
+    ''' Sends a left-button mouse event (OnMouseDown, OnMouseMove or OnMouseUp) to a control.
+    ''' </summary>
+    Public Shared Sub Mouse(c As Control, name As String, x As Integer, y As Integer)
+        GetType(Control).GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {New MouseEventArgs(MouseButtons.Left, 1, x, y, 0)})
+    End Sub
+
+    ''' <summary>
     ''' Reads a plot file into (code, numbers) records up to -9999.
     ''' </summary>
     Public Shared Function Records(file As String) As List(Of Tuple(Of Integer, Double()))

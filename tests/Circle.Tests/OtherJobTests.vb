@@ -111,6 +111,16 @@ Public Class OtherJobTests
         For Each b As ToolStripItem In {v.ToolXY, v.ToolXZ, v.ToolYZ, v.ToolView1, v.ToolView1a, v.ToolView2, v.ToolView3, v.ToolView3a, v.ToolView4, v.ToolBtnCarline, v.ToolBtnCentLine, v.ToolBtnAxis, v.ToolBNC1, v.ToolBNC2, v.ToolDisplay}
             Boxes.Run(Sub() b.PerformClick())
         Next
+        ' A drag too small to zoom, then a click elsewhere, leaves the scale as it is.
+        Dim kept = Scal
+        Boxes.Run(Sub()
+                      Boxes.Mouse(v.PictureBox1, "OnMouseDown", 100, 100)
+                      Boxes.Mouse(v.PictureBox1, "OnMouseMove", 300, 105)
+                      Boxes.Mouse(v.PictureBox1, "OnMouseUp", 300, 105)
+                      Boxes.Mouse(v.PictureBox1, "OnMouseDown", 100, 300)
+                      Boxes.Mouse(v.PictureBox1, "OnMouseUp", 100, 300)
+                  End Sub)
+        Assert.Equal(kept, Scal)
         Assert.Empty(Boxes.Shown.Skip(2))
         v.Close()
     End Sub

@@ -15,19 +15,42 @@ Public Class ViewerTests
         For Each b As ToolStripItem In {v.ToolXY, v.ToolXZ, v.ToolYZ, v.ToolView1, v.ToolView1a, v.ToolView2, v.ToolView3, v.ToolView3a, v.ToolView4, v.ToolBtnCarline, v.ToolBtnCentLine, v.ToolBtnAxis, v.ToolBtnCir, v.ToolDisplay}
             Boxes.Run(Sub() b.PerformClick())
         Next
-        v.ToolXY.PerformClick()
-        Dim before = Scal
-        Dim mouse = Sub(name As String, x As Integer, y As Integer)
-                        GetType(Control).GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(v.PictureBox1, {New MouseEventArgs(MouseButtons.Left, 1, x, y, 0)})
-                    End Sub
-        Boxes.Run(Sub()
-                      mouse("OnMouseDown", 100, 100)
-                      mouse("OnMouseMove", 300, 250)
-                      mouse("OnMouseUp", 300, 250)
-                  End Sub)
-        Assert.True(Scal > before * 2)
+        ' A 300 x 150 box, dragged either way, grows the scale by the larger of its fractions.
+        For Each drag In {(100, 100, 400, 250), (400, 100, 100, 250)}
+            v.ToolXY.PerformClick()
+            Dim zoomed = Scal / Math.Max(300 / v.PictureBox1.Width, 150 / v.PictureBox1.Height)
+            Boxes.Run(Sub()
+                          Boxes.Mouse(v.PictureBox1, "OnMouseDown", drag.Item1, drag.Item2)
+                          Boxes.Mouse(v.PictureBox1, "OnMouseMove", drag.Item3, drag.Item4)
+                          Boxes.Mouse(v.PictureBox1, "OnMouseUp", drag.Item3, drag.Item4)
+                      End Sub)
+            Assert.Equal(zoomed, Scal, 9)
+        Next
         Assert.Empty(Boxes.Shown)
         v.ToolEnd.PerformClick()
         Assert.False(v.Visible)
+    End Sub
+
+    ''' <summary>
+    ''' A plot file that cannot be read is told once, however often the picture is repainted.
+    ''' </summary>
+    <Fact>
+    Public Sub FormGraphCircle_BrokenFileToldOnce()
+        Boxes.Start()
+        File.WriteAllLines(Curdr & "\File10", {"1011", "0 0 0 x 0 0", "-9999"})
+        Dim v As New FormGraphCircle
+        ' Should the box come back after each repaint, hiding the picture ends the repaints, so
+        ' the test fails instead of waiting for ever.
+        Dim guard As New Timer With {.Interval = 100}
+        AddHandler guard.Tick, Sub() If Boxes.Shown.Count > 2 Then v.PictureBox1.Hide()
+        guard.Start()
+        Boxes.Run(Sub()
+                      v.Show()
+                      v.PictureBox1.Refresh()
+                      v.PictureBox1.Refresh()
+                      v.Close()
+                  End Sub, v)
+        guard.Dispose()
+        Assert.Single(Boxes.Shown)
     End Sub
 End Class
