@@ -257,11 +257,11 @@ Partial Public Class FormCirDown
                         x.WriteLine("G01Z" & Format(Zv, "0.000"))
                     End If
 
+                    ' A depth smaller than Pitch is cut in one step, as in intermittent mode.
+                    If ZPicth > Hv Then ZPicth = Hv
                     If Herical = 1 Then
                         x.WriteLine("G01G41X" & Format(Xv + KnymBest, "0.000") & "Y" & Format(Yv + MinusRr + KnymBest, "0.000") & "D" & Format(OfsD, "0"))
                         x.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I" & Format(-1 * KnymBest, "0.000") & "J" & Format(-1 * KnymBest, "0.000"))
-                        ' If Pitch exceeds Hv this loop does not run, and only the level circle at
-                        ' Zv is cut.
                         While ZPicth <= Hv
                             x.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-1 * Rv, "0.000") & "Z" & Format(Zv - ZPicth, "0.000"))
                             If Hv - ZPicth > Pitch Then
@@ -465,6 +465,7 @@ Partial Public Class FormCirDown
                     K.WriteLine("G01Z" & Format(Zv, "0.000"))
                 End If
 
+                If ZPicth > NumUp Then ZPicth = NumUp
                 If Herical = 1 Then
                     K.WriteLine("G01G41X" & Format(Xv + KnymBest, "0.000") & "Y" & Format(Yv + MinusRr + KnymBest, "0.000") & "D" & Format(OfsD, "0"))
                     K.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I" & Format(-1 * KnymBest, "0.000") & "J" & Format(-1 * KnymBest, "0.000"))

@@ -399,7 +399,7 @@ Partial Public Class FormCirDown
         Dim i As Integer
         Dim Z As Double
 
-        If TxtZadd.Text = "" Then
+        If Not IsNumeric(TxtZadd.Text) Then
             If English Then
                 MsgBox("There is no Add Value.", , "Error!")
             Else
@@ -407,7 +407,7 @@ Partial Public Class FormCirDown
             End If
             Exit Sub
         End If
-        ' Only empty text is rejected before the conversion to Double.
+        ' Text that is not a number is rejected before the conversion to Double.
         Z = TxtZadd.Text
         ' Num counts the rows before the first all-zero row. Only those rows are changed below,
         ' the same rows that closing the form would save.
@@ -449,7 +449,7 @@ Partial Public Class FormCirDown
         Dim i As Integer
         Dim Z As Double
 
-        If TextZ.Text = "" Then
+        If Not IsNumeric(TextZ.Text) Then
             If English Then
                 MsgBox("There is no Z Value.", , "Error!")
             Else
@@ -496,7 +496,7 @@ Partial Public Class FormCirDown
         Dim i As Integer
         Dim D As Double
 
-        If TextD.Text = "" Then
+        If Not IsNumeric(TextD.Text) Then
             If English Then
                 MsgBox("There is no Circle Diameter.", , "Error!")
             Else
@@ -542,7 +542,7 @@ Partial Public Class FormCirDown
         Dim i As Integer
         Dim H As Double
 
-        If TextH.Text = "" Then
+        If Not IsNumeric(TextH.Text) Then
             If English Then
                 MsgBox("There is no Depth.", , "Error!")
             Else

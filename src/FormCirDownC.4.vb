@@ -369,6 +369,8 @@ Partial Public Class FormCirDownC
                         Dd.WriteLine("G01Z" & Format(Zv, "0.000"))
                     End If
 
+                    ' A depth smaller than Pitch is cut in one step, as in intermittent mode.
+                    If SiagePitch > Hv Then SiagePitch = Hv
                     If Herical = 1 Then
                         Dd.WriteLine("G01X" & Format(Xv + mk2, "0.000") & "Y" & Format(Yv + MinusRr + mk2, "0.000"))
                         Dd.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I" & Format(-mk2, "0.000") & "J" & Format(-mk2, "0.000"))
@@ -681,6 +683,7 @@ Partial Public Class FormCirDownC
                 If ZFchange > 0 Then
                     Dd.WriteLine("G01Z" & Format(Zv, "0.000"))
                 End If
+                If SiagePitch > NumUp Then SiagePitch = NumUp
                 If Herical = 1 Then
 
                     Dd.WriteLine("G01X" & Format(Xv + mk2, "0.000") & "Y" & Format(Yv + MinusRr + mk2, "0.000"))

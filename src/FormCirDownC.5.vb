@@ -470,7 +470,7 @@ Partial Public Class FormCirDownC
         Dim i As Integer
         Dim ValueZ As Double
 
-        If TxtZadd.Text = "" Then
+        If Not IsNumeric(TxtZadd.Text) Then
             If English = True Then
                 MsgBox("There is no Add Value.", MsgBoxStyle.OkOnly, "Error!")
             Else
@@ -530,7 +530,7 @@ Partial Public Class FormCirDownC
         Dim i As Integer
         Dim ValueZ As Double
 
-        If TextZ.Text = "" Then
+        If Not IsNumeric(TextZ.Text) Then
             If English = True Then
                 MsgBox("There is no Z Value.", MsgBoxStyle.OkOnly, "Error!")
             Else
@@ -590,7 +590,7 @@ Partial Public Class FormCirDownC
         Dim i As Integer
         Dim ValueD As Double
 
-        If TextD.Text = "" Then
+        If Not IsNumeric(TextD.Text) Then
             If English = True Then
                 MsgBox("There is no Circle Diameter.", MsgBoxStyle.OkOnly, "Error!")
             Else
@@ -648,7 +648,7 @@ Partial Public Class FormCirDownC
         Dim i As Integer
         Dim ValueH As Double
 
-        If TextH.Text = "" Then
+        If Not IsNumeric(TextH.Text) Then
             If English = True Then
                 MsgBox("There is no Depth.", MsgBoxStyle.OkOnly, "Error!")
             Else

@@ -229,6 +229,8 @@ Partial Public Class FormCirUp
                     If ZFchange > 0 Then
                         S1.WriteLine("G01Z" & Format(ZDn, "0.000"))
                     End If
+                    ' A depth smaller than Pitch is cut in one step, as in intermittent mode.
+                    If zPicht > Hv Then zPicht = Hv
                     If Herical = 1 Then
                         S1.WriteLine("G01G41X" & Format(Xv + Rr1, "0.000") & "Y" & Format(Yv + MinusRr + Rr1, "0.000") & "D" & Format(OfsD, "0"))
                         S1.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I" & Format(-Rr1, "0.000") & "J" & Format(-Rr1, "0.000"))
@@ -403,6 +405,7 @@ Partial Public Class FormCirUp
                     S3.WriteLine("G01Z" & Format(ZDn, "0.000"))
                 End If
 
+                If zPicht > NumUp Then zPicht = NumUp
                 If Herical = 1 Then
                     S3.WriteLine("G01G41X" & Format(Xv + Rr1, "0.000") & "Y" & Format(Yv + MinusRr + Rr1, "0.000") & "D" & Format(OfsD, "0"))
                     S3.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I" & Format(-Rr1, "0.000") & "J" & Format(-Rr1, "0.000"))

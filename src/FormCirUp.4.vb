@@ -391,8 +391,8 @@ Partial Public Class FormCirUp
 		Dim zadd As Double
 		Dim index As Integer
 
-		' Only empty text is checked here. CDbl raises an exception on other non-numeric text.
-		If TxtZadd.Text = "" Then
+		' Empty text and text that is not a number are refused here, before CDbl.
+		If Not IsNumeric(TxtZadd.Text) Then
 			If English = True Then
 				MsgBox("There is no Add Value.", MsgBoxStyle.OkOnly, "Error!")
 			Else
@@ -439,7 +439,7 @@ Partial Public Class FormCirUp
 		Dim inputV As Double
 		Dim index As Integer
 
-		If TextZ.Text = "" Then
+		If Not IsNumeric(TextZ.Text) Then
 			If English = True Then
 				MsgBox("There is no Z Value.", MsgBoxStyle.OkOnly, "Error!")
 			Else
@@ -484,7 +484,7 @@ Partial Public Class FormCirUp
 		Dim inputV As Double
 		Dim index As Integer
 
-		If TextD.Text = "" Then
+		If Not IsNumeric(TextD.Text) Then
 			If English = True Then
 				MsgBox("There is no Circle Diameter.", MsgBoxStyle.OkOnly, "Error!")
 			Else
@@ -528,7 +528,7 @@ Partial Public Class FormCirUp
 		Dim inputV As Double
 		Dim index As Integer
 
-		If TextH.Text = "" Then
+		If Not IsNumeric(TextH.Text) Then
 			If English = True Then
 				MsgBox("There is no Depth.", MsgBoxStyle.OkOnly, "Error!")
 			Else
@@ -649,7 +649,7 @@ Partial Public Class FormCirUp
 			Call MsgBox(E.Message)
 			' Ssr is only assigned after the dialog, so it may still be unset here if the error
 			' came earlier.
-			Ssr.Close()
+			If Ssr IsNot Nothing Then Ssr.Close()
 		End Try
 	End Sub
 

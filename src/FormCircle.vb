@@ -26,216 +26,222 @@ Partial Public Class FormCircle
         Dim px(3) As Double
         Dim i As Integer
 
-        ' Empty boxes are rejected here because the CDbl and CInt calls below cannot convert empty
-        ' text. The Z feed box is checked later, and only when G01 is selected.
-        If txtZrapid.Text = "" Or '早送り高さ
-            txtRr.Text = "" Or
-            txtZFchange.Text = "" Or
-            txtConfirm.Text = "" Or
-            txtDia.Text = "" Or '直径
-            txtD.Text = "" Or '工具番号
-            txtFeed.Text = "" Or '送り速度
-            txtSpeed.Text = "" Or 'Ｓ速度
-            txtKaisu.Text = "" Then '切削回数
-            If English Then
-                MsgBox("Fill out the Blank, except light blue blank.", , "Error!")
-            Else
-                MsgBox("空白のデータがあります。水色以外の空白部分を入力してください。", , "エラー！")
-            End If
-            Return False
-        End If
-
-        CutD = CDbl(txtDia.Text) '円の直径
-        If CutD <= 0 Then
-            If English Then
-                MsgBox("There is no Tool Diameter or Minus Value.", , "Error!")
-            Else
-                MsgBox("直径が入っていないか、マイナス値が入っています。", , "エラー！")
-            End If
-            Return False
-        Else
-            CutR = CutD / 2
-        End If
-
-
-        Kaisu = CInt(txtKaisu.Text) '切削回数
-        If Kaisu <= 0 Then
-            If English Then
-                MsgBox("Cutting Times is Zero, or Minus Value.", , "Error!")
-            Else
-                MsgBox("切削回数が０かマイナスです。", , "エラー！")
-            End If
-            Return False
-        End If
-        OfsD = CInt(txtD.Text) 'オフセット番号
-        Feed = CInt(txtFeed.Text) '送り速度
-        Speed = CInt(txtSpeed.Text) '回転数
-        If OfsD <= 0 Or Feed <= 0 Or Speed <= 0 Then
-            If English Then
-                MsgBox("Offset D No. or Feed Rate or Spindle Speed is Zero, or Minus Value.", , "Error!")
-            Else
-                MsgBox("オフセットＤ、送り速度　または　回転数が０か、マイナス値が入っています。", , "エラー！")
-            End If
-            Return False
-        End If
-
-        RapidZ = CDbl(txtZrapid.Text) '早送り高さ
-        If RapidZ < 0 Then
-            If English Then
-                MsgBox("Hight of Rapid Move is Minus Value.", , "Error!")
-            Else
-                MsgBox("早送り高さに、マイナス値が入っています。", , "エラー！")
-            End If
-            Return False
-        End If
-
-        ' CInt rounds to the nearest whole number, so a fractional height is rounded (2.5 gives 2,
-        ' 3.5 gives 4). The same applies to ZConf below.
-        ZFchange = CInt(txtZFchange.Text) '送り高さの変化値
-        If ZFchange < 0 Then
-            If English Then
-                MsgBox("Cutting Feed Add Height is Minus Value.", , "Error!")
-            Else
-                MsgBox("切削送り高さに、マイナス値が入っています。", , "エラー！")
-            End If
-            Return False
-        End If
-        ZConf = CInt(txtConfirm.Text) '確認高さの変化値
-        If ZConf < 0 Then
-            If English Then
-                MsgBox("Data Confirmation Add Height is Minus Value.", , "Error!")
-            Else
-                MsgBox("データ確認高さに、マイナス値が入っています。", , "エラー！")
-            End If
-            Return False
-        End If
-
-        ' MinusRr is how far the approach arc's centre sits above the circle centre. The approach
-        ' radius for each circle is D/2 - MinusRr.
-        MinusRr = CDbl(txtRr.Text) 'Rの値 R - r
-        If MinusRr < 0 Then
-            If English Then
-                MsgBox("Deference between Circle R and Approach r (R-r) is Minus Value.", , "Error!")
-            Else
-                MsgBox("円の半径とアプローチ円の半径の差に、マイナス値が入っています。", , "エラー！")
-            End If
-            Return False
-        End If
-
-        If RdoBtnYes.Checked = True Then
-            G92 = 1
-        Else
-            G92 = 0
-        End If
-
-        ' The codes 1, 2 and 3 must match the values that FormCircle_FormClosing saves and
-        ' FormCircle_Load restores.
-        If rbnUnit1.Checked = True Then  '小数点無し処理方法
-            DataUnit = 1
-        ElseIf rbnUnit1000.Checked = True Then
-            DataUnit = 2
-        Else
-            DataUnit = 3
-        End If
-
-        If rbnG01.Checked = True Then  'Z下げ時のG00,G01の選択
-            If txtZFeed.Text = "" Then
+        Try
+            ' Empty boxes are rejected here because the CDbl and CInt calls below cannot convert empty
+            ' text. The Z feed box is checked later, and only when G01 is selected.
+            If txtZrapid.Text = "" Or '早送り高さ
+                txtRr.Text = "" Or
+                txtZFchange.Text = "" Or
+                txtConfirm.Text = "" Or
+                txtDia.Text = "" Or '直径
+                txtD.Text = "" Or '工具番号
+                txtFeed.Text = "" Or '送り速度
+                txtSpeed.Text = "" Or 'Ｓ速度
+                txtKaisu.Text = "" Then '切削回数
                 If English Then
-                    MsgBox("Z Down G01 is selected. and No Feed rate. ", , "Error!")
+                    MsgBox("Fill out the Blank, except light blue blank.", , "Error!")
                 Else
-                    MsgBox("Ｇ０１が選択されていて、送り速度がありません。", , "エラー！")
+                    MsgBox("空白のデータがあります。水色以外の空白部分を入力してください。", , "エラー！")
                 End If
                 Return False
             End If
-            ZFeed = CInt(txtZFeed.Text) 'Ｚの下降の送り速度
-            If ZFeed <= 0 Then
+
+            CutD = CDbl(txtDia.Text) '円の直径
+            If CutD <= 0 Then
                 If English Then
-                    MsgBox("Z Down Feed Rate is Minus Value.", , "Error!")
+                    MsgBox("There is no Tool Diameter or Minus Value.", , "Error!")
                 Else
-                    MsgBox("Ｚの下降の送り速度が０かマイナスです。", , "エラー！")
+                    MsgBox("直径が入っていないか、マイナス値が入っています。", , "エラー！")
+                End If
+                Return False
+            Else
+                CutR = CutD / 2
+            End If
+
+
+            Kaisu = CInt(txtKaisu.Text) '切削回数
+            If Kaisu <= 0 Then
+                If English Then
+                    MsgBox("Cutting Times is Zero, or Minus Value.", , "Error!")
+                Else
+                    MsgBox("切削回数が０かマイナスです。", , "エラー！")
                 End If
                 Return False
             End If
-            G01Mode = 1
-        Else
-            G01Mode = 0 'G00選択
-        End If
-
-        If rbnNC.Checked = True Then
-            NCflag = 1
-        Else
-            NCflag = 0
-        End If
-
-        If txtDir.Text = "" Or
-            txtFile.Text = "" Or
-            txtFile2.Text = "" Then
-            If English Then
-                MessageBox.Show("There is no Holder or File name.", "Error!")
-            Else
-                MessageBox.Show("ディレクトリまたはファイル名がありません。", "エラー！")
-            End If
-            Return False
-        Else
-            ' Both output files go into the same folder.
-            FilePath = txtDir.Text & "\" & txtFile.Text  'カッティング用ファイルパス
-            FilePath2 = txtDir.Text & "\" & txtFile2.Text 'チェック用ファイルパス
-        End If
-
-        Num = 0
-        ' RowCount includes the grid's empty new-entry row. Its cells are Nothing, which converts
-        ' to 0, so that row reads as all zero and stops the scan.
-        Num2 = DataGridView1.RowCount  'データ数
-        Area1.clear()
-        For i = 0 To Num2 - 1  'データ・表記データチェック
-            Xv = DataGridView1(0, i).Value()
-            Yv = DataGridView1(1, i).Value()
-            Zv = DataGridView1(2, i).Value()
-            Dv = DataGridView1(3, i).Value()
-            ' px(0) is not used. Index 1 is X, index 2 is Y and index 3 is the circle radius.
-            px(1) = Xv
-            px(2) = Yv
-            px(3) = Dv / 2
-            Area1.crcl(px)
-            ' A row with X, Y, Z and D all zero marks the end of the data. Rows after it are never
-            ' counted or cut.
-            If Xv = 0 And Yv = 0 And Zv = 0 And Dv = 0 Then Exit For
-            ' The approach arc must be at least as large as the cutter radius. For example, with a
-            ' 6 mm tool (CutR 3), D 20 and R-r 5, the approach radius is 10 - 5 = 5, which passes.
-            ' With R-r 8 it is 2, which is rejected.
-            If CutR > (Dv / 2 - MinusRr) Then
+            OfsD = CInt(txtD.Text) 'オフセット番号
+            Feed = CInt(txtFeed.Text) '送り速度
+            Speed = CInt(txtSpeed.Text) '回転数
+            If OfsD <= 0 Or Feed <= 0 Or Speed <= 0 Then
                 If English Then
-                    MsgBox("Cutter Radius is bigger than Approach Radius.  Circle Diameter = " & Dv, , "Error!")
+                    MsgBox("Offset D No. or Feed Rate or Spindle Speed is Zero, or Minus Value.", , "Error!")
                 Else
-                    MsgBox("工具径がアプローチ円弧より大きいです。 円直径 ＝ " & Dv, , "エラー！")
+                    MsgBox("オフセットＤ、送り速度　または　回転数が０か、マイナス値が入っています。", , "エラー！")
                 End If
                 Return False
             End If
-            ' Num counts the rows before the end marker. The writers in btnExe_Click loop over
-            ' exactly this many rows.
-            Num = Num + 1
 
-        Next
-
-        If Num = 0 Then
-            If English Then
-                MsgBox("There is no data for cutting.", , "Error!")
-            Else
-                MsgBox("切削データがありません。", , "エラー！")
-            End If
-            Return False
-        Else
-            If ist = 1 Then
+            RapidZ = CDbl(txtZrapid.Text) '早送り高さ
+            If RapidZ < 0 Then
                 If English Then
-                    MsgBox("Data is " & Num & " Lines.")
+                    MsgBox("Hight of Rapid Move is Minus Value.", , "Error!")
                 Else
-                    MsgBox("データは " & Num & " 行です。")
+                    MsgBox("早送り高さに、マイナス値が入っています。", , "エラー！")
+                End If
+                Return False
+            End If
+
+            ' CInt rounds to the nearest whole number, so a fractional height is rounded (2.5 gives 2,
+            ' 3.5 gives 4). The same applies to ZConf below.
+            ZFchange = CInt(txtZFchange.Text) '送り高さの変化値
+            If ZFchange < 0 Then
+                If English Then
+                    MsgBox("Cutting Feed Add Height is Minus Value.", , "Error!")
+                Else
+                    MsgBox("切削送り高さに、マイナス値が入っています。", , "エラー！")
+                End If
+                Return False
+            End If
+            ZConf = CInt(txtConfirm.Text) '確認高さの変化値
+            If ZConf < 0 Then
+                If English Then
+                    MsgBox("Data Confirmation Add Height is Minus Value.", , "Error!")
+                Else
+                    MsgBox("データ確認高さに、マイナス値が入っています。", , "エラー！")
+                End If
+                Return False
+            End If
+
+            ' MinusRr is how far the approach arc's centre sits above the circle centre. The approach
+            ' radius for each circle is D/2 - MinusRr.
+            MinusRr = CDbl(txtRr.Text) 'Rの値 R - r
+            If MinusRr < 0 Then
+                If English Then
+                    MsgBox("Deference between Circle R and Approach r (R-r) is Minus Value.", , "Error!")
+                Else
+                    MsgBox("円の半径とアプローチ円の半径の差に、マイナス値が入っています。", , "エラー！")
+                End If
+                Return False
+            End If
+
+            If RdoBtnYes.Checked = True Then
+                G92 = 1
+            Else
+                G92 = 0
+            End If
+
+            ' The codes 1, 2 and 3 must match the values that FormCircle_FormClosing saves and
+            ' FormCircle_Load restores.
+            If rbnUnit1.Checked = True Then  '小数点無し処理方法
+                DataUnit = 1
+            ElseIf rbnUnit1000.Checked = True Then
+                DataUnit = 2
+            Else
+                DataUnit = 3
+            End If
+
+            If rbnG01.Checked = True Then  'Z下げ時のG00,G01の選択
+                If txtZFeed.Text = "" Then
+                    If English Then
+                        MsgBox("Z Down G01 is selected. and No Feed rate. ", , "Error!")
+                    Else
+                        MsgBox("Ｇ０１が選択されていて、送り速度がありません。", , "エラー！")
+                    End If
+                    Return False
+                End If
+                ZFeed = CInt(txtZFeed.Text) 'Ｚの下降の送り速度
+                If ZFeed <= 0 Then
+                    If English Then
+                        MsgBox("Z Down Feed Rate is Minus Value.", , "Error!")
+                    Else
+                        MsgBox("Ｚの下降の送り速度が０かマイナスです。", , "エラー！")
+                    End If
+                    Return False
+                End If
+                G01Mode = 1
+            Else
+                G01Mode = 0 'G00選択
+            End If
+
+            If rbnNC.Checked = True Then
+                NCflag = 1
+            Else
+                NCflag = 0
+            End If
+
+            If txtDir.Text = "" Or
+                txtFile.Text = "" Or
+                txtFile2.Text = "" Then
+                If English Then
+                    MessageBox.Show("There is no Holder or File name.", "Error!")
+                Else
+                    MessageBox.Show("ディレクトリまたはファイル名がありません。", "エラー！")
+                End If
+                Return False
+            Else
+                ' Both output files go into the same folder.
+                FilePath = txtDir.Text & "\" & txtFile.Text  'カッティング用ファイルパス
+                FilePath2 = txtDir.Text & "\" & txtFile2.Text 'チェック用ファイルパス
+            End If
+
+            Num = 0
+            ' RowCount includes the grid's empty new-entry row. Its cells are Nothing, which converts
+            ' to 0, so that row reads as all zero and stops the scan.
+            Num2 = DataGridView1.RowCount  'データ数
+            Area1.clear()
+            For i = 0 To Num2 - 1  'データ・表記データチェック
+                Xv = DataGridView1(0, i).Value()
+                Yv = DataGridView1(1, i).Value()
+                Zv = DataGridView1(2, i).Value()
+                Dv = DataGridView1(3, i).Value()
+                ' px(0) is not used. Index 1 is X, index 2 is Y and index 3 is the circle radius.
+                px(1) = Xv
+                px(2) = Yv
+                px(3) = Dv / 2
+                Area1.crcl(px)
+                ' A row with X, Y, Z and D all zero marks the end of the data. Rows after it are never
+                ' counted or cut.
+                If Xv = 0 And Yv = 0 And Zv = 0 And Dv = 0 Then Exit For
+                ' The approach arc must be at least as large as the cutter radius. For example, with a
+                ' 6 mm tool (CutR 3), D 20 and R-r 5, the approach radius is 10 - 5 = 5, which passes.
+                ' With R-r 8 it is 2, which is rejected.
+                If CutR > (Dv / 2 - MinusRr) Then
+                    If English Then
+                        MsgBox("Cutter Radius is bigger than Approach Radius.  Circle Diameter = " & Dv, , "Error!")
+                    Else
+                        MsgBox("工具径がアプローチ円弧より大きいです。 円直径 ＝ " & Dv, , "エラー！")
+                    End If
+                    Return False
+                End If
+                ' Num counts the rows before the end marker. The writers in btnExe_Click loop over
+                ' exactly this many rows.
+                Num = Num + 1
+
+            Next
+
+            If Num = 0 Then
+                If English Then
+                    MsgBox("There is no data for cutting.", , "Error!")
+                Else
+                    MsgBox("切削データがありません。", , "エラー！")
+                End If
+                Return False
+            Else
+                If ist = 1 Then
+                    If English Then
+                        MsgBox("Data is " & Num & " Lines.")
+                    Else
+                        MsgBox("データは " & Num & " 行です。")
+                    End If
                 End If
             End If
-        End If
 
 
-        Return True
+            Return True
+        Catch ex As Exception
+            ' Text that is not a number, in a box or in the table, cannot be converted.
+            MsgBox(ex.Message)
+            Return False
+        End Try
     End Function
 
 
@@ -767,7 +773,7 @@ Partial Public Class FormCircle
         Dim i As Integer
         Dim zz As Double
 
-        If TxtZadd.Text = "" Then
+        If Not IsNumeric(TxtZadd.Text) Then
             If English Then
                 MsgBox("There is no Add Value.", , "Error!")
             Else
@@ -819,7 +825,7 @@ Partial Public Class FormCircle
         Dim i As Integer
         Dim zz As Double
 
-        If TextZ.Text = "" Then
+        If Not IsNumeric(TextZ.Text) Then
             If English Then
                 MsgBox("There is no Z Value.", , "Error!")
             Else
@@ -869,7 +875,7 @@ Partial Public Class FormCircle
         Dim i As Integer
         Dim zz As Double
 
-        If TextD.Text = "" Then
+        If Not IsNumeric(TextD.Text) Then
             If English Then
                 MsgBox("There is no Circle Diameter.", , "Error!")
             Else

@@ -32,210 +32,216 @@ Public Class FormCircleC
 
         Dim d(3) As Double
 
-        ' The light-blue boxes and the Z feed box are not required here. The Z feed is checked
-        ' only when G01 is chosen.
-        If txtZrapid.Text = "" Or txtRr.Text = "" _
-         Or txtZFchange.Text = "" Or txtConfirm.Text = "" _
-         Or txtDia.Text = "" Or txtD.Text = "" _
-         Or txtFeed.Text = "" Or txtSpeed.Text = "" _
-         Or txtKaisu.Text = "" Then
-            If English Then
-                MsgBox("Fill out the Blank, except light blue blank.", , "Error!")
-            Else
-                MsgBox("空白のデータがあります。水色以外の空白部分を入力してください。", , "エラー！")
-            End If
-            Return False
-        End If
-
-        CutD = txtDia.Text
-        If CutD <= 0 Then
-            If English Then
-                MsgBox("There is no Tool Diameter or Minus Value.", , "Error!")
-            Else
-                MsgBox("直径が入っていないか、マイナス値が入っています。", , "エラー！")
-            End If
-            Return False
-        End If
-        CutR = CutD / 2
-
-        Kaisu = txtKaisu.Text
-        If Kaisu <= 0 Then
-            If English Then
-                MsgBox("Cutting Times is Zero, or Minus Value.", , "Error!")
-            Else
-                MsgBox("切削回数が０かマイナスです。", , "エラー！")
-            End If
-            Return False
-        End If
-
-
-        ' Finish stock has no range check and reduces the lap radius curR directly.
-        SiageSiro = txtD.Text
-
-
-        Feed = txtFeed.Text
-        Speed = txtSpeed.Text
-        If Feed <= 0 Or Speed <= 0 Then
-            If English Then
-                MsgBox("Feed Rate or Spindle Speed is Zero, or Minus Value.", , "Error!")
-            Else
-                MsgBox("送り速度　または　回転数に０か、マイナス値が入っています。", , "エラー！")
-            End If
-            Return False
-        End If
-
-        RapidZ = txtZrapid.Text
-        If RapidZ < 0 Then
-            If English Then
-                MsgBox("Hight of Rapid Move is Minus Value.", , "Error!")
-            Else
-                MsgBox("早送り高さに、マイナス値が入っています。", , "エラー！")
-            End If
-            Return False
-        End If
-
-        ZFchange = txtZFchange.Text
-        If ZFchange < 0 Then
-            If English Then
-                MsgBox("Cutting Feed Add Height is Minus Value.", , "Error!")
-            Else
-                MsgBox("切削送り高さに、マイナス値が入っています。", , "エラー！")
-            End If
-            Return False
-        End If
-        ZConf = txtConfirm.Text
-        If ZConf < 0 Then
-            If English Then
-                MsgBox("Data Confirmation Add Height is Minus Value.", , "Error!")
-            Else
-                MsgBox("データ確認高さに、マイナス値が入っています。", , "エラー！")
-            End If
-            Return False
-        End If
-
-        MinusRr = txtRr.Text
-        If MinusRr < 0 Then
-            If English Then
-                MsgBox("Deference between Circle R and Approach r (R-r) is Minus Value.", , "Error!")
-            Else
-                MsgBox("円の半径とアプローチ円の半径の差に、マイナス値が入っています。", , "エラー！")
-            End If
-            Return False
-        End If
-
-        If RdoBtnYes.Checked = True Then
-            G92 = 1
-        Else
-            G92 = 0
-        End If
-
-        ' Codes 1, 2 and 3 stand for 1/1, 1/1000 and 1/100. The same codes are saved in
-        ' CirCycleC.ini.
-        If rbnUnit1.Checked = True Then
-            DataUnit = 1
-        ElseIf rbnUnit1000.Checked = True Then
-            DataUnit = 2
-        Else
-            DataUnit = 3
-        End If
-
-        If rbnG01.Checked Then
-            If txtZFeed.Text = "" Then
+        Try
+            ' The light-blue boxes and the Z feed box are not required here. The Z feed is checked
+            ' only when G01 is chosen.
+            If txtZrapid.Text = "" Or txtRr.Text = "" _
+             Or txtZFchange.Text = "" Or txtConfirm.Text = "" _
+             Or txtDia.Text = "" Or txtD.Text = "" _
+             Or txtFeed.Text = "" Or txtSpeed.Text = "" _
+             Or txtKaisu.Text = "" Then
                 If English Then
-                    MsgBox("Z Down G01 is selected. and No Feed rate. ", , "Error!")
+                    MsgBox("Fill out the Blank, except light blue blank.", , "Error!")
                 Else
-                    MsgBox("Ｇ０１が選択されていて、送り速度がありません。", , "エラー！")
+                    MsgBox("空白のデータがあります。水色以外の空白部分を入力してください。", , "エラー！")
                 End If
                 Return False
             End If
-            ZFeed = txtZFeed.Text
-            If ZFeed <= 0 Then
+
+            CutD = txtDia.Text
+            If CutD <= 0 Then
                 If English Then
-                    MsgBox("Z Down Feed Rate is Minus Value.", , "Error!")
+                    MsgBox("There is no Tool Diameter or Minus Value.", , "Error!")
                 Else
-                    MsgBox("Ｚの下降の送り速度が０かマイナスです。", , "エラー！")
+                    MsgBox("直径が入っていないか、マイナス値が入っています。", , "エラー！")
                 End If
                 Return False
             End If
-            G01Mode = 1
-        Else
-            G01Mode = 0
-        End If
+            CutR = CutD / 2
 
-        If rbnNC.Checked Then
-            NCflag = 1
-        Else
-            NCflag = 0
-        End If
-
-        If txtDir.Text = "" Or txtFile.Text = "" Or txtFile2.Text = "" Then
-            If English Then
-                MessageBox.Show("There is no Holder or File name.", "Error!")
-            Else
-                MessageBox.Show("ディレクトリまたはファイル名がありません。", "エラー！")
-            End If
-
-            Return False
-        Else
-            FilePath = txtDir.Text & "\" & txtFile.Text
-            FilePath2 = txtDir.Text & "\" & txtFile2.Text
-        End If
-
-        ' Num2 is the full grid row count; Num counts only the rows before the end row.
-        Num = 0
-        Num2 = DataGridView1.RowCount
-        Area1.clear()
-        For i As Integer = 0 To Num2 - 1
-            Xv = DataGridView1.Item(0, i).Value
-            Yv = DataGridView1.Item(1, i).Value
-            Zv = DataGridView1.Item(2, i).Value
-            Dv = DataGridView1.Item(3, i).Value
-
-            'グラフ表示
-            d(1) = Xv
-            d(2) = Yv
-            d(3) = Dv / 2 '中心から半径を表示
-            Area1.crcl(d)
-
-            ' A row whose X, Y, Z and D are all zero ends the data. Empty cells read as 0, so the
-            ' grid's blank new row also ends it. Every later loop runs only over the Num rows
-            ' counted here.
-            If Xv = 0 And Yv = 0 And Zv = 0 And Dv = 0 Then
-                Exit For
-            End If
-
-
-            ' Dv/2 - MinusRr is the approach-circle radius r, and the tool radius must fit inside
-            ' it. Example: diameter 20 and R-r 3 give r 7, so a 16 mm tool (radius 8) is refused.
-            ' Finish stock is not part of this check.
-            If CutR > (Dv / 2 - MinusRr) Then
+            Kaisu = txtKaisu.Text
+            If Kaisu <= 0 Then
                 If English Then
-                    MsgBox("Cutter Radius is bigger than Approach Radius.  Circle Diameter = " & Dv, , "Error!")
+                    MsgBox("Cutting Times is Zero, or Minus Value.", , "Error!")
                 Else
-                    MsgBox("工具径がアプローチ円弧より大きいです。 円直径 ＝ " & Dv, , "エラー！")
+                    MsgBox("切削回数が０かマイナスです。", , "エラー！")
                 End If
                 Return False
             End If
-            Num += 1
-        Next i
-        If Num = 0 Then
-            If English Then
-                MsgBox("There is no data for cutting.", , "Error!")
-            Else
-                MsgBox("切削データがありません。", , "エラー！")
+
+
+            ' Finish stock has no range check and reduces the lap radius curR directly.
+            SiageSiro = txtD.Text
+
+
+            Feed = txtFeed.Text
+            Speed = txtSpeed.Text
+            If Feed <= 0 Or Speed <= 0 Then
+                If English Then
+                    MsgBox("Feed Rate or Spindle Speed is Zero, or Minus Value.", , "Error!")
+                Else
+                    MsgBox("送り速度　または　回転数に０か、マイナス値が入っています。", , "エラー！")
+                End If
+                Return False
             End If
 
-            Return False
-        Else
-            If ist = 1 Then
+            RapidZ = txtZrapid.Text
+            If RapidZ < 0 Then
                 If English Then
-                    MsgBox("Data is " & Num & " Lines.")
+                    MsgBox("Hight of Rapid Move is Minus Value.", , "Error!")
                 Else
-                    MsgBox("データは " & Num & " 行です。")
+                    MsgBox("早送り高さに、マイナス値が入っています。", , "エラー！")
                 End If
+                Return False
             End If
-            Return True
-        End If
+
+            ZFchange = txtZFchange.Text
+            If ZFchange < 0 Then
+                If English Then
+                    MsgBox("Cutting Feed Add Height is Minus Value.", , "Error!")
+                Else
+                    MsgBox("切削送り高さに、マイナス値が入っています。", , "エラー！")
+                End If
+                Return False
+            End If
+            ZConf = txtConfirm.Text
+            If ZConf < 0 Then
+                If English Then
+                    MsgBox("Data Confirmation Add Height is Minus Value.", , "Error!")
+                Else
+                    MsgBox("データ確認高さに、マイナス値が入っています。", , "エラー！")
+                End If
+                Return False
+            End If
+
+            MinusRr = txtRr.Text
+            If MinusRr < 0 Then
+                If English Then
+                    MsgBox("Deference between Circle R and Approach r (R-r) is Minus Value.", , "Error!")
+                Else
+                    MsgBox("円の半径とアプローチ円の半径の差に、マイナス値が入っています。", , "エラー！")
+                End If
+                Return False
+            End If
+
+            If RdoBtnYes.Checked = True Then
+                G92 = 1
+            Else
+                G92 = 0
+            End If
+
+            ' Codes 1, 2 and 3 stand for 1/1, 1/1000 and 1/100. The same codes are saved in
+            ' CirCycleC.ini.
+            If rbnUnit1.Checked = True Then
+                DataUnit = 1
+            ElseIf rbnUnit1000.Checked = True Then
+                DataUnit = 2
+            Else
+                DataUnit = 3
+            End If
+
+            If rbnG01.Checked Then
+                If txtZFeed.Text = "" Then
+                    If English Then
+                        MsgBox("Z Down G01 is selected. and No Feed rate. ", , "Error!")
+                    Else
+                        MsgBox("Ｇ０１が選択されていて、送り速度がありません。", , "エラー！")
+                    End If
+                    Return False
+                End If
+                ZFeed = txtZFeed.Text
+                If ZFeed <= 0 Then
+                    If English Then
+                        MsgBox("Z Down Feed Rate is Minus Value.", , "Error!")
+                    Else
+                        MsgBox("Ｚの下降の送り速度が０かマイナスです。", , "エラー！")
+                    End If
+                    Return False
+                End If
+                G01Mode = 1
+            Else
+                G01Mode = 0
+            End If
+
+            If rbnNC.Checked Then
+                NCflag = 1
+            Else
+                NCflag = 0
+            End If
+
+            If txtDir.Text = "" Or txtFile.Text = "" Or txtFile2.Text = "" Then
+                If English Then
+                    MessageBox.Show("There is no Holder or File name.", "Error!")
+                Else
+                    MessageBox.Show("ディレクトリまたはファイル名がありません。", "エラー！")
+                End If
+
+                Return False
+            Else
+                FilePath = txtDir.Text & "\" & txtFile.Text
+                FilePath2 = txtDir.Text & "\" & txtFile2.Text
+            End If
+
+            ' Num2 is the full grid row count; Num counts only the rows before the end row.
+            Num = 0
+            Num2 = DataGridView1.RowCount
+            Area1.clear()
+            For i As Integer = 0 To Num2 - 1
+                Xv = DataGridView1.Item(0, i).Value
+                Yv = DataGridView1.Item(1, i).Value
+                Zv = DataGridView1.Item(2, i).Value
+                Dv = DataGridView1.Item(3, i).Value
+
+                'グラフ表示
+                d(1) = Xv
+                d(2) = Yv
+                d(3) = Dv / 2 '中心から半径を表示
+                Area1.crcl(d)
+
+                ' A row whose X, Y, Z and D are all zero ends the data. Empty cells read as 0, so the
+                ' grid's blank new row also ends it. Every later loop runs only over the Num rows
+                ' counted here.
+                If Xv = 0 And Yv = 0 And Zv = 0 And Dv = 0 Then
+                    Exit For
+                End If
+
+
+                ' Dv/2 - MinusRr is the approach-circle radius r, and the tool radius must fit inside
+                ' it. Example: diameter 20 and R-r 3 give r 7, so a 16 mm tool (radius 8) is refused.
+                ' Finish stock is not part of this check.
+                If CutR > (Dv / 2 - MinusRr) Then
+                    If English Then
+                        MsgBox("Cutter Radius is bigger than Approach Radius.  Circle Diameter = " & Dv, , "Error!")
+                    Else
+                        MsgBox("工具径がアプローチ円弧より大きいです。 円直径 ＝ " & Dv, , "エラー！")
+                    End If
+                    Return False
+                End If
+                Num += 1
+            Next i
+            If Num = 0 Then
+                If English Then
+                    MsgBox("There is no data for cutting.", , "Error!")
+                Else
+                    MsgBox("切削データがありません。", , "エラー！")
+                End If
+
+                Return False
+            Else
+                If ist = 1 Then
+                    If English Then
+                        MsgBox("Data is " & Num & " Lines.")
+                    Else
+                        MsgBox("データは " & Num & " 行です。")
+                    End If
+                End If
+                Return True
+            End If
+        Catch ex As Exception
+            ' Text that is not a number, in a box or in the table, cannot be converted.
+            MsgBox(ex.Message)
+            Return False
+        End Try
     End Function
 
     Private Sub btnExe_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnExe.Click
@@ -716,7 +722,7 @@ Public Class FormCircleC
 
     Private Sub btnZadd_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnZadd.Click
 
-        If TxtZadd.Text = "" Then
+        If Not IsNumeric(TxtZadd.Text) Then
             If English Then
                 MsgBox("There is no Add Value.", , "Error!")
             Else
@@ -765,7 +771,7 @@ Public Class FormCircleC
 
     Private Sub btnInputZ_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnInputZ.Click
         Dim Zvalue As Double
-        If TextZ.Text = "" Then
+        If Not IsNumeric(TextZ.Text) Then
             If English Then
                 MsgBox("There is no Z Value.", , "Error!")
             Else
@@ -812,7 +818,7 @@ Public Class FormCircleC
 
     Private Sub btnInputD_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnInputD.Click
         Dim Dvalue As Double
-        If TextD.Text = "" Then
+        If Not IsNumeric(TextD.Text) Then
             If English Then
                 MsgBox("There is no Circle Diameter.", , "Error!")
             Else

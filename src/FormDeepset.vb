@@ -1,9 +1,16 @@
 Public Class FormDeepSet
     Private Sub btnEnd_Click(sender As Object, e As EventArgs) Handles btnEnd.Click
+        ' Nothing is stored unless both numbers can be converted.
+        If Not IsNumeric(TxtDepthPich.Text) Or Not IsNumeric(TxtZUp.Text) Then
+            If English Then
+                MsgBox("Depth at 1 time or Z up point is not a number.", , "Error!")
+            Else
+                MsgBox("一回当たり切削深さまたは戻り点が数値ではありません。", , "エラー！")
+            End If
+            Exit Sub
+        End If
         If RbnZ.Checked Then ZUpFlag = 1 Else ZUpFlag = 0
         If RbnDwellYes.Checked Then DwellFlag = 1 Else DwellFlag = 0
-        ' CDbl throws on empty or non-numeric text; the two flags above are already stored by
-        ' then.
         DepthPich = CDbl(TxtDepthPich.Text)
         Zup = CDbl(TxtZUp.Text)
         ' Load ends every line with vbCrLf, so the last piece is empty; empty pieces are skipped

@@ -96,16 +96,20 @@ Public Class FormLocate
 			End If
 
 			' The header text is saved to LocatePre.ini first and then copied from that file, not
-			' from the box. If the box is empty, the file from an earlier run is still copied.
+			' from the box. An empty box removes the file, so no header is written.
 			If TextPre.TextLength > 0 Then
 				Dim Ssw As New System.IO.StreamWriter(Curdr & "\LocatePre.ini")
 				Ssw.WriteLine(TextPre.Text)
 				Ssw.Close()
+			Else
+				File.Delete(Curdr & "\LocatePre.ini")
 			End If
 			If TextPost.TextLength > 0 Then
 				Dim Ssw As New System.IO.StreamWriter(Curdr & "\LocatePost.ini")
 				Ssw.WriteLine(TextPost.Text)
 				Ssw.Close()
+			Else
+				File.Delete(Curdr & "\LocatePost.ini")
 			End If
 			Dim Sws As New StreamWriter(FilePath)
 			If File.Exists(Curdr & "\LocatePre.ini") Then
@@ -213,11 +217,15 @@ Public Class FormLocate
 				Ssw = New System.IO.StreamWriter(Curdr & "\LocatePre.ini")
 				Ssw.WriteLine(TextPre.Text)
 				Ssw.Close()
+			Else
+				File.Delete(Curdr & "\LocatePre.ini")
 			End If
 			If TextPost.TextLength > 0 Then
 				Ssw = New System.IO.StreamWriter(Curdr & "\LocatePost.ini")
 				Ssw.WriteLine(TextPost.Text)
 				Ssw.Close()
+			Else
+				File.Delete(Curdr & "\LocatePost.ini")
 			End If
 		Catch ex As Exception
 			If English Then
@@ -375,7 +383,7 @@ Public Class FormLocate
 	Private Sub btnInputZ_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
 	Handles btnInputZ.Click
 		Dim goukei As Double
-		If TextZ.Text = "" Then
+		If Not IsNumeric(TextZ.Text) Then
 			If English = True Then
 				MsgBox("There is no Z Value.", , "Error!")
 			Else

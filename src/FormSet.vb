@@ -8,8 +8,16 @@ Public Class FormSet
     End Sub
 
     Private Sub btnEnd_Click(sender As Object, e As EventArgs) Handles btnEnd.Click
-        ' Values are stored one at a time, so text CInt or CDbl cannot convert throws after
-        ' earlier fields are already updated, and the form stays open.
+        ' Nothing is stored unless every number can be converted; the form then stays open.
+        If Not IsNumeric(txtFastX.Text) Or Not IsNumeric(txtFastY.Text) Or Not IsNumeric(txtFastZ.Text) Or
+            Not IsNumeric(txtG00.Text) Or Not IsNumeric(txtG01.Text) Then
+            If English = True Then
+                MsgBox("Rapid Move Speed or time revision is not a number.", , "Error!")
+            Else
+                MsgBox("早送り速度または補正時間が数値ではありません。", , "エラー！")
+            End If
+            Exit Sub
+        End If
         FastX = CInt(txtFastX.Text)
         FastY = CInt(txtFastY.Text)
         FastZ = CInt(txtFastZ.Text)

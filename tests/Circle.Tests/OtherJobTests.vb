@@ -24,6 +24,12 @@ Public Class OtherJobTests
         Next
         ' No offset here: the lap is drawn where it is programmed.
         Assert.Contains(Boxes.Records(Curdr & "\File10"), Function(r) r.Item1 = -9988 AndAlso r.Item2(2) = 6.5)
+        ' The time button tells of a field that is not a number.
+        f.txtSpeed.Text = "x"
+        Boxes.Shown.Clear()
+        Boxes.Run(Sub() f.BtnTimeA.PerformClick())
+        Assert.Contains("""x""", Assert.Single(Boxes.Shown))
+        f.txtSpeed.Text = "1000"
         f.Close()
         Dim g As New FormCircleC
         Boxes.Show(g)
@@ -49,6 +55,15 @@ Public Class OtherJobTests
         f.DataGridView1.Rows.Add(30.0, 40.0, 5.0)
         Boxes.Run(Sub() f.btnExe.PerformClick())
         Assert.Equal({"G90G00", "X10.000Y20.000Z5.000", "X30.000Y40.000Z5.000", "M30"}, File.ReadAllLines(Path.Combine(work, "pos.nc")))
+        ' An emptied header is no longer written; a Z that is not a number is refused.
+        f.TextPre.Text = "" : f.txtFile.Text = "nohead.nc"
+        Boxes.Run(Sub() f.btnExe.PerformClick())
+        Assert.Equal("X10.000Y20.000Z5.000", File.ReadLines(Path.Combine(work, "nohead.nc")).First())
+        f.TextZ.Text = "x"
+        Boxes.Shown.Clear()
+        Boxes.Run(Sub() f.btnInputZ.PerformClick())
+        Assert.Equal({"エラー！: 入力するＺ値がありません。"}, Boxes.Shown)
+        f.TextPre.Text = "G90G00" : f.txtFile.Text = "pos.nc"
         Boxes.Run(Sub() f.BtnDisp.PerformClick())
         Assert.Contains("FormGraphCircle", Boxes.Shown)
         Assert.Contains(Boxes.Records(Curdr & "\File10"), Function(r) r.Item1 = 1012 AndAlso r.Item2(3) = 30 AndAlso r.Item2(4) = 40)

@@ -14,6 +14,11 @@ Public Class RuleTests
         Boxes.Run(Sub() f.btnExe.PerformClick())
         Assert.Equal({"エラー！: 空白のデータがあります。水色以外の空白部分を入力してください。"}, Boxes.Shown)
         Assert.False(File.Exists(Path.Combine(work, "cut.nc")))
+        ' The preview tells of a field that is not a number.
+        f.txtFeed.Text = "x"
+        Boxes.Shown.Clear()
+        Boxes.Run(Sub() f.BtnDisp.PerformClick())
+        Assert.Contains("""x""", Assert.Single(Boxes.Shown))
         f.Close()
     End Sub
 

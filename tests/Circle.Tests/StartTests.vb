@@ -80,6 +80,13 @@ Public Class StartTests
         f.txtFastX.Text = "9000"
         f.txtG00.Text = "1.5"
         f.rbnX0Y0.Checked = True
+        ' A later field that is not a number stores nothing, and the window stays open.
+        f.txtG01.Text = "x"
+        Boxes.Run(Sub() f.btnEnd.PerformClick())
+        Assert.Equal({"エラー！: 早送り速度または補正時間が数値ではありません。"}, Boxes.Shown)
+        Assert.Equal(6000, FastX)
+        Assert.True(f.Visible)
+        f.txtG01.Text = "0"
         Boxes.Run(Sub() f.btnEnd.PerformClick())
         Assert.Equal(9000, FastX)
         Assert.Equal(1.5, G00Hosei)
