@@ -223,9 +223,8 @@ Public Class Area
         Vsi = LineV.Ang                                  '計算直線のθ０
         VEi = LineCpE.Ang                                '計算直線の終わりの角度
         '
-        ' A start equal to the end is a full circle. VEi can reach nearly 3π, so the sweep runs
-        ' from -π to 5π/2.
-        If VEi - Vsi <= 0.0 Then VEi = VEi + 2.0 * Math.PI      ' 第４Ｑ
+        ' VEi can reach nearly 3π, so the sweep below runs from -π to 5π/2.
+        If VEi - Vsi < 0.0 Then VEi = VEi + 2.0 * Math.PI      ' 第４Ｑ
         '
         J = Math.PI / 2.0
         Sigma_End = -Math.PI

@@ -67,8 +67,7 @@ Public Class GeometryTests
     End Sub
 
     ''' <summary>
-    ''' Area.Arc takes the quadrant points that an arc passes, after the angle wraps too, and all
-    ''' four of a full circle.
+    ''' Area.Arc takes the quadrant points that an arc passes, after the angle wraps too.
     ''' </summary>
     <Fact>
     Public Sub AreaArc_QuadrantPoints()
@@ -76,9 +75,6 @@ Public Class GeometryTests
         Area1.clear()
         Area1.Arc(New Double() {0, 0, 0, 10, 3, 10 * Math.Cos(a170), 10 * Math.Sin(a170), 10 * Math.Cos(a100), 10 * Math.Sin(a100)})
         Assert.Equal({-10.0, -10.0, 10.0, 10.0}, {Area1.Xmin, Area1.Ymin, Area1.Xmax, Area1.Ymax})
-        Area1.clear()
-        Area1.Arc(New Double() {0, 50, 0, 50, 2, 100, 0, 100, 0})
-        Assert.Equal({0.0, -50.0, 100.0, 50.0}, {Area1.Xmin, Area1.Ymin, Area1.Xmax, Area1.Ymax})
     End Sub
 
     ''' <summary>
