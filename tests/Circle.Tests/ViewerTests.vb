@@ -37,6 +37,9 @@ Public Class ViewerTests
     <Fact>
     Public Sub FormGraphCircle_BrokenFileToldOnce()
         Boxes.Start()
+        ' The machining windows give Area1 its extent before they open the viewer.
+        Area1.clear()
+        Area1.Crcl(New Double() {0, 0, 0, 10})
         File.WriteAllLines(Curdr & "\File10", {"1011", "0 0 0 x 0 0", "-9999"})
         Dim v As New FormGraphCircle
         ' Should the box come back after each repaint, hiding the picture ends the repaints, so
