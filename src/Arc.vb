@@ -198,31 +198,29 @@ Public Class Arc
         ' ioff takes 41 or 42. Clockwise with 41, or counter-clockwise with 42, grows the radius
         ' by off; the other pairings shrink it. The end points move along their radii by off, in
         ' step with the radius change. Example: Rad 10 and off 2 give R 12 or R 8.
-        Dim Soffset(2) As Double           ' オフセットＳ
-        Dim Eoffset(2) As Double           ' オフセットＥ
-        Dim off1 As Object = New Arc()
+        Dim off1 As New Arc()
         '
         Dim vs As Pnt
         Dim ve As Pnt
-        Dim dvs As Object = New Pnt
-        Dim dve As Object = New Pnt
+        Dim dvs As New Pnt
+        Dim dve As New Pnt
         '
-        off1.hko = Hoko
-        off1.cpt = Cpnt
+        off1.Hko = Hoko
+        off1.Cpt = Cpnt
         vs = SPnt.Vect(Cpnt)
         ve = EPnt.Vect(Cpnt)
-        dvs.x = off * vs.X / Rad
-        dvs.y = off * vs.Y / Rad
-        dve.x = off * ve.X / Rad
-        dve.y = off * ve.Y / Rad
+        dvs.X = off * vs.X / Rad
+        dvs.Y = off * vs.Y / Rad
+        dve.X = off * ve.X / Rad
+        dve.Y = off * ve.Y / Rad
         '
         If (Hoko = 2 And ioff = 41) Or (Hoko = 3 And ioff = 42) Then
-            off1.spt = SPnt - dvs
-            off1.ept = EPnt - dve
+            off1.Spt = SPnt - dvs
+            off1.Ept = EPnt - dve
             off1.R = Rad + off
         Else
-            off1.spt = SPnt + dvs
-            off1.ept = EPnt + dve
+            off1.Spt = SPnt + dvs
+            off1.Ept = EPnt + dve
             off1.R = Rad - off
             ' When off exceeds Rad, the shrunken radius would be negative, so it is mirrored
             ' instead. Example: Rad 10 and off 12 give R 2, with the end points carried past the
@@ -283,7 +281,7 @@ Public Class Arc
         Dim jy As Double
         Dim vv As Pnt                       ' 中心点からのベクトル
         Dim r1 As Double                   ' 半径
-        Dim tv As Object = New Pnt
+        Dim tv As New Pnt
         '
         If iss = 1 Then    ' SP
             vv = SPnt - Cpnt
@@ -305,7 +303,7 @@ Public Class Arc
         ' Swapping X and Y with one sign flipped turns the radial vector by 90 degrees. jx and jy
         ' pick which of the two perpendiculars is returned for the given direction and side.
         tv.X = jx * vv.Y / r1     '  Ｘ値
-        tv.y = jy * vv.X / r1     '  y値
+        tv.Y = jy * vv.X / r1     '  y値
         tanvec = tv.Init()
     End Function
     ''' <summary>

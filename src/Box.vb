@@ -108,7 +108,7 @@ Public Class Box
     ''' <returns>Box</returns>
     Public Function init() As Box
         ' This builds a new Box and leaves the current one unchanged.
-        Dim box1 As Object = New Box()
+        Dim box1 As New Box()
         Dim p1 As Pnt
         Dim p2 As Pnt
         Dim x1, x2, y1, y2 As Double
@@ -140,7 +140,7 @@ Public Class Box
     ''' <returns></returns>
     Public Overloads Shared Operator -(ByVal box1 As Box) As Box
         ' Swapping the corners makes Vec of the result point the opposite way.
-        Dim box2 As Object = New Box()
+        Dim box2 As New Box()
         box2.P1 = box1.P2
         box2.P2 = box1.P1
         Return box2
@@ -157,7 +157,7 @@ Public Class Box
     Public Function AddLen(ByVal AddL As Double) As Box
         ' Each side grows by AddL, assuming P1 is the lower-left corner; a negative value shrinks
         ' the box. Example: (0,0)-(10,5) with 1 gives (-1,-1)-(11,6).
-        Dim BX As Object = New Box()
+        Dim BX As New Box()
         BX.P1.X = BoxP1.X - AddL
         BX.P1.Y = BoxP1.Y - AddL
         BX.P2.X = BoxP2.X + AddL

@@ -91,7 +91,7 @@ Public Class Circle
         Dim Ly As Circle
         Dim p0 As Pnt
         Dim pc As Pnt
-        Dim p3 As Object = New Pnt
+        Dim p3 As New Pnt
         '==========
         Intsect = 0
         ' A zero or negative radius yields no intersection.

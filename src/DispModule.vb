@@ -13,15 +13,14 @@ Module DispModule
     Public Ssr As StreamReader, Ssw As StreamWriter
     ''' <summary>
     ''' This is the pen GoLine draws with. carln, carln2, cenln and zahyokei replace it and leave it
-    ''' replaced. These pens have no declared type, so they are Object and their members are
-    ''' resolved at run time.
+    ''' replaced.
     ''' </summary>
-    Public myPen = New Pen(Color.White, 1)
-    Public myPenD = New Pen(Color.BlueViolet, 2)
-    Public myPenC = New Pen(Color.Yellow, 1)
-    Public myPenBack = New Pen(Color.White, 1)
+    Public myPen As New Pen(Color.White, 1)
+    Public myPenD As New Pen(Color.BlueViolet, 2)
+    Public myPenC As New Pen(Color.Yellow, 1)
+    Public myPenBack As New Pen(Color.White, 1)
     Public ncLen As Integer
-    Public Area1 = New Area
+    Public Area1 As New Area
     ''' <summary>
     ''' hpp is the point the grids and axes are built around. xyz(1..3) and xyz(4..6) are opposite
     ''' box corners and must be filled before carln, carln2 or cenln run. bxy is subtracted before
@@ -46,10 +45,10 @@ Module DispModule
     ''' LL1 and AA1 hold the previous programmed segment, LL2 and AA2 the current one, and OL and OA
     ''' their offset versions. itype says which of each line and arc pair is meaningful.
     ''' </summary>
-    Public LL1 = New Line, AA1 = New Arc
-    Public LL2 = New Line, AA2 = New Arc
-    Public OL1 = New Line, OA1 = New Arc
-    Public OL2 = New Line, OA2 = New Arc
+    Public LL1 As New Line, AA1 As New Arc
+    Public LL2 As New Line, AA2 As New Arc
+    Public OL1 As New Line, OA1 As New Arc
+    Public OL2 As New Line, OA2 As New Arc
     ''' <summary>
     ''' Z of the last three blocks. tk300 shifts them oz &lt;- az &lt;- bz &lt;- new Z, so the
     ''' previous segment's record runs oz to az and the current one az to bz.
@@ -93,7 +92,7 @@ Module DispModule
     ''' X-Z and 3 in Y-Z. ang(i) is in degrees. The first code outside 1 to 3 ends the list.
     ''' </summary>
     Public Sub rot3dp(ByVal ia() As Integer, ByVal ang() As Double)
-        Dim i As Integer, j As Integer, k As Integer, l As Integer
+        Dim i As Integer, j As Integer, k As Integer
         Dim ans As Double
         Dim v(9), w(9), st(27) As Double
 
@@ -343,7 +342,7 @@ Module DispModule
             i2 = CInt(xp + Pb(1) * Scal)
             j2 = CInt(yp - Pb(2) * Scal)
             If i1 <> i2 Or j1 <> j2 Then
-                myPenD.dashstyle = Drawing2D.DashStyle.Dash
+                myPenD.DashStyle = Drawing2D.DashStyle.Dash
                 grp.DrawLine(myPenD, i1, j1, i2, j2)
             End If
 
@@ -401,7 +400,6 @@ Module DispModule
     Public Sub FilPolygn(ByVal myBrush As Brush, ByVal PntAry() As Pnt3D)
         Dim i1 As Integer, j1 As Integer, i As Integer
         Dim ItemP(3) As Point
-        Dim Pp As Pnt3D
         Dim Pa(3) As Double
 
         Try
@@ -448,11 +446,11 @@ Module DispModule
     ''' lowest Y, type 3 the Y-Z plane at the lowest X. Leaves myPen set to the last pen used.
     ''' </summary>
     Public Sub carln(ByVal type As Integer, ByVal pit As Double, ByVal newPen As Pen)
-        Dim i As Integer, ii As Integer
-        Dim j As Integer, jj As Integer, al(3) As Integer
+        Dim i As Integer
+        Dim jj As Integer, al(3) As Integer
         Dim low(3), hig(3) As Double
         Dim xx As Double, yy As Double, zz As Double
-        Dim Pa(3), Pb(3) As Double, greenPen As Object = New Pen(Color.DarkGreen, 1)
+        Dim Pa(3), Pb(3) As Double, greenPen As New Pen(Color.DarkGreen, 1)
         Dim ppp As Double
 
         ppp = 5 * pit
@@ -570,7 +568,7 @@ Module DispModule
     ''' newPen(3) and the rest newPen(1). Types 2 and 3 use newPen(1) throughout.
     ''' </summary>
     Public Sub carln2(ByVal type As Integer, ByVal pit As Double, ByVal newPen() As Pen)
-        Dim i As Integer, ii As Integer
+        Dim i As Integer
         Dim j As Integer, jj As Integer, al(3) As Integer
         Dim low(3), hig(3) As Double
         Dim xx As Double, yy As Double, zz As Double
@@ -794,7 +792,7 @@ Module DispModule
             If icx >= ncLen Then
                 Exit Do
             End If
-            j = Asc(CType(StrLine.Substring(icx, 1), Char))
+            j = Asc(StrLine.Substring(icx, 1))
             If j >= 48 And j <= 57 Then
                 idata = idata * 10 + j - 48
                 itmp = 1
@@ -830,7 +828,7 @@ Module DispModule
             If icx >= ncLen Then
                 Exit Do
             End If
-            i = Asc(CType(StrLIne.Substring(icx, 1), Char))
+            i = Asc(StrLIne.Substring(icx, 1))
             If i = 45 Then
                 minus = -1
             ElseIf i = 46 Then
@@ -881,7 +879,7 @@ Module DispModule
 
         iii = 0
         Do While icx < ncLen   'kaishi
-            i = Asc(CType(StrLine.Substring(icx, 1), Char))
+            i = Asc(StrLine.Substring(icx, 1))
             If i = 0 Or i = 10 Or i = 13 Or i = 32 Then
                 Exit Do
             ElseIf i = 78 Then
@@ -986,7 +984,6 @@ Module DispModule
     ''' warning, and the offset still goes ahead.
     ''' </summary>
     Public Function k210(ByVal L1 As Line, ByVal ioff As Integer, ByVal off As Double) As Line  'k210
-        Dim LL = New Line
         If L1.Leng < 0.01 Then
             MsgBox(" *k210* line length is almost zero.  continue ")
         End If
@@ -1000,7 +997,7 @@ Module DispModule
     ''' are not used. Reads igx and out as Tka62 left them.
     ''' </summary>
     Public Function trarc2(ByVal Pm As Pnt) As Arc
-        Dim AA As Object = New Arc, pc As Object = New Pnt, pe As Object = New Pnt, Cil As Circle, Cir As Circle, Ls As Line
+        Dim AA As New Arc, pc As New Pnt, pe As New Pnt, Cil As Circle, Cir As Circle, Ls As Line
         Dim sa As Integer = 0
 
         AA.Spt = Pm : AA.Ept = New Pnt(out(1), out(2))
@@ -1015,7 +1012,7 @@ Module DispModule
             Cir = New Circle(AA.Ept, out(7)) '終点中心の円
             ' The two candidate centres are the crossing points of circles of radius R drawn round
             ' the start and the end.
-            Dim ncp As Integer = Cil.Intsect(Cir, pc, pe)
+            Cil.Intsect(Cir, pc, pe)
             Ls = New Line(Cil.Cpt, Cir.Cpt)
             If Ls.RorL(pc) = 2 Then pe = pc.Chgpnt(pe)
             ' And binds tighter than Or: this is (G02 with R not negative) or (G03 with negative
@@ -1026,12 +1023,12 @@ Module DispModule
                 AA.Cpt = pc
             End If
             AA.R = out(7)
-            AA.hko = igx(1)
+            AA.Hko = igx(1)
         Else 'I,J,K use
             pe = New Pnt(out(4), out(5))
             AA.Cpt = AA.Spt + pe
             AA.R = pe.Leng
-            AA.hko = igx(1)
+            AA.Hko = igx(1)
         End If
         Return AA
     End Function
@@ -1042,8 +1039,6 @@ Module DispModule
     ''' same block.
     ''' </summary>
     Public Sub offent2(ByVal off As Double)  'k310
-        Dim ioff1 As Integer, ii As Integer, hko1 As Integer
-
         If off <= dec Then
             If igx(1) <= 1 Then
                 OL2.Copy(LL2)
@@ -1067,7 +1062,7 @@ Module DispModule
     ''' </summary>
     Public Sub PlotWriteL(ByVal Code As Integer, ByVal Lin As Line)
         Dim pb(8) As Double
-        Area1.line(Lin)
+        Area1.Line(Lin)
         Lin.toArray(pb)
         Ssw.WriteLine(Code)
         Ssw.WriteLine(pb(1) & " " & pb(2) & " " & az & " " & pb(3) & " " & pb(4) & " " & bz)
@@ -1078,7 +1073,7 @@ Module DispModule
     ''' </summary>
     Public Sub PlotWriteL2(ByVal Code As Integer, ByVal Lin As Line)
         Dim pb(8) As Double
-        Area1.line(Lin)
+        Area1.Line(Lin)
         Lin.toArray(pb)
         Ssw.WriteLine(Code)
         Ssw.WriteLine(pb(1) & " " & pb(2) & " " & az & " " & pb(3) & " " & pb(4) & " " & az)
@@ -1095,10 +1090,10 @@ Module DispModule
         If Code < 0 Then
             If Order = 1 Then
                 OA1.toArray(pb)
-                Area1.arc(pb)
+                Area1.Arc(pb)
             Else
                 OA2.toArray(pb)
-                Area1.arc(pb)
+                Area1.Arc(pb)
             End If
 
         Else
@@ -1159,9 +1154,8 @@ Module DispModule
     ''' once per block, in program order, after Tka62. Returns 0, or 1 when an arc block carries
     ''' G40, G41 or G42.
     ''' </summary>
-    Public Function tk300(ByVal off As Double, ByVal iar As Integer, ByVal iap As Integer, ByVal ien As Integer, ByVal rad As Double, ByVal arwl As Double)
-        Dim pb1(4) As Double, pb2(4) As Double, pb3(4) As Double, pb4(4) As Double
-        Dim Pbs As New Pnt, ireccod As Integer = 0
+    Public Function tk300(ByVal off As Double, ByVal iar As Integer, ByVal iap As Integer, ByVal ien As Integer, ByVal rad As Double, ByVal arwl As Double) As Integer
+        Dim ireccod As Integer = 0
 
         ' The shift keeps the Z of the block before last, the last block and this one.
         oz = az
@@ -1293,8 +1287,7 @@ Module DispModule
         ' These locals hide the module LL1 and LL2, which stay untouched here.
         Dim LL1 As New Line, LL2 As New Line, Lt0 As Line
         Dim icc As Integer, sa1 As Double, sa2 As Double, scal As Double
-        Dim Pta As Object = New Pnt, pt1 As Object = New Pnt, PtO As New Pnt, Lp As New Pnt
-        Dim Cir1 As New Circle, Cir2 As New Circle
+        Dim Pta As New Pnt, pt1 As New Pnt, PtO As New Pnt, Lp As New Pnt
 
         If itype2 = 1 Then
             If itype1 = 1 Then
@@ -1306,7 +1299,7 @@ Module DispModule
                     OL1.EP = Pta : OL2.SP = Pta
                     PlotWrite(1011, 1)
                 Else
-                    If CDbl(OL1.EP.Leng(Pta)) > off Then
+                    If OL1.EP.Leng(Pta) > off Then
                         OL1.expand(2, off)
                         OL2.expand(1, off)
                         PlotWrite(1011, 1)
@@ -1321,22 +1314,22 @@ Module DispModule
             Else
                 icc = OL2.intLA(OA1, pt1, PtO)
                 Lp = OA1.tanvec(2, 2)
-                LL1.SP = OA1.ept
-                LL1.EP = OA1.ept + off * Lp
+                LL1.SP = OA1.Ept
+                LL1.EP = OA1.Ept + off * Lp
                 scal = LL1 / OL2
                 If scal = 0 Then
                     PlotWrite(-9988, 1) : Exit Sub
                 End If
                 ' And binds tighter than Or: this is (positive and G41) or (negative and G42).
                 If scal > 0 And iofs = 41 Or scal < 0 And iofs = 42 Then
-                    If OL2.sp.leng(pt1) > OL2.sp.leng(PtO) Then
+                    If OL2.SP.Leng(pt1) > OL2.SP.Leng(PtO) Then
                         pt1 = PtO.Chgpnt(pt1)
                     End If
-                    OA1.ept = pt1 : OL2.sp = pt1
+                    OA1.Ept = pt1 : OL2.SP = pt1
                     PlotWrite(-9988, 1)
                 Else
                     PlotWrite(-9988, 1)
-                    OL2.intsec(LL1, Pta, icc, sa1, sa2)
+                    OL2.Intsec(LL1, Pta, icc, sa1, sa2)
                     If icc <> 0 Then
                         If icc < 3 Then
                             PlotWriteL2(1011, LL1)
@@ -1344,7 +1337,7 @@ Module DispModule
                             LL2 = New Line(LL1.EP, OL2.SP)
                             PlotWriteL2(1011, LL2)
                         Else
-                            LL1.EP = Pta : OL2.sp = Pta
+                            LL1.EP = Pta : OL2.SP = Pta
                             PlotWriteL2(1011, LL1)
                         End If
                     End If
@@ -1355,25 +1348,25 @@ Module DispModule
             If itype1 = 1 Then
                 icc = OL1.intLA(OA2, pt1, PtO)
                 Lp = OA2.tanvec(1, 1)
-                LL1.SP = OA2.spt + off * Lp
+                LL1.SP = OA2.Spt + off * Lp
                 LL1.EP = OA2.Spt
                 scal = OL1 / LL1
                 If scal = 0 Then
                     PlotWrite(1011, 1) : Exit Sub
                 End If
                 If scal > 0 And iofs = 41 Or scal < 0 And iofs = 42 Then
-                    If OA2.spt.leng(pt1) > OA2.spt.leng(PtO) Then
+                    If OA2.Spt.Leng(pt1) > OA2.Spt.Leng(PtO) Then
                         pt1 = PtO.Chgpnt(pt1)
                     End If
-                    OL1.ep = pt1 : OA2.spt = pt1
+                    OL1.EP = pt1 : OA2.Spt = pt1
                     PlotWrite(1011, 1)
                 Else
-                    OL1.intsec(LL1, Pta, icc, sa1, sa2)
+                    OL1.Intsec(LL1, Pta, icc, sa1, sa2)
                     If icc <> 0 Then
                         If icc < 3 Then
                             OL1.expand(2, off)
                             PlotWrite(1011, 1)
-                            LL2 = New Line(OL1.ep, LL1.SP)
+                            LL2 = New Line(OL1.EP, LL1.SP)
                             PlotWriteL2(1011, LL2)
                             PlotWriteL2(1011, LL1)
                         Else
@@ -1386,20 +1379,20 @@ Module DispModule
             Else
                 icc = OA1.intAA(OA2, pt1, PtO)
                 Lp = OA1.tanvec(2, 2)
-                LL1.SP = OA1.ept
-                LL1.EP = OA1.ept + off * Lp
+                LL1.SP = OA1.Ept
+                LL1.EP = OA1.Ept + off * Lp
                 Lp = OA2.tanvec(1, 1)
-                LL2.SP = OA2.spt + off * Lp
+                LL2.SP = OA2.Spt + off * Lp
                 LL2.EP = OA2.Spt
                 scal = LL1 / LL2
                 If scal = 0 Then
                     PlotWrite(-9988, 1) : Exit Sub
                 End If
                 If scal > 0 And iofs = 41 Or scal < 0 And iofs = 42 Then
-                    If OA1.ept.leng(pt1) > OA1.ept.leng(PtO) Then
+                    If OA1.Ept.Leng(pt1) > OA1.Ept.Leng(PtO) Then
                         pt1 = PtO.Chgpnt(pt1)
                     End If
-                    OA1.ept = pt1 : OA2.spt = pt1
+                    OA1.Ept = pt1 : OA2.Spt = pt1
                     PlotWrite(-9988, 1)
                 Else
                     PlotWrite(-9988, 1)
@@ -1434,8 +1427,7 @@ Module DispModule
         ' temporary extension lines.
         Dim LL1 As New Line, LL2 As New Line, Lt0 As Line
         Dim icc As Integer, sa1 As Double, sa2 As Double
-        Dim Pta As Object = New Pnt, pt1 As Object = New Pnt, PtO As New Pnt
-        Dim Cir1 As New Circle, Cir2 As New Circle
+        Dim Pta As New Pnt, pt1 As New Pnt, PtO As New Pnt
         If itype2 = 1 Then
             If itype1 = 1 Then
                 OL1.Intsec(OL2, Pta, icc, sa1, sa2)
@@ -1453,7 +1445,7 @@ Module DispModule
                     ' farther than off from the end of OL1, both lines get expand with off and a
                     ' line joins them. Otherwise both are cut at Pta.
                     If sa1 > 1 And sa2 < 0 Then
-                        If CDbl(OL1.EP.Leng(Pta)) > off Then
+                        If OL1.EP.Leng(Pta) > off Then
                             OL1.expand(2, off)
                             OL2.expand(1, off)
                             PlotWrite(1011, 1)
@@ -1478,16 +1470,15 @@ Module DispModule
                 End If
                 ' icc 3 or 4 moves the arc end and the line start to the same point pt1.
                 If icc = 3 Or icc = 4 Then
-                    OA1.ept = pt1 : OL2.sp = pt1
+                    OA1.Ept = pt1 : OL2.SP = pt1
                     PlotWrite(-9988, 1) : Exit Sub
                 End If
                 ' The arc is written first. The extension then runs from the arc end by off times
-                ' its tangent vector. pt1 is reused to hold that vector, which is why it is
-                ' declared as Object.
+                ' its tangent vector, which pt1 is reused to hold.
                 PlotWrite(-9988, 1)
                 pt1 = OA1.tanvec(2, 2)
-                LL1.SP = OA1.ept
-                LL1.EP = OA1.ept + off * pt1
+                LL1.SP = OA1.Ept
+                LL1.EP = OA1.Ept + off * pt1
                 LL1.Intsec(OL2, Pta, icc, sa1, sa2)
                 If sa1 > 0 And sa2 < 1 Then
                     If sa1 > 1 Then
@@ -1496,7 +1487,7 @@ Module DispModule
                         LL2 = New Line(LL1.EP, OL2.SP)
                         PlotWriteL2(1011, LL2)
                     Else
-                        LL1.EP = Pta : OL2.sp = Pta
+                        LL1.EP = Pta : OL2.SP = Pta
                         PlotWriteL2(1011, LL1)
                     End If
                 End If
@@ -1510,22 +1501,22 @@ Module DispModule
                 ' Same handling as the arc-then-line case, applied to OL1 and OA2.
                 If icc = 3 Or icc = 4 Then
                     OL1.EP = pt1
-                    OA2.spt = pt1
+                    OA2.Spt = pt1
                     PlotWrite(1011, 1) : Exit Sub
                 End If
                 pt1 = OA2.tanvec(1, 1)
                 LL1.SP = OA2.Spt
-                LL1.EP = OA2.SPT + off * pt1
-                OL1.intsec(LL1, Pta, icc, sa1, sa2)
+                LL1.EP = OA2.Spt + off * pt1
+                OL1.Intsec(LL1, Pta, icc, sa1, sa2)
                 If sa1 > 0 And sa2 > 0 Then
                     If sa2 > 1 Then
                         OL1.expand(2, off)
                         PlotWrite(1011, 1)
-                        LL2 = New Line(OL1.ep, LL1.EP)
+                        LL2 = New Line(OL1.EP, LL1.EP)
                         PlotWriteL2(1011, LL2)
                         PlotWriteL2(1011, -LL1)
                     Else
-                        OL1.ep = Pta
+                        OL1.EP = Pta
                         PlotWrite(1011, 1)
                         LL2 = New Line(Pta, OA2.Spt)
                         PlotWriteL2(1011, LL2)
@@ -1539,18 +1530,18 @@ Module DispModule
                     PlotWrite(-9988, 1) : Exit Sub
                 End If
                 If icc = 3 Or icc = 4 Then
-                    OA1.ept = pt1 : OA2.spt = pt1
+                    OA1.Ept = pt1 : OA2.Spt = pt1
                     PlotWrite(-9988, 1) : Exit Sub
                 End If
                 ' Arc to arc: both ends get tangent extensions. If these meet with icc 4 both are
                 ' ended at Pta; otherwise a line links their outer ends.
                 PlotWrite(-9988, 1)
                 pt1 = OA1.tanvec(2, 2)
-                LL1.SP = OA1.ept
-                LL1.EP = OA1.ept + off * pt1
+                LL1.SP = OA1.Ept
+                LL1.EP = OA1.Ept + off * pt1
                 PtO = OA2.tanvec(1, 1)
                 LL2.SP = OA2.Spt
-                LL2.EP = OA2.spt + off * PtO
+                LL2.EP = OA2.Spt + off * PtO
 
                 LL1.Intsec(LL2, Pta, icc, sa1, sa2)
                 If sa1 > 0 And sa2 > 0 Then
@@ -1577,7 +1568,7 @@ Module DispModule
     ''' </summary>
     Public Sub pltArr(ByVal vv() As Double)
         Dim pp4(3) As Double, ll As Double, Lp As Line
-        Dim pp1 As Pnt, pp2 As Pnt, pp3 As Pnt, pm As Object = New Pnt
+        Dim pp1 As Pnt, pp2 As Pnt, pp3 As Pnt, pm As New Pnt
 
         movf2(3, vv, 4, pp4, 1)
         GoLine(vv, pp4)
@@ -1587,8 +1578,8 @@ Module DispModule
         pp2 = New Pnt(vv(4), vv(5))
         pp3 = pp2 + vv(7) * pp1
         ' pm is pp1 turned a quarter turn, giving the sideways direction of the head.
-        pm.x = -pp1.Y
-        pm.y = pp1.X
+        pm.X = -pp1.Y
+        pm.Y = pp1.X
         Dim pt4 As Pnt = pp3 + ll * pm
         Dim pt5 As Pnt = pp3 - ll * pm
         GoLinP(pp2, vv(6), pt4, vv(6))
@@ -1602,14 +1593,13 @@ Module DispModule
     ''' start and end Z, spread evenly over the chords.
     ''' </summary>
     Public Sub dspArc(ByVal vv() As Double)
-        Dim r1 As Double, r2 As Double, ang As Double, ina As Integer
-        Dim pc As Double, ds As Double, di As Double
-        Dim n As Integer, sn As Double, cs As Double, di1 As Double
-        Dim di2 As Double, sn1 As Double, cs1 As Double, thk As Double, al As Double
-        Dim i As Integer, i1 As Double, pi2 As Double
+        Dim ang As Double, ina As Integer
+        Dim ds As Double, di As Double
+        Dim n As Integer, sn As Double, cs As Double
+        Dim sn1 As Double, cs1 As Double
+        Dim i As Integer, pi2 As Double
         ' These locals hide the module xyz, so the box corners are left alone.
         Dim xyz(3) As Double, xyz0(3) As Double
-        Dim xx As Double, yy As Double, zz As Double, xa As Double, ya As Double
 
         ' Radii below 0.1 are not drawn.
         If Math.Abs(vv(3)) < 0.1 Then Exit Sub
@@ -1681,8 +1671,8 @@ Module DispModule
     ''' </summary>
     Public Sub dspCir(ByVal vv() As Double)
         Dim r1 As Double, r2 As Double, ang As Double
-        Dim pc As Double, ds As Double
-        Dim n As Integer, sn As Double, cs As Double, al As Double
+        Dim pc As Double
+        Dim n As Integer, sn As Double, cs As Double
         Dim i As Integer, i1 As Integer
         Dim xyz(3) As Double, xyz0(3) As Double, xyz1(3) As Double
         Dim xx As Double, yy As Double, zz As Double, ww As Double, xa As Double, ya As Double
@@ -1788,7 +1778,7 @@ Module DispModule
             If kazuk >= Nb Then
                 Exit Do
             End If
-            k = Asc(CType(StrLine.Substring(icx, 1), Char))
+            k = Asc(StrLine.Substring(icx, 1))
             If k = 88 Then 'X
                 kazu = 1
             ElseIf k = 89 Then 'Y
@@ -1826,7 +1816,7 @@ Module DispModule
     ''' Same as GetData, but also returns the mode in istat: 1 when X or Y was present, otherwise 0.
     ''' </summary>
     Public Function GetData2(ByVal tani As Double, ByVal NCflag As Integer, ByVal StrLine As String, ByVal Nb As Integer, ByRef Out() As Double, ByRef istat As Integer) As Boolean
-        Dim icx As Integer = 0, i As Integer, j As Integer, k As Integer, kazu As Integer, ii As Integer
+        Dim icx As Integer = 0, j As Integer, k As Integer, kazu As Integer, ii As Integer
         Dim kazuk As Integer = 0
 
         If StrLine.Substring(icx, 1) = "(" Then
@@ -1853,7 +1843,7 @@ Module DispModule
             If kazuk >= Nb Then
                 Exit Do
             End If
-            k = Asc(CType(StrLine.Substring(icx, 1), Char))
+            k = Asc(StrLine.Substring(icx, 1))
             If k = 88 Then 'X
                 kazu = 1
             ElseIf k = 89 Then 'Y
@@ -1894,7 +1884,7 @@ Module DispModule
         sc = 10
         suu = 0
         Do While icx < nLen
-            i = Asc(CType(StrLIne.Substring(icx, 1), Char))
+            i = Asc(StrLIne.Substring(icx, 1))
             If i = 45 Then
                 minus = -1
             ElseIf i = 46 Then
@@ -1927,19 +1917,11 @@ Module DispModule
     ''' or on a feed move before any F word.
     ''' </summary>
     Public Function GetNcTime(ByVal FilePathX As String) As Integer
-        Dim FILE_NAMEx As String
-        Dim Code As Char, j As Integer, PreCode As Integer
-        Dim PreCodeStr As String
+        Dim StrLineX As String
+        Dim Code As Char
         Dim Pdt(3) As Double, dPds(3) As Double
         Dim preF As Integer
         Dim PreFada As Double
-        Dim pos2 As Integer
-        Dim Xtike As Double
-        Dim Ytike As Double
-        Dim Ztike As Double
-        Dim XtikeStr As String
-        Dim YtikeStr As String
-        Dim ZtikeStr As String
         Dim Psqr As Double
         Dim maxPt As Double
         Dim kintime As Double
@@ -1970,21 +1952,20 @@ Module DispModule
             movf(3, hpp, Pmd)
 
             Do
-                FILE_NAMEx = Ssr.ReadLine
-                If FILE_NAMEx Is Nothing Then Exit Do
+                StrLineX = Ssr.ReadLine
+                If StrLineX Is Nothing Then Exit Do
                 ' Tka62 and its helpers read up to ncLen, so it must be set to this line's length
                 ' first.
-                ncLen = Len(FILE_NAMEx)
+                ncLen = Len(StrLineX)
                 If ncLen < 1 Then
                     Continue Do
                 End If
-                pos2 = 0
-                Code = CType(FILE_NAMEx.Substring(pos2, 1), Char)
+                Code = StrLineX.Chars(0)
                 If Code = "%" Or Code = "(" Then
                     Continue Do
                 End If
 
-                Call Tka62(NcTani, FILE_NAMEx)
+                Call Tka62(NcTani, StrLineX)
                 ' igx(9) is -1 when F is absent, so only a new F replaces the modal feed.
                 If igx(9) > 0 Then  'Fada
                     preF = igx(9)
@@ -2067,7 +2048,7 @@ Module DispModule
                         movf(3, out, Pmd)
                     End If
                 End If
-            Loop While FILE_NAMEx IsNot Nothing
+            Loop While StrLineX IsNot Nothing
             Ssr.Close()
             Return 0
 
@@ -2084,19 +2065,11 @@ Module DispModule
     ''' Modes, feed and position carry into the subprogram and back out.
     ''' </summary>
     Public Function GetNcTime2(ByVal FilePathX As String, ByVal FilePathY As String) As Integer
-        Dim FILE_NAMEx As String, FILE_NAMEy As String
-        Dim Code As Char, j As Integer, PreCode As Integer
-        Dim PreCodeStr As String
+        Dim StrLineX As String, StrLineY As String
+        Dim Code As Char
         Dim Pdt(3) As Double, dPds(3) As Double
         Dim preF As Integer
         Dim PreFada As Double
-        Dim pos2 As Integer
-        Dim Xtike As Double
-        Dim Ytike As Double
-        Dim Ztike As Double
-        Dim XtikeStr As String
-        Dim YtikeStr As String
-        Dim ZtikeStr As String
         Dim Psqr As Double
         Dim maxPt As Double
         Dim kintime As Double
@@ -2125,39 +2098,37 @@ Module DispModule
             movf(3, hpp, Pmd)
 
             Do
-                FILE_NAMEx = Ssr.ReadLine
-                If FILE_NAMEx Is Nothing Then Exit Do
-                ncLen = Len(FILE_NAMEx)
+                StrLineX = Ssr.ReadLine
+                If StrLineX Is Nothing Then Exit Do
+                ncLen = Len(StrLineX)
                 If ncLen < 1 Then
                     Continue Do
                 End If
-                pos2 = 0
-                Code = CType(FILE_NAMEx.Substring(pos2, 1), Char)
+                Code = StrLineX.Chars(0)
                 If Code = "%" Or Code = "(" Then
                     Continue Do
                 End If
 
 
-                If FILE_NAMEx.StartsWith("M98") Or FILE_NAMEx.StartsWith("CALL") Then
+                If StrLineX.StartsWith("M98") Or StrLineX.StartsWith("CALL") Then
                     Dim Ssry As New StreamReader(FilePathY)
                     Do
-                        FILE_NAMEy = Ssry.ReadLine
-                        If FILE_NAMEy Is Nothing Then Exit Do
-                        ncLen = Len(FILE_NAMEy)
+                        StrLineY = Ssry.ReadLine
+                        If StrLineY Is Nothing Then Exit Do
+                        ncLen = Len(StrLineY)
                         If ncLen < 1 Then
                             Continue Do
                         End If
-                        pos2 = 0
-                        Code = CType(FILE_NAMEy.Substring(pos2, 1), Char)
+                        Code = StrLineY.Chars(0)
                         If Code = "%" Or Code = "(" Then
                             Continue Do
                         End If
                         ' RTS lines are skipped whole, so they never reach Tka62.
-                        If FILE_NAMEy.Contains("RTS") Then
+                        If StrLineY.Contains("RTS") Then
                             Continue Do
                         End If
 
-                        Call Tka62(NcTani, FILE_NAMEy)
+                        Call Tka62(NcTani, StrLineY)
                         If igx(9) > 0 Then  'Fada
                             preF = igx(9)
                             PreFada = preF / 60
@@ -2224,11 +2195,11 @@ Module DispModule
                             movf(3, out, Pmd)
                         End If
 
-                    Loop While FILE_NAMEy IsNot Nothing
+                    Loop While StrLineY IsNot Nothing
                     Ssry.Close()
 
                 Else
-                    Call Tka62(NcTani, FILE_NAMEx)
+                    Call Tka62(NcTani, StrLineX)
                     If igx(9) > 0 Then  'Fada
                         preF = igx(9)
                         PreFada = preF / 60
@@ -2299,7 +2270,7 @@ Module DispModule
                     End If
                 End If
 
-            Loop While FILE_NAMEx IsNot Nothing
+            Loop While StrLineX IsNot Nothing
             Ssr.Close()
 
             Return 0
@@ -2322,19 +2293,11 @@ Module DispModule
     ''' A missing file shows a message and returns 1.
     ''' </summary>
     Public Function GetNcTime3(ByVal FilePathX As String) As Integer
-        Dim FILE_NAMEx As String, FILE_NAMEy As String, FILE_NAMEz As String
-        Dim Code As Char, j As Integer, PreCode As Integer
-        Dim PreCodeStr As String
+        Dim StrLineX As String, StrLineY As String
+        Dim Code As Char
         Dim Pdt(3) As Double, dPds(3) As Double
         Dim preF As Integer
         Dim PreFada As Double
-        Dim pos2 As Integer
-        Dim Xtike As Double
-        Dim Ytike As Double
-        Dim Ztike As Double
-        Dim XtikeStr As String
-        Dim YtikeStr As String
-        Dim ZtikeStr As String
         Dim Psqr As Double
         Dim maxPt As Double
         Dim kintime As Double
@@ -2363,30 +2326,29 @@ Module DispModule
             movf(3, hpp, Pmd)
 
             Do
-                FILE_NAMEx = Ssr.ReadLine
-                If FILE_NAMEx Is Nothing Then Exit Do
-                ncLen = Len(FILE_NAMEx)
+                StrLineX = Ssr.ReadLine
+                If StrLineX Is Nothing Then Exit Do
+                ncLen = Len(StrLineX)
                 If ncLen < 1 Then
                     Continue Do
                 End If
-                pos2 = 0
-                Code = CType(FILE_NAMEx.Substring(pos2, 1), Char)
+                Code = StrLineX.Chars(0)
                 If Code = "%" Or Code = "(" Then
                     Continue Do
                 End If
 
 
-                If FILE_NAMEx.StartsWith("M98") Or FILE_NAMEx.StartsWith("CALL") Then
+                If StrLineX.StartsWith("M98") Or StrLineX.StartsWith("CALL") Then
                     Dim FILE_NAMEx2 As String
-                    If FILE_NAMEx.StartsWith("M98") Then
+                    If StrLineX.StartsWith("M98") Then
                         ' Everything after M98 becomes the name, with every P turned into O, so
                         ' "M98P1234" opens "O1234". Any other words on the line become part of the
                         ' name too.
-                        FILE_NAMEx2 = FILE_NAMEx.Substring(3, ncLen - 3)
+                        FILE_NAMEx2 = StrLineX.Substring(3, ncLen - 3)
                         FILE_NAMEx2 = FILE_NAMEx2.Replace("P", "O")
                     Else
                         ' Skips "CALL" and one more character, so "CALL SUB1" opens "SUB1".
-                        FILE_NAMEx2 = FILE_NAMEx.Substring(5, ncLen - 5)
+                        FILE_NAMEx2 = StrLineX.Substring(5, ncLen - 5)
                     End If
                     Dim FILE_NAMEp As String = dirName & "\" & FILE_NAMEx2
 
@@ -2402,23 +2364,22 @@ Module DispModule
                     Dim Ssry As New StreamReader(FILE_NAMEp)
 
                     Do
-                        FILE_NAMEy = Ssry.ReadLine
-                        If FILE_NAMEy Is Nothing Then Exit Do
-                        ncLen = Len(FILE_NAMEy)
+                        StrLineY = Ssry.ReadLine
+                        If StrLineY Is Nothing Then Exit Do
+                        ncLen = Len(StrLineY)
                         If ncLen < 1 Then
                             Continue Do
                         End If
-                        pos2 = 0
-                        Code = CType(FILE_NAMEy.Substring(pos2, 1), Char)
+                        Code = StrLineY.Chars(0)
                         If Code = "%" Or Code = "(" Then
                             Continue Do
                         End If
 
-                        If FILE_NAMEy.Contains("RTS") Then
+                        If StrLineY.Contains("RTS") Then
                             Continue Do
                         End If
 
-                        Call Tka62(NcTani, FILE_NAMEy)
+                        Call Tka62(NcTani, StrLineY)
                         If igx(9) > 0 Then  'Fada
                             preF = igx(9)
                             PreFada = preF / 60
@@ -2485,11 +2446,11 @@ Module DispModule
                             movf(3, out, Pmd)
                         End If
 
-                    Loop While FILE_NAMEy IsNot Nothing
+                    Loop While StrLineY IsNot Nothing
                     Ssry.Close()
 
                 Else
-                    Call Tka62(NcTani, FILE_NAMEx)
+                    Call Tka62(NcTani, StrLineX)
                     If igx(9) > 0 Then  'Fada
                         preF = igx(9)
                         PreFada = preF / 60
@@ -2560,7 +2521,7 @@ Module DispModule
                     End If
                 End If
 
-            Loop While FILE_NAMEx IsNot Nothing
+            Loop While StrLineX IsNot Nothing
             Ssr.Close()
 
             Return 0
@@ -2582,7 +2543,7 @@ Module DispModule
     ''' 31.6.
     ''' </summary>
     Public Function GetArcLeng() As Double
-        Dim dPs1 As Arc = New Arc, dPs2 As Arc, gg As Double
+        Dim dPs1 As Arc, gg As Double
         Dim hh As Double
         dPs1 = trarc2(New Pnt(Pmd(1), Pmd(2)))
         gg = dPs1.Leng

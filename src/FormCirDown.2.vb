@@ -175,7 +175,7 @@ Partial Public Class FormCirDown
                 Hv = DataGridView1(4, i).Value
                 ' Index 0 is not used. Index 1 is X, 2 is Y and 3 is the radius.
                 xxy(1) = Xv : xxy(2) = Yv : xxy(3) = Dv / 2
-                Area1.crcl(xxy)         '描画
+                Area1.Crcl(xxy)         '描画
                 ' An all-zero row ends the hole list and is not counted. Rows below it are never read.
                 ' It is still drawn, with radius 0, before the loop exits.
                 If Xv = 0 And Yv = 0 And Zv = 0 And Dv = 0 And Hv = 0 Then Exit For

@@ -230,7 +230,7 @@ Partial Public Class FormCirDownC
                 CirD(3) = Dv / 2
                 ' The circle is passed to Area1 before the all-zero test, so the terminating row is
                 ' sent as well.
-                Area1.crcl(CirD)
+                Area1.Crcl(CirD)
 
                 ' A row with all five values zero ends the list. Rows after it are neither counted nor
                 ' checked.

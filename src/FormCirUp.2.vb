@@ -181,7 +181,7 @@ Partial Public Class FormCirUp
                 aa(3) = Dv / 2
                 ' The circle is drawn before the end-row test, so an all-zero end row is drawn as a
                 ' zero-radius circle at the origin.
-                DispModule.Area1.crcl(aa)
+                DispModule.Area1.Crcl(aa)
                 ' An all-zero row ends the list, so rows after it are neither checked nor counted.
                 If Xv = 0 And Yv = 0 And Zv = 0 And Dv = 0 And Hv = 0 Then
                     Exit For

@@ -197,7 +197,7 @@ Partial Public Class FormCircle
                 px(1) = Xv
                 px(2) = Yv
                 px(3) = Dv / 2
-                Area1.crcl(px)
+                Area1.Crcl(px)
                 ' A row with X, Y, Z and D all zero marks the end of the data. Rows after it are never
                 ' counted or cut.
                 If Xv = 0 And Yv = 0 And Zv = 0 And Dv = 0 Then Exit For

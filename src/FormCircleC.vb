@@ -196,7 +196,7 @@ Public Class FormCircleC
                 d(1) = Xv
                 d(2) = Yv
                 d(3) = Dv / 2 '中心から半径を表示
-                Area1.crcl(d)
+                Area1.Crcl(d)
 
                 ' A row whose X, Y, Z and D are all zero ends the data. Empty cells read as 0, so the
                 ' grid's blank new row also ends it. Every later loop runs only over the Num rows

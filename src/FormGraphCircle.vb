@@ -17,7 +17,7 @@ Public Class FormGraphCircle
     Dim Pos1, Pos2 As System.Drawing.Point
     Dim plotErr As Boolean       ' the plot file could not be drawn and that has been shown
 
-    Private Sub FormGraphCirlce_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FormGraphCircle_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         icl = True
         ictr = True
         ixyz = True
@@ -110,16 +110,16 @@ Public Class FormGraphCircle
     Private Sub ncplot20()
         Dim rdline As String           'line data from file #10x
         Dim num As Integer                   'line or Arc No
-        Dim K, ik2 As Integer
+        Dim K As Integer
         Dim ncdt As String
         Dim P(10) As Double    'wark array
         Dim P2(3) As Double    'LINE start end data  
         '    &&&&&  Default   &&&&
         Ssr = New IO.StreamReader(Curdr & "\File10")       'Open Sequetial file
-        myPen.color = Color.Cyan
-        myPen.width = 1
-        myPenD.color = Color.Yellow
-        myPenD.width = 1
+        myPen.Color = Color.Cyan
+        myPen.Width = 1
+        myPenD.Color = Color.Yellow
+        myPenD.Width = 1
         Do                                              'ファイルからの出力
             rdline = Ssr.ReadLine()
             ' End of file and a -9999 record both stop the loop.
@@ -148,13 +148,13 @@ Public Class FormGraphCircle
             ElseIf num = 1013 Then
                 pltArr(P)
             ElseIf num = 1014 And icir Then
-                myPenD.color = Color.Yellow
+                myPenD.Color = Color.Yellow
                 dspCir(P)
             ElseIf num = 1015 Then
-                myPenC.color = Color.Magenta
+                myPenC.Color = Color.Magenta
                 dspCir(P)
                 ' Puts myPenC back to yellow so magenta applies only to 1015 records.
-                myPenC.color = Color.Yellow
+                myPenC.Color = Color.Yellow
             ElseIf num = -9988 Then
                 dspArc(P)
             End If

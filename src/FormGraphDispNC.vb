@@ -103,10 +103,10 @@ Public Class FormGraphDispNC
         Dim fig(10) As Double
         Dim sta(3) As Double
         Ssr = New IO.StreamReader(Curdr & "\File30")
-        myPen.color = ColorNC1
-        myPen.width = 1
-        myPenD.color = Color.Yellow
-        myPenD.width = 1
+        myPen.Color = ColorNC1
+        myPen.Width = 1
+        myPenD.Color = Color.Yellow
+        myPenD.Width = 1
         Do
             aline = Ssr.ReadLine
             If aline Is Nothing Then Exit Do
@@ -147,10 +147,10 @@ Public Class FormGraphDispNC
         Dim fig(10) As Double
         Dim sta(3) As Double
         Ssr = New IO.StreamReader(Curdr & "\File40")
-        myPen.color = ColorNC2
-        myPen.width = 1
-        myPenD.color = Color.Yellow
-        myPenD.width = 1
+        myPen.Color = ColorNC2
+        myPen.Width = 1
+        myPenD.Color = Color.Yellow
+        myPenD.Width = 1
         Do
             aline = Ssr.ReadLine
             If aline Is Nothing Then Exit Do

@@ -50,7 +50,7 @@ Public Class FormLocate
 
 
 			dat(1) = Xv : dat(2) = Yv : dat(3) = 5
-			Area1.crcl(dat)		'メモリに位置決め点を書き、２次元配列に格納
+			Area1.Crcl(dat)		'メモリに位置決め点を書き、２次元配列に格納
 			' Grid values are read into Doubles, so an empty cell counts as 0. The new-row
 			' placeholder at the bottom of the grid is therefore all zeros and ends the scan. The
 			' stop row is still passed to Area1.crcl before the loop exits.
