@@ -144,8 +144,8 @@ Public Class Area
     ''' <param name="V">配列</param>
     Public Sub GetAll(ByRef V() As Double)
         ' V must reach index 9.
-        For Hnsu = 1 To 9
-            V(Hnsu) = MaxMin(Hnsu)
+        For i = 1 To 9
+            V(i) = MaxMin(i)
         Next
     End Sub
 
@@ -230,7 +230,7 @@ Public Class Area
         Sigma_End = -Math.PI
 
         '
-        For Hnsu = 1 To 8
+        For i = 1 To 8
             If Sigma_End > VEi Then Exit For
             If Sigma_End > Vsi Then
                 x1 = arc1(1) + arc1(3) * Math.Cos(Sigma_End)
@@ -239,7 +239,7 @@ Public Class Area
                 Call Pnt(x1, y1, 0.0)
             End If
             Sigma_End = Sigma_End + J
-        Next Hnsu
+        Next i
 
     End Sub
     ''' <summary>

@@ -38,13 +38,10 @@ Public Class FormNCdisp
             Else
                 sw.WriteLine("FALSE")
             End If
-            Dim i As Integer
             ' Colors are saved as signed ARGB integers, so alpha is kept and Load can rebuild them
             ' with Color.FromArgb.
-            i = ColorNC1.ToArgb
-            sw.WriteLine(i)
-            i = ColorNC2.ToArgb
-            sw.WriteLine(i)
+            sw.WriteLine(ColorNC1.ToArgb)
+            sw.WriteLine(ColorNC2.ToArgb)
 
             sw.Close()
         Catch ex As Exception
@@ -297,7 +294,7 @@ Public Class FormNCdisp
         End If
         ' NcTani takes this file's unit scale before the estimate runs.
         NcTani = Os
-        ' The feed rate is set to 0 before each estimate.
+        ' The start Z is set to 0 before each estimate.
         Pmd(3) = 0 '送り速度 mm/min
         If GetNcTime(TxtName1.Text) = 1 Then
             If English = True Then

@@ -1,6 +1,6 @@
 Public Class ViewerTests
     ''' <summary>
-    ''' Job 13: FormGraphCircle draws the plot file in every view and toggle without an error, and a
+    ''' FormGraphCircle draws the plot file in every view and toggle without an error, and a
     ''' drag across the picture zooms in on it.
     ''' </summary>
     <Fact>
