@@ -82,41 +82,41 @@ Partial Public Class FormCirDown
     ''' </summary>
     Private Sub DataGridView1_CellBeginEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellCancelEventArgs) Handles DataGridView1.CellBeginEdit
 
-        Dim X As Integer
-        Dim Y As Integer
+        Dim col As Integer
+        Dim row As Integer
 
-        X = DataGridView1.CurrentCellAddress.X
-        Y = DataGridView1.CurrentCellAddress.Y
+        col = DataGridView1.CurrentCellAddress.X
+        row = DataGridView1.CurrentCellAddress.Y
 
-        OrgColorB = DataGridView1.Item(X, Y).Style.BackColor
-        OrgColorF = DataGridView1.Item(X, Y).Style.ForeColor
-        DataGridView1.Item(X, Y).Style.BackColor = Color.Aqua
-        DataGridView1.Item(X, Y).Style.ForeColor = Color.DarkBlue
+        OrgColorB = DataGridView1.Item(col, row).Style.BackColor
+        OrgColorF = DataGridView1.Item(col, row).Style.ForeColor
+        DataGridView1.Item(col, row).Style.BackColor = Color.Aqua
+        DataGridView1.Item(col, row).Style.ForeColor = Color.DarkBlue
 
     End Sub
 
     '色復帰
     Private Sub DataGridView1_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellEndEdit
 
-        Dim X As Integer
-        Dim Y As Integer
+        Dim col As Integer
+        Dim row As Integer
 
-        X = DataGridView1.CurrentCellAddress.X
-        Y = DataGridView1.CurrentCellAddress.Y
+        col = DataGridView1.CurrentCellAddress.X
+        row = DataGridView1.CurrentCellAddress.Y
 
         ' This restores the colours saved in CellBeginEdit. It relies on the current cell still
         ' being the one that was edited.
-        DataGridView1.Item(X, Y).Style.BackColor = OrgColorB
-        DataGridView1.Item(X, Y).Style.ForeColor = OrgColorF
+        DataGridView1.Item(col, row).Style.BackColor = OrgColorB
+        DataGridView1.Item(col, row).Style.ForeColor = OrgColorF
 
     End Sub
 
     Private Sub btnInsert_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnInsert.Click
 
-        Dim INum As Integer
-        INum = DataGridView1.CurrentCell.RowIndex
+        Dim row As Integer
+        row = DataGridView1.CurrentCell.RowIndex
         ' A current cell is required. The new row goes above it, with "0" in its first column.
-        DataGridView1.Rows.Insert(INum, "0")
+        DataGridView1.Rows.Insert(row, "0")
 
     End Sub
     'ファイル編集

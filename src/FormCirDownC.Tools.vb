@@ -86,30 +86,29 @@ Partial Public Class FormCirDownC
 
 
     Private Sub DataGridView1_CellBeginEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellCancelEventArgs) Handles DataGridView1.CellBeginEdit
-        Dim I As Integer = DataGridView1.CurrentCellAddress.X
-        Dim J As Integer = DataGridView1.CurrentCellAddress.Y
+        Dim col As Integer = DataGridView1.CurrentCellAddress.X
+        Dim row As Integer = DataGridView1.CurrentCellAddress.Y
         ' Stores the cell's own colours before highlighting it, so CellEndEdit can put them back.
         ' Only one pair is kept, which suits one edit at a time.
-        OrgColorB = DataGridView1.Item(I, J).Style.BackColor
-        OrgColorF = DataGridView1.Item(I, J).Style.ForeColor
-        DataGridView1.Item(I, J).Style.BackColor = Color.Aqua
-        DataGridView1.Item(I, J).Style.ForeColor = Color.DarkBlue
+        OrgColorB = DataGridView1.Item(col, row).Style.BackColor
+        OrgColorF = DataGridView1.Item(col, row).Style.ForeColor
+        DataGridView1.Item(col, row).Style.BackColor = Color.Aqua
+        DataGridView1.Item(col, row).Style.ForeColor = Color.DarkBlue
 
     End Sub
 
     Private Sub DataGridView1_CellEndEdit(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellEndEdit
-        Dim I As Integer = DataGridView1.CurrentCellAddress.X
-        Dim J As Integer = DataGridView1.CurrentCellAddress.Y
-        DataGridView1.Item(I, J).Style.BackColor = OrgColorB
-        DataGridView1.Item(I, J).Style.ForeColor = OrgColorF
+        Dim col As Integer = DataGridView1.CurrentCellAddress.X
+        Dim row As Integer = DataGridView1.CurrentCellAddress.Y
+        DataGridView1.Item(col, row).Style.BackColor = OrgColorB
+        DataGridView1.Item(col, row).Style.ForeColor = OrgColorF
     End Sub
 
     Private Sub btnInsert_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnInsert.Click
-        Dim N As Integer = DataGridView1.CurrentCell.RowIndex
+        Dim row As Integer = DataGridView1.CurrentCell.RowIndex
         ' The new row goes above the current one with X set to "0" and its other cells empty.
         ' Until it is edited it reads as all zeros, so the write and mirror loops stop at it.
-        Dim MyStr As Object = "0"
-        DataGridView1.Rows.Insert(N, MyStr)
+        DataGridView1.Rows.Insert(row, "0")
     End Sub
 
     Private Sub btnEditF_Click(ByVal sender As System.Object,

@@ -9,10 +9,10 @@ Partial Public Class FormCirUp
 
     Private Sub btnInsert_Click(sender As Object, e As EventArgs) Handles btnInsert.Click
 
-        Dim n As Integer = DataGridView1.CurrentCell.RowIndex
+        Dim row As Integer = DataGridView1.CurrentCell.RowIndex
         ' The new row goes above the current row, with "0" in the first column and the other cells
         ' blank.
-        DataGridView1.Rows.Insert(n, "0")
+        DataGridView1.Rows.Insert(row, "0")
     End Sub
 
     Private Sub btnEditF_Click(sender As Object, e As EventArgs) Handles btnEditF.Click

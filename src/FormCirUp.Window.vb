@@ -658,29 +658,29 @@ Partial Public Class FormCirUp
 	End Sub
 
 	Private Sub DataGridView1_CellBeginEdit(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.DataGridViewCellCancelEventArgs) Handles DataGridView1.CellBeginEdit
-		Dim Xindex As Integer
-		Dim Yindex As Integer
+		Dim col As Integer
+		Dim row As Integer
 
 		' The current cell is the one entering edit mode. Its colours are kept in form-level
 		' fields so that CellEndEdit can restore them.
-		Xindex = DataGridView1.CurrentCellAddress.X
-		Yindex = DataGridView1.CurrentCellAddress.Y
+		col = DataGridView1.CurrentCellAddress.X
+		row = DataGridView1.CurrentCellAddress.Y
 		' Only one pair of colours is kept. This relies on just one cell being edited at a time.
-		OrgColorB = DataGridView1(Xindex, Yindex).Style.BackColor  '背景色
-		OrgColorF = DataGridView1(Xindex, Yindex).Style.ForeColor '文字色
-		DataGridView1(Xindex, Yindex).Style.BackColor = System.Drawing.Color.Aqua
-		DataGridView1(Xindex, Yindex).Style.ForeColor = System.Drawing.Color.DarkBlue
+		OrgColorB = DataGridView1(col, row).Style.BackColor  '背景色
+		OrgColorF = DataGridView1(col, row).Style.ForeColor '文字色
+		DataGridView1(col, row).Style.BackColor = System.Drawing.Color.Aqua
+		DataGridView1(col, row).Style.ForeColor = System.Drawing.Color.DarkBlue
 	End Sub
 
 	Private Sub DataGridView1_CellEndEdit(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellEndEdit
-		Dim Xindex As Integer
-		Dim Yindex As Integer
+		Dim col As Integer
+		Dim row As Integer
 
 		' The restore targets the current cell, so this assumes the current cell has not moved
 		' since CellBeginEdit.
-		Xindex = DataGridView1.CurrentCellAddress.X
-		Yindex = DataGridView1.CurrentCellAddress.Y
-		DataGridView1(Xindex, Yindex).Style.BackColor = OrgColorB  '背景色
-		DataGridView1(Xindex, Yindex).Style.ForeColor = OrgColorF  '文字色
+		col = DataGridView1.CurrentCellAddress.X
+		row = DataGridView1.CurrentCellAddress.Y
+		DataGridView1(col, row).Style.BackColor = OrgColorB  '背景色
+		DataGridView1(col, row).Style.ForeColor = OrgColorF  '文字色
 	End Sub
 End Class

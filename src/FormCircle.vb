@@ -1040,20 +1040,20 @@ Partial Public Class FormCircle
     ''' time for them to be restored correctly.
     ''' </summary>
     Private Sub DataGridView1_CellBeginEdit(sender As Object, e As DataGridViewCellCancelEventArgs) Handles DataGridView1.CellBeginEdit
-        Dim x1 As Integer = DataGridView1.CurrentCellAddress.X
-        Dim y1 As Integer = DataGridView1.CurrentCellAddress.Y
+        Dim col As Integer = DataGridView1.CurrentCellAddress.X
+        Dim row As Integer = DataGridView1.CurrentCellAddress.Y
 
-        OrgColorB = DataGridView1(x1, y1).Style.BackColor '元の色
-        OrgColorF = DataGridView1(x1, y1).Style.ForeColor
-        DataGridView1(x1, y1).Style.BackColor = Color.Aqua 'エディット中
-        DataGridView1(x1, y1).Style.ForeColor = Color.DarkBlue 'エディット中
+        OrgColorB = DataGridView1(col, row).Style.BackColor '元の色
+        OrgColorF = DataGridView1(col, row).Style.ForeColor
+        DataGridView1(col, row).Style.BackColor = Color.Aqua 'エディット中
+        DataGridView1(col, row).Style.ForeColor = Color.DarkBlue 'エディット中
     End Sub
 
     Private Sub DataGridView1_CellEndEdit(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellEndEdit
-        Dim x2 As Integer = DataGridView1.CurrentCellAddress.X
-        Dim y2 As Integer = DataGridView1.CurrentCellAddress.Y
-        DataGridView1(x2, y2).Style.BackColor = OrgColorB '元の色
-        DataGridView1(x2, y2).Style.ForeColor = OrgColorF
+        Dim col As Integer = DataGridView1.CurrentCellAddress.X
+        Dim row As Integer = DataGridView1.CurrentCellAddress.Y
+        DataGridView1(col, row).Style.BackColor = OrgColorB '元の色
+        DataGridView1(col, row).Style.ForeColor = OrgColorF
     End Sub
 
     ''' <summary>
@@ -1061,9 +1061,8 @@ Partial Public Class FormCircle
     ''' filled, the row reads as all zero and ends the table scans at that point.
     ''' </summary>
     Private Sub btnInsert_Click(sender As Object, e As EventArgs) Handles btnInsert.Click
-        Dim ss As Integer = DataGridView1.CurrentCell.RowIndex
-        Dim aa As Object = "0"
-        DataGridView1.Rows.Insert(ss, aa)
+        Dim row As Integer = DataGridView1.CurrentCell.RowIndex
+        DataGridView1.Rows.Insert(row, "0")
     End Sub
 
     Private Sub btnEditF_Click(sender As Object, e As EventArgs) Handles btnEditF.Click

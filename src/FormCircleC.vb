@@ -964,35 +964,34 @@ Public Class FormCircleC
     Dim OrgColorF As Color
     Private Sub DataGridView1_CellBeginEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellCancelEventArgs) Handles DataGridView1.CellBeginEdit
         '必要な情報をControl Property等から入手
-        Dim Xval As Integer = DataGridView1.CurrentCellAddress.X
-        Dim Yval As Integer = DataGridView1.CurrentCellAddress.Y
+        Dim col As Integer = DataGridView1.CurrentCellAddress.X
+        Dim row As Integer = DataGridView1.CurrentCellAddress.Y
 
         '現在の色を記録
-        OrgColorB = DataGridView1.Item(Xval, Yval).Style.BackColor
-        OrgColorF = DataGridView1.Item(Xval, Yval).Style.ForeColor
+        OrgColorB = DataGridView1.Item(col, row).Style.BackColor
+        OrgColorF = DataGridView1.Item(col, row).Style.ForeColor
 
         'セルの色を変える: 背景淡青色、文字濃青色
-        DataGridView1.Item(Xval, Yval).Style.BackColor = Color.Aqua
-        DataGridView1.Item(Xval, Yval).Style.ForeColor = Color.DarkBlue
+        DataGridView1.Item(col, row).Style.BackColor = Color.Aqua
+        DataGridView1.Item(col, row).Style.ForeColor = Color.DarkBlue
     End Sub
 
 
     Private Sub DataGridView1_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellEndEdit
-        Dim Xval As Integer = DataGridView1.CurrentCellAddress.X
-        Dim Yval As Integer = DataGridView1.CurrentCellAddress.Y
+        Dim col As Integer = DataGridView1.CurrentCellAddress.X
+        Dim row As Integer = DataGridView1.CurrentCellAddress.Y
 
         '色を元に戻す
-        DataGridView1.Item(Xval, Yval).Style.BackColor = OrgColorB
-        DataGridView1.Item(Xval, Yval).Style.ForeColor = OrgColorF
+        DataGridView1.Item(col, row).Style.BackColor = OrgColorB
+        DataGridView1.Item(col, row).Style.ForeColor = OrgColorF
 
     End Sub
 
     Private Sub btnInsert_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnInsert.Click
-        Dim Ival As Integer = DataGridView1.CurrentCell.RowIndex
-        Dim Val As Object = "0"
+        Dim row As Integer = DataGridView1.CurrentCell.RowIndex
         ' The new row goes above the current cell, with X "0" and the other cells empty. It
         ' therefore reads as all zeros and ends the data until its cells are filled.
-        DataGridView1.Rows.Insert(Ival, Val)
+        DataGridView1.Rows.Insert(row, "0")
     End Sub
 
 

@@ -502,14 +502,14 @@ Public Class FormLocate
 									Handles DataGridView1.CellBeginEdit
 
 		' CurrentCellAddress.X is the column and Y is the row, which matches Item(column, row).
-		Dim r As Integer = DataGridView1.CurrentCellAddress.X
-		Dim c As Integer = DataGridView1.CurrentCellAddress.Y
+		Dim col As Integer = DataGridView1.CurrentCellAddress.X
+		Dim row As Integer = DataGridView1.CurrentCellAddress.Y
 		' The cell's colours are saved here and restored in CellEndEdit. Only one cell's colours
 		' are held at a time.
-		OrgColorB = DataGridView1.Item(r, c).Style.BackColor
-		OrgColorF = DataGridView1.Item(r, c).Style.ForeColor
-		DataGridView1.Item(r, c).Style.BackColor = Color.Aqua
-		DataGridView1.Item(r, c).Style.ForeColor = Color.DarkBlue
+		OrgColorB = DataGridView1.Item(col, row).Style.BackColor
+		OrgColorF = DataGridView1.Item(col, row).Style.ForeColor
+		DataGridView1.Item(col, row).Style.BackColor = Color.Aqua
+		DataGridView1.Item(col, row).Style.ForeColor = Color.DarkBlue
 
 	End Sub
 
@@ -517,10 +517,10 @@ Public Class FormLocate
 										ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) _
 									Handles DataGridView1.CellEndEdit
 
-		Dim r As Integer = DataGridView1.CurrentCellAddress.X
-		Dim c As Integer = DataGridView1.CurrentCellAddress.Y
-		DataGridView1.Item(r, c).Style.BackColor = OrgColorB
-		DataGridView1.Item(r, c).Style.ForeColor = OrgColorF
+		Dim col As Integer = DataGridView1.CurrentCellAddress.X
+		Dim row As Integer = DataGridView1.CurrentCellAddress.Y
+		DataGridView1.Item(col, row).Style.BackColor = OrgColorB
+		DataGridView1.Item(col, row).Style.ForeColor = OrgColorF
 
 
 	End Sub
@@ -530,9 +530,8 @@ Public Class FormLocate
 		' The new row goes above the current row, with X set to "0" and Y and Z left empty. Until
 		' it is edited, that row reads as all zeros, so analysis, btnInputZ and FormClosing stop
 		' at it and ignore every row below.
-		Dim CurrNum As Integer = DataGridView1.CurrentCell.RowIndex
-		Dim fugou As Object = "0"
-		DataGridView1.Rows.Insert(CurrNum, fugou)
+		Dim row As Integer = DataGridView1.CurrentCell.RowIndex
+		DataGridView1.Rows.Insert(row, "0")
 	End Sub
 
 	'<編集>ボタン押下
