@@ -8,9 +8,9 @@ Partial Public Class FormCirDown
         Dim Zf As Double
         Dim ZUpStr As String
         Dim DwellsAll As String
-        Dim KnymBest As Double
-        Dim ArcMove As Double
-        Dim D2451 As Double = 1.41421356
+        Dim Approach45 As Double
+        Dim ApproachR As Double
+        Dim Root2 As Double = 1.41421356
         Try
             ' Nothing is written unless analysis(1) returns True.
             If analysis(1) = False Then
@@ -37,21 +37,21 @@ Partial Public Class FormCirDown
             Dim J As Integer
 
             '正---------------------------------------------------------------------------------
-            Dim x As StreamWriter = New StreamWriter(FilePath)
+            Dim sw As StreamWriter = New StreamWriter(FilePath)
 
-            x.WriteLine("%")
-            x.WriteLine("(CIRCLE CUT DEEP. Z IS UP  --G41)")
+            sw.WriteLine("%")
+            sw.WriteLine("(CIRCLE CUT DEEP. Z IS UP  --G41)")
             If Herical = 1 Then
-                x.WriteLine("(HERICAL CUT)")
+                sw.WriteLine("(HERICAL CUT)")
             Else
-                x.WriteLine("(CONSTANT INTERVAL CUT)")
+                sw.WriteLine("(CONSTANT INTERVAL CUT)")
             End If
             If DeepMode = 1 Then
-                x.WriteLine("(CUT DEEP INTERMITTENT MODE)")
+                sw.WriteLine("(CUT DEEP INTERMITTENT MODE)")
             End If
-            x.WriteLine("(------------------------------------------)")
-            x.WriteLine("(TOOL " & Format(CutD, "0.00") & " PAI  D" & Format(OfsD, "0") & ")")
-            x.WriteLine("(RAPID MOVE Z HEIGHT " & Format(RapidZ, "0.00") & ")")
+            sw.WriteLine("(------------------------------------------)")
+            sw.WriteLine("(TOOL " & Format(CutD, "0.00") & " PAI  D" & Format(OfsD, "0") & ")")
+            sw.WriteLine("(RAPID MOVE Z HEIGHT " & Format(RapidZ, "0.00") & ")")
 
             If DeepMode = 1 Then
                 If ZUpFlag = 1 Then
@@ -69,25 +69,25 @@ Partial Public Class FormCirDown
                 Else
                     DwellsAll = " NONE"
                 End If
-                x.WriteLine("(DEPTH AT 1 TIME: " & Format(DepthPich, "0.00") & "  Z UP POINT: " & ZUpStr & "  INSERT:" & DwellsAll & " )")
+                sw.WriteLine("(DEPTH AT 1 TIME: " & Format(DepthPich, "0.00") & "  Z UP POINT: " & ZUpStr & "  INSERT:" & DwellsAll & " )")
             End If
 
             ' G92 makes the current position X0 Y0 with Z equal to RapidZ, so the closing G00X0Y0
             ' returns to the start point. Otherwise the program starts with an absolute rapid to
             ' RapidZ.
             If G92 = 1 Then
-                x.WriteLine("G90G92X0Y0Z" & Format(RapidZ, "0.000"))
+                sw.WriteLine("G90G92X0Y0Z" & Format(RapidZ, "0.000"))
             Else
-                x.WriteLine("G90G00Z" & Format(RapidZ, "0.000"))
+                sw.WriteLine("G90G00Z" & Format(RapidZ, "0.000"))
                 If X0Y0 = 1 Then
-                    x.WriteLine("G00X0Y0")
+                    sw.WriteLine("G00X0Y0")
                 End If
             End If
 
-            x.WriteLine("S" & Format(Speed, "0"))
+            sw.WriteLine("S" & Format(Speed, "0"))
 
-            x.WriteLine("F" & Format(Feed, "0"))
-            x.WriteLine("M03")
+            sw.WriteLine("F" & Format(Feed, "0"))
+            sw.WriteLine("M03")
 
             For I = 0 To Num - 1
                 ' Columns 0 to 4 hold X, Y, top Z, diameter and depth. Rows 0 to Num-1 are read.
@@ -97,18 +97,18 @@ Partial Public Class FormCirDown
                 Dv = DataGridView1.Item(3, I).Value
                 Hv = DataGridView1.Item(4, I).Value
                 Rv = Dv / 2
-                ArcMove = Rv - MinusRr    '円をＭＶする距離
-                ' D2451 is the square root of 2, so KnymBest is the 45 degree X and Y share of
-                ' ArcMove. The lead-in point (Xv+KnymBest, Yv+MinusRr+KnymBest) lies ArcMove away
-                ' from the arc centre (Xv, Yv+MinusRr). Example: Dv 20 and MinusRr 4 give Rv 10,
-                ' ArcMove 6 and KnymBest about 4.243.
-                KnymBest = ArcMove / D2451
-                x.WriteLine("(----  NO " & Format(I + 1, "0") & "  ----)")
-                x.WriteLine("(X " & Format(Xv, "0.000") & "  Y " & Format(Yv, "0.000") & "  Z " & Format(Zv, "0.000") & ")")
-                x.WriteLine("(CIRCLE " & Format(Dv, "0.000") & " PAI  DEPTH " & Format(Hv, "0.000") & _
-                            "  APPROACH " & Format(ArcMove, "0.000") & " R)")
+                ApproachR = Rv - MinusRr    '円をＭＶする距離
+                ' Root2 is the square root of 2, so Approach45 is the 45 degree X and Y share of
+                ' ApproachR. The lead-in point (Xv+Approach45, Yv+MinusRr+Approach45) lies ApproachR
+                ' away from the arc centre (Xv, Yv+MinusRr). Example: Dv 20 and MinusRr 4 give Rv
+                ' 10, ApproachR 6 and Approach45 about 4.243.
+                Approach45 = ApproachR / Root2
+                sw.WriteLine("(----  NO " & Format(I + 1, "0") & "  ----)")
+                sw.WriteLine("(X " & Format(Xv, "0.000") & "  Y " & Format(Yv, "0.000") & "  Z " & Format(Zv, "0.000") & ")")
+                sw.WriteLine("(CIRCLE " & Format(Dv, "0.000") & " PAI  DEPTH " & Format(Hv, "0.000") & _
+                            "  APPROACH " & Format(ApproachR, "0.000") & " R)")
 
-                x.WriteLine("G00X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
+                sw.WriteLine("G00X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
                 ZPicth = Pitch
                 ZSS = DepthPich
                 ZNum = Zv
@@ -143,29 +143,29 @@ Partial Public Class FormCirDown
                         If G01Mode = 1 Then
                             ' ZFeed applies only to this plunge; the next line sets Feed again for
                             ' the contour moves.
-                            x.WriteLine("G01Z" & Format(Zf, "0.000") & "F" & Format(ZFeed, "0"))
-                            x.WriteLine("F" & Format(Feed, "0"))
+                            sw.WriteLine("G01Z" & Format(Zf, "0.000") & "F" & Format(ZFeed, "0"))
+                            sw.WriteLine("F" & Format(Feed, "0"))
                         Else
-                            x.WriteLine("G00Z" & Format(Zf, "0.000"))
+                            sw.WriteLine("G00Z" & Format(Zf, "0.000"))
                         End If
 
                         If ZFchange > 0 Then
-                            x.WriteLine("G01Z" & Format(ZNum, "0.000"))
+                            sw.WriteLine("G01Z" & Format(ZNum, "0.000"))
                         End If
 
                         If Herical = 1 Then
                             ' G41 with offset number OfsD is switched on during this straight
                             ' move, and G40 is switched off on the straight move back to the
                             ' centre. So the compensated path never starts or ends on an arc.
-                            x.WriteLine("G01G41X" & Format(Xv + KnymBest, "0.000") & "Y" & Format(Yv + MinusRr + KnymBest, "0.000") & "D" & Format(OfsD, "0"))
+                            sw.WriteLine("G01G41X" & Format(Xv + Approach45, "0.000") & "Y" & Format(Yv + MinusRr + Approach45, "0.000") & "D" & Format(OfsD, "0"))
                             ' The lead-in arc has its centre at (Xv, Yv+MinusRr) and radius
-                            ' ArcMove, and ends at the top of the hole (Xv, Yv+Rv). It only has a
+                            ' ApproachR, and ends at the top of the hole (Xv, Yv+Rv). It only has a
                             ' positive radius while MinusRr is less than Rv.
-                            x.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I" & Format(-1 * KnymBest, "0.000") & "J" & Format(-1 * KnymBest, "0.000"))
+                            sw.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I" & Format(-1 * Approach45, "0.000") & "J" & Format(-1 * Approach45, "0.000"))
                             While ZPicth <= ZSS
                                 ' Each full circle ends at the next depth, so the helix drops one
                                 ' step per turn.
-                                x.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-1 * Rv, "0.000") & "Z" & Format(Zv - ZPicth, "0.000"))
+                                sw.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-1 * Rv, "0.000") & "Z" & Format(Zv - ZPicth, "0.000"))
                                 ' Add Pitch while more than one Pitch remains, otherwise land
                                 ' exactly on ZSS; once ZPicth equals ZSS, adding Pitch ends the
                                 ' loop. Example with ZSS 5 and Pitch 2: passes at 2, 4 and 5.
@@ -182,21 +182,21 @@ Partial Public Class FormCirDown
                             End While
                             ' One more full circle at the final depth with no Z move, so the floor
                             ' is level after the ramp.
-                            x.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-1 * Rv, "0.000"))
-                            x.WriteLine("G03X" & Format(Xv - KnymBest, "0.000") & "Y" & Format(Yv + MinusRr + KnymBest, "0.000") & "I0J" & Format(-1 * ArcMove, "0.000"))
-                            x.WriteLine("G01G40X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
+                            sw.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-1 * Rv, "0.000"))
+                            sw.WriteLine("G03X" & Format(Xv - Approach45, "0.000") & "Y" & Format(Yv + MinusRr + Approach45, "0.000") & "I0J" & Format(-1 * ApproachR, "0.000"))
+                            sw.WriteLine("G01G40X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
 
                         Else
                             While ZPicth <= ZSS
                                 ' Stepped cut: plunge at the centre to each depth, then cut one
                                 ' full compensated contour there with its own lead-in and
                                 ' lead-out.
-                                x.WriteLine("G01Z" & Format(Zv - ZPicth, "0.000"))
-                                x.WriteLine("G01G41X" & Format(Xv + KnymBest, "0.000") & "Y" & Format(Yv + MinusRr + KnymBest, "0.000") & "D" & Format(OfsD, "0"))
-                                x.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I" & Format(-1 * KnymBest, "0.000") & "J" & Format(-1 * KnymBest, "0.000"))
-                                x.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-1 * Rv, "0.000"))
-                                x.WriteLine("G03X" & Format(Xv - KnymBest, "0.000") & "Y" & Format(Yv + MinusRr + KnymBest, "0.000") & "I0J" & Format(-1 * ArcMove, "0.000"))
-                                x.WriteLine("G01G40X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
+                                sw.WriteLine("G01Z" & Format(Zv - ZPicth, "0.000"))
+                                sw.WriteLine("G01G41X" & Format(Xv + Approach45, "0.000") & "Y" & Format(Yv + MinusRr + Approach45, "0.000") & "D" & Format(OfsD, "0"))
+                                sw.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I" & Format(-1 * Approach45, "0.000") & "J" & Format(-1 * Approach45, "0.000"))
+                                sw.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-1 * Rv, "0.000"))
+                                sw.WriteLine("G03X" & Format(Xv - Approach45, "0.000") & "Y" & Format(Yv + MinusRr + Approach45, "0.000") & "I0J" & Format(-1 * ApproachR, "0.000"))
+                                sw.WriteLine("G01G40X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
                                 If ZSS - ZPicth > Pitch Then
                                     ZPicth += Pitch
                                 Else
@@ -214,13 +214,13 @@ Partial Public Class FormCirDown
                         ' retract.
                         If ZSS < Hv Then
                             If ZUpFlag = 1 Then
-                                x.WriteLine("G00Z" & Format(Zv + Zup, "0.000"))
+                                sw.WriteLine("G00Z" & Format(Zv + Zup, "0.000"))
                             Else
-                                x.WriteLine("G00Z" & Format(RapidZ, "0.000"))
+                                sw.WriteLine("G00Z" & Format(RapidZ, "0.000"))
                             End If
                             If DwellFlag = 1 Then
                                 For J = 1 To ListCount
-                                    x.WriteLine(DwellStr(J))
+                                    sw.WriteLine(DwellStr(J))
                                 Next
                             End If
                         End If
@@ -247,23 +247,23 @@ Partial Public Class FormCirDown
                         Zf = Zv
                     End If
                     If G01Mode = 1 Then
-                        x.WriteLine("G01Z" & Format(Zf, "0.000") & "F" & Format(ZFeed, "0"))
-                        x.WriteLine("F" & Format(Feed, "0"))
+                        sw.WriteLine("G01Z" & Format(Zf, "0.000") & "F" & Format(ZFeed, "0"))
+                        sw.WriteLine("F" & Format(Feed, "0"))
                     Else
-                        x.WriteLine("G00Z" & Format(Zf, "0.000"))
+                        sw.WriteLine("G00Z" & Format(Zf, "0.000"))
                     End If
 
                     If ZFchange > 0 Then
-                        x.WriteLine("G01Z" & Format(Zv, "0.000"))
+                        sw.WriteLine("G01Z" & Format(Zv, "0.000"))
                     End If
 
                     ' A depth smaller than Pitch is cut in one step, as in intermittent mode.
                     If ZPicth > Hv Then ZPicth = Hv
                     If Herical = 1 Then
-                        x.WriteLine("G01G41X" & Format(Xv + KnymBest, "0.000") & "Y" & Format(Yv + MinusRr + KnymBest, "0.000") & "D" & Format(OfsD, "0"))
-                        x.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I" & Format(-1 * KnymBest, "0.000") & "J" & Format(-1 * KnymBest, "0.000"))
+                        sw.WriteLine("G01G41X" & Format(Xv + Approach45, "0.000") & "Y" & Format(Yv + MinusRr + Approach45, "0.000") & "D" & Format(OfsD, "0"))
+                        sw.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I" & Format(-1 * Approach45, "0.000") & "J" & Format(-1 * Approach45, "0.000"))
                         While ZPicth <= Hv
-                            x.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-1 * Rv, "0.000") & "Z" & Format(Zv - ZPicth, "0.000"))
+                            sw.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-1 * Rv, "0.000") & "Z" & Format(Zv - ZPicth, "0.000"))
                             If Hv - ZPicth > Pitch Then
                                 ZPicth += Pitch
                             Else
@@ -274,17 +274,17 @@ Partial Public Class FormCirDown
                                 End If
                             End If
                         End While
-                        x.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-1 * Rv, "0.000"))
-                        x.WriteLine("G03X" & Format(Xv - KnymBest, "0.000") & "Y" & Format(Yv + MinusRr + KnymBest, "0.000") & "I0J" & Format(-1 * ArcMove, "0.000"))
-                        x.WriteLine("G01G40X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
+                        sw.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-1 * Rv, "0.000"))
+                        sw.WriteLine("G03X" & Format(Xv - Approach45, "0.000") & "Y" & Format(Yv + MinusRr + Approach45, "0.000") & "I0J" & Format(-1 * ApproachR, "0.000"))
+                        sw.WriteLine("G01G40X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
                     Else
                         While ZPicth <= Hv
-                            x.WriteLine("G01Z" & Format(Zv - ZPicth, "0.000"))
-                            x.WriteLine("G01G41X" & Format(Xv + KnymBest, "0.000") & "Y" & Format(Yv + MinusRr + KnymBest, "0.000") & "D" & Format(OfsD, "0"))
-                            x.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I" & Format(-1 * KnymBest, "0.000") & "J" & Format(-1 * KnymBest, "0.000"))
-                            x.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-1 * Rv, "0.000"))
-                            x.WriteLine("G03X" & Format(Xv - KnymBest, "0.000") & "Y" & Format(Yv + MinusRr + KnymBest, "0.000") & "I0J" & Format(-1 * ArcMove, "0.000"))
-                            x.WriteLine("G01G40X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
+                            sw.WriteLine("G01Z" & Format(Zv - ZPicth, "0.000"))
+                            sw.WriteLine("G01G41X" & Format(Xv + Approach45, "0.000") & "Y" & Format(Yv + MinusRr + Approach45, "0.000") & "D" & Format(OfsD, "0"))
+                            sw.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I" & Format(-1 * Approach45, "0.000") & "J" & Format(-1 * Approach45, "0.000"))
+                            sw.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-1 * Rv, "0.000"))
+                            sw.WriteLine("G03X" & Format(Xv - Approach45, "0.000") & "Y" & Format(Yv + MinusRr + Approach45, "0.000") & "I0J" & Format(-1 * ApproachR, "0.000"))
+                            sw.WriteLine("G01G40X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
                             If Hv - ZPicth > Pitch Then
                                 ZPicth += Pitch
                             Else
@@ -301,48 +301,48 @@ Partial Public Class FormCirDown
 
                 ' Every hole ends at RapidZ, so the XY rapid to the next hole is made at that
                 ' height.
-                x.WriteLine("G00Z" & Format(RapidZ, "0.000"))
+                sw.WriteLine("G00Z" & Format(RapidZ, "0.000"))
             Next I
 
             ' Return to X0Y0 only when the start was made the origin by G92 or the program itself
             ' moved to X0Y0.
             If G92 = 1 Or X0Y0 = 1 Then
-                x.WriteLine("G00X0Y0")
+                sw.WriteLine("G00X0Y0")
             End If
 
-            x.WriteLine("M05")
-            x.WriteLine("M02")
-            x.WriteLine("%")
-            x.Close()
+            sw.WriteLine("M05")
+            sw.WriteLine("M02")
+            sw.WriteLine("%")
+            sw.Close()
 
             '副---------------------------------------------------------------------------------
-            Dim F As StreamWriter = New StreamWriter(FilePath2)
+            Dim sw2 As StreamWriter = New StreamWriter(FilePath2)
 
             ' First confirmation program: the same holes with lead-in, one full contour and
             ' lead-out at Zv only, with no descent and no depth steps.
-            F.WriteLine("%")
-            F.WriteLine("(CONFIRMATION.  CIRCLE CUT DEEP.  Z IS UP  --G41)")
+            sw2.WriteLine("%")
+            sw2.WriteLine("(CONFIRMATION.  CIRCLE CUT DEEP.  Z IS UP  --G41)")
             If Herical = 1 Then
-                F.WriteLine("(HERICAL CUT)")
+                sw2.WriteLine("(HERICAL CUT)")
             Else
-                F.WriteLine("(CONSTANT INTERVAL CUT)")
+                sw2.WriteLine("(CONSTANT INTERVAL CUT)")
             End If
 
-            F.WriteLine("(------------------------------------------)")
-            F.WriteLine("(TOOL " & Format(CutD, "0.00") & " PAI  D" & Format(OfsD, "0") & ")")
-            F.WriteLine("(RAPID MOVE Z HEIGHT " & Format(RapidZ, "0.00") & ")")
+            sw2.WriteLine("(------------------------------------------)")
+            sw2.WriteLine("(TOOL " & Format(CutD, "0.00") & " PAI  D" & Format(OfsD, "0") & ")")
+            sw2.WriteLine("(RAPID MOVE Z HEIGHT " & Format(RapidZ, "0.00") & ")")
             If G92 = 1 Then
-                F.WriteLine("G90G92X0Y0Z" & Format(RapidZ, "0.000"))
+                sw2.WriteLine("G90G92X0Y0Z" & Format(RapidZ, "0.000"))
             Else
-                F.WriteLine("G90G00Z" & Format(RapidZ, "0.000"))
+                sw2.WriteLine("G90G00Z" & Format(RapidZ, "0.000"))
                 If X0Y0 = 1 Then
-                    F.WriteLine("G00X0Y0")
+                    sw2.WriteLine("G00X0Y0")
                 End If
             End If
 
-            F.WriteLine("S" & Format(Speed, "0"))
-            F.WriteLine("F" & Format(Feed, "0"))
-            F.WriteLine("M03")
+            sw2.WriteLine("S" & Format(Speed, "0"))
+            sw2.WriteLine("F" & Format(Feed, "0"))
+            sw2.WriteLine("M03")
 
             For I = 0 To Num - 1
                 Xv = DataGridView1.Item(0, I).Value
@@ -351,8 +351,8 @@ Partial Public Class FormCirDown
                 Dv = DataGridView1.Item(3, I).Value
                 Hv = DataGridView1.Item(4, I).Value
                 Rv = Dv / 2
-                ArcMove = Rv - MinusRr
-                KnymBest = ArcMove / D2451
+                ApproachR = Rv - MinusRr
+                Approach45 = ApproachR / Root2
 
                 If ZFchange > 0 Then
                     Zf = Zv + ZFchange
@@ -360,77 +360,77 @@ Partial Public Class FormCirDown
                     Zf = Zv
                 End If
 
-                F.WriteLine("(----  NO " & Format(I + 1, "0") & "  ----)")
-                F.WriteLine("(X " & Format(Xv, "0.000") & "  Y " & Format(Yv, "0.000") & "  Z " & Format(Zv, "0.000") & ")")
-                F.WriteLine("(CIRCLE " & Format(Dv, "0.000") & " PAI  DEPTH " & Format(Hv, "0.000") & _
-                            "  APPROACH " & Format(ArcMove, "0.000") & " R)")
-                F.WriteLine("G00X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
+                sw2.WriteLine("(----  NO " & Format(I + 1, "0") & "  ----)")
+                sw2.WriteLine("(X " & Format(Xv, "0.000") & "  Y " & Format(Yv, "0.000") & "  Z " & Format(Zv, "0.000") & ")")
+                sw2.WriteLine("(CIRCLE " & Format(Dv, "0.000") & " PAI  DEPTH " & Format(Hv, "0.000") & _
+                            "  APPROACH " & Format(ApproachR, "0.000") & " R)")
+                sw2.WriteLine("G00X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
 
                 If G01Mode = 1 Then
-                    F.WriteLine("G01Z" & Format(Zf, "0.000") & "F" & Format(ZFeed, "0"))
-                    F.WriteLine("F" & Format(Feed, "0"))
+                    sw2.WriteLine("G01Z" & Format(Zf, "0.000") & "F" & Format(ZFeed, "0"))
+                    sw2.WriteLine("F" & Format(Feed, "0"))
                 Else
-                    F.WriteLine("G00Z" & Format(Zf, "0.000"))
+                    sw2.WriteLine("G00Z" & Format(Zf, "0.000"))
                 End If
 
                 If ZFchange > 0 Then
-                    F.WriteLine("G01Z" & Format(Zv, "0.000"))
+                    sw2.WriteLine("G01Z" & Format(Zv, "0.000"))
                 End If
 
                 ' Optional stop at each hole before the contour; M03 is given again after the
                 ' stop.
-                F.WriteLine("M01")
-                F.WriteLine("M03")
+                sw2.WriteLine("M01")
+                sw2.WriteLine("M03")
 
-                F.WriteLine("G01G41X" & Format(Xv + KnymBest, "0.000") & "Y" & Format(Yv + MinusRr + KnymBest, "0.000") & "D" & Format(OfsD, "0"))
-                F.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I" & Format(-1 * KnymBest, "0.000") & "J" & Format(-1 * KnymBest, "0.000"))
-                F.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-1 * Rv, "0.000"))
-                F.WriteLine("G03X" & Format(Xv - KnymBest, "0.000") & "Y" & Format(Yv + MinusRr + KnymBest, "0.000") & "I0J" & Format(-1 * ArcMove, "0.000"))
-                F.WriteLine("G01G40X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
+                sw2.WriteLine("G01G41X" & Format(Xv + Approach45, "0.000") & "Y" & Format(Yv + MinusRr + Approach45, "0.000") & "D" & Format(OfsD, "0"))
+                sw2.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I" & Format(-1 * Approach45, "0.000") & "J" & Format(-1 * Approach45, "0.000"))
+                sw2.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-1 * Rv, "0.000"))
+                sw2.WriteLine("G03X" & Format(Xv - Approach45, "0.000") & "Y" & Format(Yv + MinusRr + Approach45, "0.000") & "I0J" & Format(-1 * ApproachR, "0.000"))
+                sw2.WriteLine("G01G40X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
 
-                F.WriteLine("G00Z" & Format(RapidZ, "0.000"))
+                sw2.WriteLine("G00Z" & Format(RapidZ, "0.000"))
             Next I
 
             If G92 = 1 Or X0Y0 = 1 Then
-                F.WriteLine("G00X0Y0")
+                sw2.WriteLine("G00X0Y0")
             End If
 
-            F.WriteLine("M05")
-            F.WriteLine("M02")
-            F.WriteLine("%")
-            F.Close()
+            sw2.WriteLine("M05")
+            sw2.WriteLine("M02")
+            sw2.WriteLine("%")
+            sw2.Close()
 
             '再---------------------------------------------------------------------------------
 
-            Dim K As StreamWriter = New StreamWriter(FilePath3)
+            Dim sw3 As StreamWriter = New StreamWriter(FilePath3)
 
             ' Second confirmation program: like the main program without depth steps, but every
             ' hole goes to NumUp instead of its own depth Hv. The DEPTH in the header shows NumUp
             ' too.
-            K.WriteLine("%")
-            K.WriteLine("(CONFIRMATION2.  CIRCLE CUT DEEP. Z IS UP  --G41)")
+            sw3.WriteLine("%")
+            sw3.WriteLine("(CONFIRMATION2.  CIRCLE CUT DEEP. Z IS UP  --G41)")
             If Herical = 1 Then
-                K.WriteLine("(HERICAL CUT)")
+                sw3.WriteLine("(HERICAL CUT)")
             Else
-                K.WriteLine("(CONSTANT INTERVAL CUT)")
+                sw3.WriteLine("(CONSTANT INTERVAL CUT)")
             End If
 
-            K.WriteLine("(------------------------------------------)")
-            K.WriteLine("(TOOL " & Format(CutD, "0.00") & " PAI  D" & Format(OfsD, "0") & ")")
-            K.WriteLine("(RAPID MOVE Z HEIGHT " & Format(RapidZ, "0.00") & ")")
+            sw3.WriteLine("(------------------------------------------)")
+            sw3.WriteLine("(TOOL " & Format(CutD, "0.00") & " PAI  D" & Format(OfsD, "0") & ")")
+            sw3.WriteLine("(RAPID MOVE Z HEIGHT " & Format(RapidZ, "0.00") & ")")
 
             If G92 = 1 Then
-                K.WriteLine("G90G92X0Y0Z" & Format(RapidZ, "0.000"))
+                sw3.WriteLine("G90G92X0Y0Z" & Format(RapidZ, "0.000"))
             Else
-                K.WriteLine("G90G00Z" & Format(RapidZ, "0.000"))
+                sw3.WriteLine("G90G00Z" & Format(RapidZ, "0.000"))
                 If X0Y0 = 1 Then
-                    K.WriteLine("G00X0Y0")
+                    sw3.WriteLine("G00X0Y0")
                 End If
             End If
 
-            K.WriteLine("S" & Format(Speed, "0"))
-            K.WriteLine("F" & Format(Feed, "0"))
-            K.WriteLine("M03")
+            sw3.WriteLine("S" & Format(Speed, "0"))
+            sw3.WriteLine("F" & Format(Feed, "0"))
+            sw3.WriteLine("M03")
 
             For I = 0 To Num - 1
                 Xv = DataGridView1.Item(0, I).Value
@@ -439,14 +439,14 @@ Partial Public Class FormCirDown
                 Dv = DataGridView1.Item(3, I).Value
                 Hv = DataGridView1.Item(4, I).Value
                 Rv = Dv / 2
-                ArcMove = Rv - MinusRr
-                KnymBest = ArcMove / D2451
-                K.WriteLine("(----  NO " & Format(I + 1, "0") & "  ----)")
-                K.WriteLine("(X " & Format(Xv, "0.000") & "  Y " & Format(Yv, "0.000") & "  Z " & Format(Zv, "0.000") & ")")
-                K.WriteLine("(CIRCLE " & Format(Dv, "0.000") & " PAI  DEPTH " & Format(NumUp, "0.000") & _
-                            "  APPROACH " & Format(ArcMove, "0.000") & " R)")
+                ApproachR = Rv - MinusRr
+                Approach45 = ApproachR / Root2
+                sw3.WriteLine("(----  NO " & Format(I + 1, "0") & "  ----)")
+                sw3.WriteLine("(X " & Format(Xv, "0.000") & "  Y " & Format(Yv, "0.000") & "  Z " & Format(Zv, "0.000") & ")")
+                sw3.WriteLine("(CIRCLE " & Format(Dv, "0.000") & " PAI  DEPTH " & Format(NumUp, "0.000") & _
+                            "  APPROACH " & Format(ApproachR, "0.000") & " R)")
 
-                K.WriteLine("G00X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
+                sw3.WriteLine("G00X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
 
                 ZPicth = Pitch
                 If ZFchange > 0 Then
@@ -455,22 +455,22 @@ Partial Public Class FormCirDown
                     Zf = Zv
                 End If
                 If G01Mode = 1 Then
-                    K.WriteLine("G01Z" & Format(Zf, "0.000") & "F" & Format(ZFeed, "0"))
-                    K.WriteLine("F" & Format(Feed, "0"))
+                    sw3.WriteLine("G01Z" & Format(Zf, "0.000") & "F" & Format(ZFeed, "0"))
+                    sw3.WriteLine("F" & Format(Feed, "0"))
                 Else
-                    K.WriteLine("G00Z" & Format(Zf, "0.000"))
+                    sw3.WriteLine("G00Z" & Format(Zf, "0.000"))
                 End If
 
                 If ZFchange > 0 Then
-                    K.WriteLine("G01Z" & Format(Zv, "0.000"))
+                    sw3.WriteLine("G01Z" & Format(Zv, "0.000"))
                 End If
 
                 If ZPicth > NumUp Then ZPicth = NumUp
                 If Herical = 1 Then
-                    K.WriteLine("G01G41X" & Format(Xv + KnymBest, "0.000") & "Y" & Format(Yv + MinusRr + KnymBest, "0.000") & "D" & Format(OfsD, "0"))
-                    K.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I" & Format(-1 * KnymBest, "0.000") & "J" & Format(-1 * KnymBest, "0.000"))
+                    sw3.WriteLine("G01G41X" & Format(Xv + Approach45, "0.000") & "Y" & Format(Yv + MinusRr + Approach45, "0.000") & "D" & Format(OfsD, "0"))
+                    sw3.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I" & Format(-1 * Approach45, "0.000") & "J" & Format(-1 * Approach45, "0.000"))
                     While ZPicth <= NumUp
-                        K.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-1 * Rv, "0.000") & "Z" & Format(Zv - ZPicth, "0.000"))
+                        sw3.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-1 * Rv, "0.000") & "Z" & Format(Zv - ZPicth, "0.000"))
                         If NumUp - ZPicth > Pitch Then
                             ZPicth += Pitch
                         Else
@@ -481,18 +481,18 @@ Partial Public Class FormCirDown
                             End If
                         End If
                     End While
-                    K.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-1 * Rv, "0.000"))
-                    K.WriteLine("G03X" & Format(Xv - KnymBest, "0.000") & "Y" & Format(Yv + MinusRr + KnymBest, "0.000") & "I0J" & Format(-1 * ArcMove, "0.000"))
-                    K.WriteLine("G01G40X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
+                    sw3.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-1 * Rv, "0.000"))
+                    sw3.WriteLine("G03X" & Format(Xv - Approach45, "0.000") & "Y" & Format(Yv + MinusRr + Approach45, "0.000") & "I0J" & Format(-1 * ApproachR, "0.000"))
+                    sw3.WriteLine("G01G40X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
 
                 Else
                     While ZPicth <= NumUp
-                        K.WriteLine("G01Z" & Format(Zv - ZPicth, "0.000"))
-                        K.WriteLine("G01G41X" & Format(Xv + KnymBest, "0.000") & "Y" & Format(Yv + MinusRr + KnymBest, "0.000") & "D" & Format(OfsD, "0"))
-                        K.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I" & Format(-1 * KnymBest, "0.000") & "J" & Format(-1 * KnymBest, "0.000"))
-                        K.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-1 * Rv, "0.000"))
-                        K.WriteLine("G03X" & Format(Xv - KnymBest, "0.000") & "Y" & Format(Yv + MinusRr + KnymBest, "0.000") & "I0J" & Format(-1 * ArcMove, "0.000"))
-                        K.WriteLine("G01G40X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
+                        sw3.WriteLine("G01Z" & Format(Zv - ZPicth, "0.000"))
+                        sw3.WriteLine("G01G41X" & Format(Xv + Approach45, "0.000") & "Y" & Format(Yv + MinusRr + Approach45, "0.000") & "D" & Format(OfsD, "0"))
+                        sw3.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I" & Format(-1 * Approach45, "0.000") & "J" & Format(-1 * Approach45, "0.000"))
+                        sw3.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-1 * Rv, "0.000"))
+                        sw3.WriteLine("G03X" & Format(Xv - Approach45, "0.000") & "Y" & Format(Yv + MinusRr + Approach45, "0.000") & "I0J" & Format(-1 * ApproachR, "0.000"))
+                        sw3.WriteLine("G01G40X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
                         If NumUp - ZPicth > Pitch Then
                             ZPicth += Pitch
                         Else
@@ -505,17 +505,17 @@ Partial Public Class FormCirDown
                     End While
                 End If
 
-                K.WriteLine("G00Z" & Format(RapidZ, "0.000"))
+                sw3.WriteLine("G00Z" & Format(RapidZ, "0.000"))
             Next I
 
             If G92 = 1 Or X0Y0 = 1 Then
-                K.WriteLine("G00X0Y0")
+                sw3.WriteLine("G00X0Y0")
             End If
 
-            K.WriteLine("M05")
-            K.WriteLine("M02")
-            K.WriteLine("%")
-            K.Close()
+            sw3.WriteLine("M05")
+            sw3.WriteLine("M02")
+            sw3.WriteLine("%")
+            sw3.Close()
 
 
             If English = True Then

@@ -16,8 +16,8 @@ Partial Public Class FormCirDownC
         Dim Code As String
         Dim Code2 As String
 
-        Dim MK As Double
-        Dim mK2 As Double
+        Dim ApproachR As Double
+        Dim Approach45 As Double
 
 
         Dim A1 As Double
@@ -32,7 +32,7 @@ Partial Public Class FormCirDownC
 
         ' This is the square root of two. Dividing a radius by it gives the equal X and Y offsets
         ' of the 45-degree point on that radius.
-        Dim Boad As Double = 1.41421356
+        Dim Root2 As Double = 1.41421356
 
         Try
 
@@ -56,18 +56,18 @@ Partial Public Class FormCirDownC
 
             ' The files are written one after another. An exception shows only its message, and
             ' files already closed keep their new content.
-            Dim Dd As System.IO.StreamWriter = New System.IO.StreamWriter(FilePath)
-            Dd.WriteLine("%")
-            Dd.WriteLine("(CIRCLE CUT DEEP. Z IS UP  --TOOL CENTER)")
+            Dim sw As System.IO.StreamWriter = New System.IO.StreamWriter(FilePath)
+            sw.WriteLine("%")
+            sw.WriteLine("(CIRCLE CUT DEEP. Z IS UP  --TOOL CENTER)")
             If Herical = 1 Then
-                Dd.WriteLine("(HERICAL CUT)")
+                sw.WriteLine("(HERICAL CUT)")
             Else
-                Dd.WriteLine("(CONSTANT INTERVAL CUT)")
+                sw.WriteLine("(CONSTANT INTERVAL CUT)")
             End If
-            If DeepMode = 1 Then Dd.WriteLine("(CUT DEEP INTERMITTENT MODE)")
-            Dd.WriteLine("(------------------------------------------)")
-            Dd.WriteLine("(TOOL " & Format(CutD, "0.00") & " PAI  LEFT FOR FINISH " & Format(SiageSiro, "0.00") & " MM)")
-            Dd.WriteLine("(RAPID MOVE Z HEIGHT " & Format(RapidZ, "0.00") & ")")
+            If DeepMode = 1 Then sw.WriteLine("(CUT DEEP INTERMITTENT MODE)")
+            sw.WriteLine("(------------------------------------------)")
+            sw.WriteLine("(TOOL " & Format(CutD, "0.00") & " PAI  LEFT FOR FINISH " & Format(SiageSiro, "0.00") & " MM)")
+            sw.WriteLine("(RAPID MOVE Z HEIGHT " & Format(RapidZ, "0.00") & ")")
             ' The header records the retract height and the dwell lines that deep mode inserts
             ' between segments.
             If DeepMode = 1 Then
@@ -85,21 +85,21 @@ Partial Public Class FormCirDownC
                     Code2 = " NONE"
                 End If
 
-                Dd.WriteLine("(DEPTH AT 1 TIME: " & Format(DepthPich, "0.00") & "  Z UP POINT: " & Code & "  INSERT:" & Code2 & " )")
+                sw.WriteLine("(DEPTH AT 1 TIME: " & Format(DepthPich, "0.00") & "  Z UP POINT: " & Code & "  INSERT:" & Code2 & " )")
             End If
 
             ' With G92, the current position becomes X0 Y0 at Z RapidZ. Otherwise the program
             ' rapids to RapidZ and, when X0Y0 is set, to the origin. The end of each program
             ' returns to X0 Y0 in either case.
             If G92 = 1 Then
-                Dd.WriteLine("G90G92X0Y0Z" & Format(RapidZ, "0.000"))
+                sw.WriteLine("G90G92X0Y0Z" & Format(RapidZ, "0.000"))
             Else
-                Dd.WriteLine("G90G00Z" & Format(RapidZ, "0.000"))
-                If X0Y0 = 1 Then Dd.WriteLine("G00X0Y0")
+                sw.WriteLine("G90G00Z" & Format(RapidZ, "0.000"))
+                If X0Y0 = 1 Then sw.WriteLine("G00X0Y0")
             End If
-            Dd.WriteLine("S" & Format(Speed, "0"))
-            Dd.WriteLine("F" & Format(Feed, "0"))
-            Dd.WriteLine("M03")
+            sw.WriteLine("S" & Format(Speed, "0"))
+            sw.WriteLine("F" & Format(Feed, "0"))
+            sw.WriteLine("M03")
 
             ' Columns 0 to 4 hold X, Y, top Z, diameter and depth. Z is up, so every cut level is
             ' Zv minus a positive depth.
@@ -114,12 +114,13 @@ Partial Public Class FormCirDownC
                 ' finish allowance. Example: Dv 20, CutR 5 and SiageSiro 0.2 give 4.8.
                 Rv = (Dv / 2) - CutR - SiageSiro
 
-                MK = Rv - MinusRr       'ＭＩＮＵＳしてＲしたものアプローチ
+                ApproachR = Rv - MinusRr       'ＭＩＮＵＳしてＲしたものアプローチ
 
-                ' The approach starts at 45 degrees on a circle of radius MK centred MinusRr above
-                ' the hole centre, and the arc from there meets the cutting circle at its top
-                ' point. Example: Rv 4.8 and MinusRr 1 give MK 3.8 and mk2 about 2.687.
-                mk2 = MK / Boad             '2011/03/15 追加  修正
+                ' The approach starts at 45 degrees on a circle of radius ApproachR centred MinusRr
+                ' above the hole centre, and the arc from there meets the cutting circle at its top
+                ' point. Example: Rv 4.8 and MinusRr 1 give ApproachR 3.8 and Approach45 about
+                ' 2.687.
+                Approach45 = ApproachR / Root2             '2011/03/15 追加  修正
 
 
                 ' Ss and Ss1 drive the centre clearing. Rings step inward from Rv by Ss1 = CutD -
@@ -138,11 +139,11 @@ Partial Public Class FormCirDownC
                 End If
 
 
-                Dd.WriteLine("(----  NO " & Format((N + 1), "0") & "  ----)")
-                Dd.WriteLine("(X " & Format(Xv, "0.000") & "  Y " & Format(Yv, "0.000") & "  Z " & Format(Zv, "0.000") & ")")
-                Dd.WriteLine("(CIRCLE " & Format(Dv, "0.000") & " PAI  DEPTH " & Format(Hv, "0.000") & "  APPROACH " & Format(MK, "0.000") & " R)")
+                sw.WriteLine("(----  NO " & Format((N + 1), "0") & "  ----)")
+                sw.WriteLine("(X " & Format(Xv, "0.000") & "  Y " & Format(Yv, "0.000") & "  Z " & Format(Zv, "0.000") & ")")
+                sw.WriteLine("(CIRCLE " & Format(Dv, "0.000") & " PAI  DEPTH " & Format(Hv, "0.000") & "  APPROACH " & Format(ApproachR, "0.000") & " R)")
 
-                Dd.WriteLine("G00X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
+                sw.WriteLine("G00X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
 
                 SiagePitch = Pitch
 
@@ -186,13 +187,13 @@ Partial Public Class FormCirDownC
                         ' F is modal, so after the Z approach at ZFeed the cutting feed is
                         ' restated on its own line. Without it the circles would run at ZFeed.
                         If G01Mode = 1 Then
-                            Dd.WriteLine("G01Z" & Format(Zup4, "0.000") & "F" & Format(ZFeed, "0"))
-                            Dd.WriteLine("F" & Format(Feed, "0"))    '改行ＯＫ．
+                            sw.WriteLine("G01Z" & Format(Zup4, "0.000") & "F" & Format(ZFeed, "0"))
+                            sw.WriteLine("F" & Format(Feed, "0"))    '改行ＯＫ．
                         Else
-                            Dd.WriteLine("G00Z" & Format(Zup4, "0.000"))
+                            sw.WriteLine("G00Z" & Format(Zup4, "0.000"))
                         End If
                         If ZFchange > 0 Then
-                            Dd.WriteLine("G01Z" & Format(Depth3, "0.000"))
+                            sw.WriteLine("G01Z" & Format(Depth3, "0.000"))
                         End If
 
 
@@ -202,15 +203,15 @@ Partial Public Class FormCirDownC
                         If Herical = 1 Then
 
 
-                            Dd.WriteLine("G01X" & Format(Xv + mk2, "0.000") & "Y" & Format(Yv + MinusRr + mk2, "0.000"))
-                            Dd.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I" & Format(-mk2, "0.000") & "J" & Format(-mk2, "0.000"))
+                            sw.WriteLine("G01X" & Format(Xv + Approach45, "0.000") & "Y" & Format(Yv + MinusRr + Approach45, "0.000"))
+                            sw.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I" & Format(-Approach45, "0.000") & "J" & Format(-Approach45, "0.000"))
 
 
                             While SiagePitch <= Depth
                                 ' This is one full counter-clockwise turn from the top point back
                                 ' to itself, with the centre Rv below, while Z falls to Zv -
                                 ' SiagePitch. Each turn ramps down by Pitch or by the remainder.
-                                Dd.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-Rv, "0.000") & "Z" & Format(Zv - SiagePitch, "0.000"))
+                                sw.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-Rv, "0.000") & "Z" & Format(Zv - SiagePitch, "0.000"))
 
                                 If NokoriFlag = True Then
                                     A1 = Ss          '1.46
@@ -223,12 +224,12 @@ Partial Public Class FormCirDownC
                                             A2 = A2 - Ss1
                                             A1 = A1 - Ss1
 
-                                            Dd.WriteLine("G01X" & Format(Xv, "0.000") & "Y" & Format(Yv + A2, "0.000"))
-                                            Dd.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + A2, "0.000") & "I0J" & Format(-A2, "0.000"))
+                                            sw.WriteLine("G01X" & Format(Xv, "0.000") & "Y" & Format(Yv + A2, "0.000"))
+                                            sw.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + A2, "0.000") & "I0J" & Format(-A2, "0.000"))
                                         Else
 
 
-                                            Dd.WriteLine("G01X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000")) 'センターに戻る．
+                                            sw.WriteLine("G01X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000")) 'センターに戻る．
                                             Exit While   '’おおもとのＷＨＡＬＥに戻る
                                         End If
                                     End While
@@ -236,7 +237,7 @@ Partial Public Class FormCirDownC
                                     ' ring when the scan stopped on InCircle, to the top point.
                                     ' This way the next helical turn starts where the last one
                                     ' ended.
-                                    Dd.WriteLine("G01X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000")) 'センターによるあえず戻って該当半径の外周へ
+                                    sw.WriteLine("G01X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000")) 'センターによるあえず戻って該当半径の外周へ
                                 End If
 
                                 'ここが端数の考慮．端数の時は、その数値で割り込む
@@ -253,24 +254,24 @@ Partial Public Class FormCirDownC
 
                             ' A flat turn at full depth removes the ramp left by the last helical
                             ' turn before the exit arc.
-                            Dd.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-Rv, "0.000"))
+                            sw.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-Rv, "0.000"))
 
                             ' The exit arc mirrors the approach. It has the same centre MinusRr
                             ' above the hole centre, ends at the 45-degree point on the left, and
                             ' is followed by a straight move back to the centre.
-                            Dd.WriteLine("G03X" & Format(Xv - mk2, "0.000") & "Y" & Format(Yv + MinusRr + mk2, "0.000") & "I0J" & Format(-MK, "0.000"))
-                            Dd.WriteLine("G01X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
+                            sw.WriteLine("G03X" & Format(Xv - Approach45, "0.000") & "Y" & Format(Yv + MinusRr + Approach45, "0.000") & "I0J" & Format(-ApproachR, "0.000"))
+                            sw.WriteLine("G01X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
                             GoTo 22
 
 
                         End If
                         GoTo 20
 
-10:                     Dd.WriteLine("G01Z" & Format(Zv - SiagePitch, "0.000"))
+10:                     sw.WriteLine("G01Z" & Format(Zv - SiagePitch, "0.000"))
 
-                        Dd.WriteLine("G01X" & Format(Xv + mk2, "0.000") & "Y" & Format(Yv + MinusRr + mk2, "0.000"))
-                        Dd.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I" & Format(-mk2, "0.000") & "J" & Format(-mk2, "0.000"))
-                        Dd.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-Rv, "0.000"))
+                        sw.WriteLine("G01X" & Format(Xv + Approach45, "0.000") & "Y" & Format(Yv + MinusRr + Approach45, "0.000"))
+                        sw.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I" & Format(-Approach45, "0.000") & "J" & Format(-Approach45, "0.000"))
+                        sw.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-Rv, "0.000"))
 
                         ' The extra Ss check sends the tool out by the exit arc when no ring fits.
                         ' When at least one ring is cut, the rings end at the centre and no exit
@@ -285,18 +286,18 @@ Partial Public Class FormCirDownC
                                 If A1 > Ss1 / 2 Then
                                     A2 = A2 - Ss1
                                     A1 = A1 - Ss1
-                                    Dd.WriteLine("G01X" & Format(Xv, "0.000") & "Y" & Format(Yv + A2, "0.000"))
-                                    Dd.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + A2, "0.000") & "I0J" & Format(-A2, "0.000"))
+                                    sw.WriteLine("G01X" & Format(Xv, "0.000") & "Y" & Format(Yv + A2, "0.000"))
+                                    sw.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + A2, "0.000") & "I0J" & Format(-A2, "0.000"))
                                 Else
                                     Exit While   '’おおもとのＷＨＡＬＥに戻る
                                 End If
                             End While
-                            Dd.WriteLine("G01X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
+                            sw.WriteLine("G01X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
 
                         Else
 
-                            Dd.WriteLine("G03X" & Format(Xv - mk2, "0.000") & "Y" & Format(Yv + MinusRr + mk2, "0.000") & "I0J" & Format(-MK, "0.000"))
-                            Dd.WriteLine("G01X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
+                            sw.WriteLine("G03X" & Format(Xv - Approach45, "0.000") & "Y" & Format(Yv + MinusRr + Approach45, "0.000") & "I0J" & Format(-ApproachR, "0.000"))
+                            sw.WriteLine("G01X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
 
                         End If
 
@@ -321,15 +322,15 @@ Partial Public Class FormCirDownC
                         ' retract.
                         If Depth < Hv Then
                             If ZUpFlag = 1 Then
-                                Dd.WriteLine("G00Z" & Format(Zv + Zup, "0.000"))
+                                sw.WriteLine("G00Z" & Format(Zv + Zup, "0.000"))
                             Else
-                                Dd.WriteLine("G00Z" & Format(RapidZ, "0.000"))
+                                sw.WriteLine("G00Z" & Format(RapidZ, "0.000"))
                             End If
                             ' DwellStr is read from index 1 to ListCount, the same range listed in
                             ' the header.
                             If DwellFlag = 1 Then
                                 For I = 1 To ListCount
-                                    Dd.WriteLine(DwellStr(I))
+                                    sw.WriteLine(DwellStr(I))
                                 Next I
                             End If
                         End If
@@ -360,23 +361,23 @@ Partial Public Class FormCirDownC
                         Zup4 = Zv
                     End If
                     If G01Mode = 1 Then
-                        Dd.WriteLine("G01Z" & Format(Zup4, "0.000") & "F" & Format(ZFeed, "0"))
-                        Dd.WriteLine("F" & Format(Feed, "0"))    '改行ＯＫ．
+                        sw.WriteLine("G01Z" & Format(Zup4, "0.000") & "F" & Format(ZFeed, "0"))
+                        sw.WriteLine("F" & Format(Feed, "0"))    '改行ＯＫ．
                     Else
-                        Dd.WriteLine("G00Z" & Format(Zup4, "0.000"))
+                        sw.WriteLine("G00Z" & Format(Zup4, "0.000"))
                     End If
                     If ZFchange > 0 Then
-                        Dd.WriteLine("G01Z" & Format(Zv, "0.000"))
+                        sw.WriteLine("G01Z" & Format(Zv, "0.000"))
                     End If
 
                     ' A depth smaller than Pitch is cut in one step, as in intermittent mode.
                     If SiagePitch > Hv Then SiagePitch = Hv
                     If Herical = 1 Then
-                        Dd.WriteLine("G01X" & Format(Xv + mk2, "0.000") & "Y" & Format(Yv + MinusRr + mk2, "0.000"))
-                        Dd.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I" & Format(-mk2, "0.000") & "J" & Format(-mk2, "0.000"))
+                        sw.WriteLine("G01X" & Format(Xv + Approach45, "0.000") & "Y" & Format(Yv + MinusRr + Approach45, "0.000"))
+                        sw.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I" & Format(-Approach45, "0.000") & "J" & Format(-Approach45, "0.000"))
 
                         While SiagePitch <= Hv
-                            Dd.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-Rv, "0.000") & "Z" & Format(Zv - SiagePitch, "0.000"))
+                            sw.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-Rv, "0.000") & "Z" & Format(Zv - SiagePitch, "0.000"))
                             If NokoriFlag = True Then
                                 A1 = Ss          '1.46
 
@@ -387,16 +388,16 @@ Partial Public Class FormCirDownC
                                         A2 = A2 - Ss1
                                         A1 = A1 - Ss1
 
-                                        Dd.WriteLine("G01X" & Format(Xv, "0.000") & "Y" & Format(Yv + A2, "0.000"))
-                                        Dd.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + A2, "0.000") & "I0J" & Format(-A2, "0.000"))
+                                        sw.WriteLine("G01X" & Format(Xv, "0.000") & "Y" & Format(Yv + A2, "0.000"))
+                                        sw.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + A2, "0.000") & "I0J" & Format(-A2, "0.000"))
                                     Else
 
-                                        Dd.WriteLine("G01X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000")) 'センターに戻る．
+                                        sw.WriteLine("G01X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000")) 'センターに戻る．
                                         Exit While   '’おおもとのＷＨＡＬＥに戻る
                                     End If
 
                                 End While
-                                Dd.WriteLine("G01X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000")) 'センターによるあえず戻って該当半径の外周へ
+                                sw.WriteLine("G01X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000")) 'センターによるあえず戻って該当半径の外周へ
                             End If
 
                             If Hv - SiagePitch > Pitch Then
@@ -408,9 +409,9 @@ Partial Public Class FormCirDownC
                             End If
 
                         End While
-                        Dd.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-Rv, "0.000"))
-                        Dd.WriteLine("G03X" & Format(Xv - mk2, "0.000") & "Y" & Format(Yv + MinusRr + mk2, "0.000") & "I0J" & Format(-MK, "0.000"))
-                        Dd.WriteLine("G01X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
+                        sw.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-Rv, "0.000"))
+                        sw.WriteLine("G03X" & Format(Xv - Approach45, "0.000") & "Y" & Format(Yv + MinusRr + Approach45, "0.000") & "I0J" & Format(-ApproachR, "0.000"))
+                        sw.WriteLine("G01X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
                         ' The G00 to RapidZ at label 9999 ends every hole on both paths.
                         GoTo 9999
 
@@ -418,11 +419,11 @@ Partial Public Class FormCirDownC
                     End If
                     GoTo 40
 
-30:                 Dd.WriteLine("G01Z" & Format(Zv - SiagePitch, "0.000"))
-                    Dd.WriteLine("G01X" & Format(Xv + mk2, "0.000") & "Y" & Format(Yv + MinusRr + mk2, "0.000"))
+30:                 sw.WriteLine("G01Z" & Format(Zv - SiagePitch, "0.000"))
+                    sw.WriteLine("G01X" & Format(Xv + Approach45, "0.000") & "Y" & Format(Yv + MinusRr + Approach45, "0.000"))
 
-                    Dd.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I" & Format(-mk2, "0.000") & "J" & Format(-mk2, "0.000"))
-                    Dd.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-Rv, "0.000"))
+                    sw.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I" & Format(-Approach45, "0.000") & "J" & Format(-Approach45, "0.000"))
+                    sw.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-Rv, "0.000"))
 
                     '中心による
                     If NokoriFlag = True And Ss > (Ss1 / 2) Then
@@ -434,20 +435,20 @@ Partial Public Class FormCirDownC
                             If A1 > Ss1 / 2 Then
                                 A2 = A2 - Ss1
                                 A1 = A1 - Ss1
-                                Dd.WriteLine("G01X" & Format(Xv, "0.000") & "Y" & Format(Yv + A2, "0.000"))
-                                Dd.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + A2, "0.000") & "I0J" & Format(-A2, "0.000"))
+                                sw.WriteLine("G01X" & Format(Xv, "0.000") & "Y" & Format(Yv + A2, "0.000"))
+                                sw.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + A2, "0.000") & "I0J" & Format(-A2, "0.000"))
                             Else
 
                                 Exit While   '’おおもとのＷＨＡＬＥに戻る
                             End If
                         End While
-                        Dd.WriteLine("G01X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
+                        sw.WriteLine("G01X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
 
                     Else
 
-                        Dd.WriteLine("G03X" & Format(Xv - mk2, "0.000") & "Y" & Format(Yv + MinusRr + mk2, "0.000") & "I0J" & Format(-MK, "0.000"))
+                        sw.WriteLine("G03X" & Format(Xv - Approach45, "0.000") & "Y" & Format(Yv + MinusRr + Approach45, "0.000") & "I0J" & Format(-ApproachR, "0.000"))
 
-                        Dd.WriteLine("G01X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
+                        sw.WriteLine("G01X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
 
                     End If
 
@@ -466,39 +467,39 @@ Partial Public Class FormCirDownC
 
                 End If
 
-9999:           Dd.WriteLine("G00Z" & Format(RapidZ, "0.000"))
+9999:           sw.WriteLine("G00Z" & Format(RapidZ, "0.000"))
             Next
 
-            If G92 = 1 Or X0Y0 = 1 Then Dd.WriteLine("G00X0Y0")
-            Dd.WriteLine("M05")
-            Dd.WriteLine("M02")
-            Dd.WriteLine("%")
-            Dd.Close()
+            If G92 = 1 Or X0Y0 = 1 Then sw.WriteLine("G00X0Y0")
+            sw.WriteLine("M05")
+            sw.WriteLine("M02")
+            sw.WriteLine("%")
+            sw.Close()
 
 
             ' In the first check program, each hole is traced once at its top Z with no depth. The
             ' program stops on M01 and restarts the spindle before moving, so the path can be seen
             ' before cutting.
-            Dd = New System.IO.StreamWriter(FilePath2)
-            Dd.WriteLine("%")
-            Dd.WriteLine("(CONFIRMATION.  CIRCLE CUT DEEP.  Z IS UP  --TOOL CENTER)")
+            sw = New System.IO.StreamWriter(FilePath2)
+            sw.WriteLine("%")
+            sw.WriteLine("(CONFIRMATION.  CIRCLE CUT DEEP.  Z IS UP  --TOOL CENTER)")
             If Herical = 1 Then
-                Dd.WriteLine("(HERICAL CUT)")
+                sw.WriteLine("(HERICAL CUT)")
             Else
-                Dd.WriteLine("(CONSTANT INTERVAL CUT)")
+                sw.WriteLine("(CONSTANT INTERVAL CUT)")
             End If
-            Dd.WriteLine("(------------------------------------------)")
-            Dd.WriteLine("(TOOL " & Format(CutD, "0.00") & " PAI  LEFT FOR FINISH " & Format(SiageSiro, "0.00") & " MM)")
-            Dd.WriteLine("(RAPID MOVE Z HEIGHT " & Format(RapidZ, "0.00") & ")")
+            sw.WriteLine("(------------------------------------------)")
+            sw.WriteLine("(TOOL " & Format(CutD, "0.00") & " PAI  LEFT FOR FINISH " & Format(SiageSiro, "0.00") & " MM)")
+            sw.WriteLine("(RAPID MOVE Z HEIGHT " & Format(RapidZ, "0.00") & ")")
             If G92 = 1 Then
-                Dd.WriteLine("G90G92X0Y0Z" & Format(RapidZ, "0.000"))
+                sw.WriteLine("G90G92X0Y0Z" & Format(RapidZ, "0.000"))
             Else
-                Dd.WriteLine("G90G00Z" & Format(RapidZ, "0.000"))
-                If X0Y0 = 1 Then Dd.WriteLine("G00X0Y0")
+                sw.WriteLine("G90G00Z" & Format(RapidZ, "0.000"))
+                If X0Y0 = 1 Then sw.WriteLine("G00X0Y0")
             End If
-            Dd.WriteLine("S" & Format(Speed, "0"))
-            Dd.WriteLine("F" & Format(Feed, "0"))
-            Dd.WriteLine("M03")
+            sw.WriteLine("S" & Format(Speed, "0"))
+            sw.WriteLine("F" & Format(Feed, "0"))
+            sw.WriteLine("M03")
 
             For N = 0 To Num - 1
 
@@ -510,9 +511,9 @@ Partial Public Class FormCirDownC
 
                 Rv = (Dv / 2) - CutR - SiageSiro
 
-                MK = Rv - MinusRr
+                ApproachR = Rv - MinusRr
 
-                mk2 = MK / Boad
+                Approach45 = ApproachR / Root2
 
                 Ss = (Dv / 2) - SiageSiro - CutD + CutCorner
 
@@ -529,29 +530,29 @@ Partial Public Class FormCirDownC
                     Zup4 = Zv
                 End If
 
-                Dd.WriteLine("(----  NO " & Format((N + 1), "0") & "  ----)")
-                Dd.WriteLine("(X " & Format(Xv, "0.000") & "  Y " & Format(Yv, "0.000") & "  Z " & Format(Zv, "0.000") & ")")
-                Dd.WriteLine("(CIRCLE " & Format(Dv, "0.000") & " PAI  DEPTH " & Format(Hv, "0.000") & "  APPROACH " & Format(MK, "0.000") & " R)")
+                sw.WriteLine("(----  NO " & Format((N + 1), "0") & "  ----)")
+                sw.WriteLine("(X " & Format(Xv, "0.000") & "  Y " & Format(Yv, "0.000") & "  Z " & Format(Zv, "0.000") & ")")
+                sw.WriteLine("(CIRCLE " & Format(Dv, "0.000") & " PAI  DEPTH " & Format(Hv, "0.000") & "  APPROACH " & Format(ApproachR, "0.000") & " R)")
 
-                Dd.WriteLine("G00X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
+                sw.WriteLine("G00X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
 
 
                 If G01Mode = 1 Then
-                    Dd.WriteLine("G01Z" & Format(Zup4, "0.000") & "F" & Format(ZFeed, "0"))
-                    Dd.WriteLine("F" & Format(Feed, "0"))    '改行ＯＫ．
+                    sw.WriteLine("G01Z" & Format(Zup4, "0.000") & "F" & Format(ZFeed, "0"))
+                    sw.WriteLine("F" & Format(Feed, "0"))    '改行ＯＫ．
                 Else
-                    Dd.WriteLine("G00Z" & Format(Zup4, "0.000"))
+                    sw.WriteLine("G00Z" & Format(Zup4, "0.000"))
                 End If
                 If ZFchange > 0 Then
-                    Dd.WriteLine("G01Z" & Format(Zv, "0.000"))
+                    sw.WriteLine("G01Z" & Format(Zv, "0.000"))
                 End If
 
-                Dd.WriteLine("M01")
-                Dd.WriteLine("M03")
+                sw.WriteLine("M01")
+                sw.WriteLine("M03")
 
-                Dd.WriteLine("G01X" & Format(Xv + mk2, "0.000") & "Y" & Format(Yv + MinusRr + mk2, "0.000"))
-                Dd.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I" & Format(-mk2, "0.000") & "J" & Format(-mk2, "0.000"))
-                Dd.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-Rv, "0.000"))
+                sw.WriteLine("G01X" & Format(Xv + Approach45, "0.000") & "Y" & Format(Yv + MinusRr + Approach45, "0.000"))
+                sw.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I" & Format(-Approach45, "0.000") & "J" & Format(-Approach45, "0.000"))
+                sw.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-Rv, "0.000"))
 
                 If Herical = 1 Then
                     If NokoriFlag = True Then
@@ -564,20 +565,20 @@ Partial Public Class FormCirDownC
                             If A1 > Ss1 / 2 Then
                                 A2 = A2 - Ss1
                                 A1 = A1 - Ss1
-                                Dd.WriteLine("G01X" & Format(Xv, "0.000") & "Y" & Format(Yv + A2, "0.000"))
-                                Dd.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + A2, "0.000") & "I0J" & Format(-A2, "0.000"))
+                                sw.WriteLine("G01X" & Format(Xv, "0.000") & "Y" & Format(Yv + A2, "0.000"))
+                                sw.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + A2, "0.000") & "I0J" & Format(-A2, "0.000"))
                             Else
-                                Dd.WriteLine("G01X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))  '’’おおもとのＷＨＡＬＥに戻る
+                                sw.WriteLine("G01X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))  '’’おおもとのＷＨＡＬＥに戻る
                                 Exit While   '’おおもとのＷＨＡＬＥに戻る
                             End If
                         End While
-                        Dd.WriteLine("G01X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000")) 'センターによるあえず戻って該当半径の外周へ
+                        sw.WriteLine("G01X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000")) 'センターによるあえず戻って該当半径の外周へ
 
                     End If
                     ' In the helical check the rings end back on the rim, so the exit arc follows.
                     ' In the constant-interval check they end at the centre.
-                    Dd.WriteLine("G03X" & Format(Xv - mk2, "0.000") & "Y" & Format(Yv + MinusRr + mk2, "0.000") & "I0J" & Format(-MK, "0.000"))
-                    Dd.WriteLine("G01X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
+                    sw.WriteLine("G03X" & Format(Xv - Approach45, "0.000") & "Y" & Format(Yv + MinusRr + Approach45, "0.000") & "I0J" & Format(-ApproachR, "0.000"))
+                    sw.WriteLine("G01X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
                 ElseIf NokoriFlag = True And Ss > (Ss1 / 2) Then
 
                     A1 = Ss          '1.46
@@ -588,52 +589,52 @@ Partial Public Class FormCirDownC
                         If A1 > Ss1 / 2 Then
                             A2 = A2 - Ss1
                             A1 = A1 - Ss1
-                            Dd.WriteLine("G01X" & Format(Xv, "0.000") & "Y" & Format(Yv + A2, "0.000"))
-                            Dd.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + A2, "0.000") & "I0J" & Format(-A2, "0.000"))
+                            sw.WriteLine("G01X" & Format(Xv, "0.000") & "Y" & Format(Yv + A2, "0.000"))
+                            sw.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + A2, "0.000") & "I0J" & Format(-A2, "0.000"))
                         Else
 
                             Exit While   '’おおもとのＷＨＡＬＥに戻る
                         End If
                     End While
 
-                    Dd.WriteLine("G01X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
+                    sw.WriteLine("G01X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
 
                 Else
-                    Dd.WriteLine("G03X" & Format(Xv - mk2, "0.000") & "Y" & Format(Yv + MinusRr + mk2, "0.000") & "I0J" & Format(-MK, "0.000"))
+                    sw.WriteLine("G03X" & Format(Xv - Approach45, "0.000") & "Y" & Format(Yv + MinusRr + Approach45, "0.000") & "I0J" & Format(-ApproachR, "0.000"))
 
-                    Dd.WriteLine("G01X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
+                    sw.WriteLine("G01X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
 
                 End If
 
-                Dd.WriteLine("G00Z" & Format(RapidZ, "0.000"))
+                sw.WriteLine("G00Z" & Format(RapidZ, "0.000"))
             Next
 
-            If G92 = 1 Or X0Y0 = 1 Then Dd.WriteLine("G00X0Y0")
-            Dd.WriteLine("M05")
-            Dd.WriteLine("M02")
-            Dd.WriteLine("%")
-            Dd.Close()
+            If G92 = 1 Or X0Y0 = 1 Then sw.WriteLine("G00X0Y0")
+            sw.WriteLine("M05")
+            sw.WriteLine("M02")
+            sw.WriteLine("%")
+            sw.Close()
 
-            Dd = New System.IO.StreamWriter(FilePath3)
-            Dd.WriteLine("%")
-            Dd.WriteLine("(CONFIRMATION2.  CIRCLE CUT DEEP. Z IS UP  --TOOL CENTER)")
+            sw = New System.IO.StreamWriter(FilePath3)
+            sw.WriteLine("%")
+            sw.WriteLine("(CONFIRMATION2.  CIRCLE CUT DEEP. Z IS UP  --TOOL CENTER)")
             If Herical = 1 Then
-                Dd.WriteLine("(HERICAL CUT)")
+                sw.WriteLine("(HERICAL CUT)")
             Else
-                Dd.WriteLine("(CONSTANT INTERVAL CUT)")
+                sw.WriteLine("(CONSTANT INTERVAL CUT)")
             End If
-            Dd.WriteLine("(------------------------------------------)")
-            Dd.WriteLine("(TOOL " & Format(CutD, "0.00") & " PAI  LEFT FOR FINISH " & Format(SiageSiro, "0.00") & " MM)")
-            Dd.WriteLine("(RAPID MOVE Z HEIGHT " & Format(RapidZ, "0.00") & ")")
+            sw.WriteLine("(------------------------------------------)")
+            sw.WriteLine("(TOOL " & Format(CutD, "0.00") & " PAI  LEFT FOR FINISH " & Format(SiageSiro, "0.00") & " MM)")
+            sw.WriteLine("(RAPID MOVE Z HEIGHT " & Format(RapidZ, "0.00") & ")")
             If G92 = 1 Then
-                Dd.WriteLine("G90G92X0Y0Z" & Format(RapidZ, "0.000"))
+                sw.WriteLine("G90G92X0Y0Z" & Format(RapidZ, "0.000"))
             Else
-                Dd.WriteLine("G90G00Z" & Format(RapidZ, "0.000"))
-                If X0Y0 = 1 Then Dd.WriteLine("G00X0Y0")
+                sw.WriteLine("G90G00Z" & Format(RapidZ, "0.000"))
+                If X0Y0 = 1 Then sw.WriteLine("G00X0Y0")
             End If
-            Dd.WriteLine("S" & Format(Speed, "0"))
-            Dd.WriteLine("F" & Format(Feed, "0"))
-            Dd.WriteLine("M03")
+            sw.WriteLine("S" & Format(Speed, "0"))
+            sw.WriteLine("F" & Format(Feed, "0"))
+            sw.WriteLine("M03")
 
             For N = 0 To Num - 1
 
@@ -645,9 +646,9 @@ Partial Public Class FormCirDownC
 
                 Rv = (Dv / 2) - CutR - SiageSiro
 
-                MK = Rv - MinusRr       'ＭＩＮＵＳしてＲしたものアプローチ
+                ApproachR = Rv - MinusRr       'ＭＩＮＵＳしてＲしたものアプローチ
 
-                mk2 = MK / Boad             '2011/03/15 追加  修正
+                Approach45 = ApproachR / Root2             '2011/03/15 追加  修正
 
                 Ss = (Dv / 2) - SiageSiro - CutD + CutCorner
 
@@ -659,14 +660,14 @@ Partial Public Class FormCirDownC
                 End If
 
 
-                Dd.WriteLine("(----  NO " & Format((N + 1), "0") & "  ----)")
-                Dd.WriteLine("(X " & Format(Xv, "0.000") & "  Y " & Format(Yv, "0.000") & "  Z " & Format(Zv, "0.000") & ")")
+                sw.WriteLine("(----  NO " & Format((N + 1), "0") & "  ----)")
+                sw.WriteLine("(X " & Format(Xv, "0.000") & "  Y " & Format(Yv, "0.000") & "  Z " & Format(Zv, "0.000") & ")")
                 ' The second check program cuts every hole only to NumUp below its top instead of
                 ' Hv. It steps the same way as the main program's single-run path, whatever
                 ' DeepMode is.
-                Dd.WriteLine("(CIRCLE " & Format(Dv, "0.000") & " PAI  DEPTH " & Format(NumUp, "0.000") & "  APPROACH " & Format(MK, "0.000") & " R)")
+                sw.WriteLine("(CIRCLE " & Format(Dv, "0.000") & " PAI  DEPTH " & Format(NumUp, "0.000") & "  APPROACH " & Format(ApproachR, "0.000") & " R)")
 
-                Dd.WriteLine("G00X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
+                sw.WriteLine("G00X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
 
                 SiagePitch = Pitch
                 If ZFchange > 0 Then
@@ -675,22 +676,22 @@ Partial Public Class FormCirDownC
                     Zup4 = Zv
                 End If
                 If G01Mode = 1 Then
-                    Dd.WriteLine("G01Z" & Format(Zup4, "0.000") & "F" & Format(ZFeed, "0"))
-                    Dd.WriteLine("F" & Format(Feed, "0"))    '改行ＯＫ．
+                    sw.WriteLine("G01Z" & Format(Zup4, "0.000") & "F" & Format(ZFeed, "0"))
+                    sw.WriteLine("F" & Format(Feed, "0"))    '改行ＯＫ．
                 Else
-                    Dd.WriteLine("G00Z" & Format(Zup4, "0.000"))
+                    sw.WriteLine("G00Z" & Format(Zup4, "0.000"))
                 End If
                 If ZFchange > 0 Then
-                    Dd.WriteLine("G01Z" & Format(Zv, "0.000"))
+                    sw.WriteLine("G01Z" & Format(Zv, "0.000"))
                 End If
                 If SiagePitch > NumUp Then SiagePitch = NumUp
                 If Herical = 1 Then
 
-                    Dd.WriteLine("G01X" & Format(Xv + mk2, "0.000") & "Y" & Format(Yv + MinusRr + mk2, "0.000"))
-                    Dd.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I" & Format(-mk2, "0.000") & "J" & Format(-mk2, "0.000"))
+                    sw.WriteLine("G01X" & Format(Xv + Approach45, "0.000") & "Y" & Format(Yv + MinusRr + Approach45, "0.000"))
+                    sw.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I" & Format(-Approach45, "0.000") & "J" & Format(-Approach45, "0.000"))
 
                     While SiagePitch <= NumUp
-                        Dd.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-Rv, "0.000") & "Z" & Format(Zv - SiagePitch, "0.000"))
+                        sw.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-Rv, "0.000") & "Z" & Format(Zv - SiagePitch, "0.000"))
 
                         If NokoriFlag = True Then
                             A1 = Ss          '1.46
@@ -702,17 +703,17 @@ Partial Public Class FormCirDownC
                                     A2 = A2 - Ss1
                                     A1 = A1 - Ss1
 
-                                    Dd.WriteLine("G01X" & Format(Xv, "0.000") & "Y" & Format(Yv + A2, "0.000"))
-                                    Dd.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + A2, "0.000") & "I0J" & Format(-A2, "0.000"))
+                                    sw.WriteLine("G01X" & Format(Xv, "0.000") & "Y" & Format(Yv + A2, "0.000"))
+                                    sw.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + A2, "0.000") & "I0J" & Format(-A2, "0.000"))
                                 Else
 
 
-                                    Dd.WriteLine("G01X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000")) 'センターに戻る．
+                                    sw.WriteLine("G01X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000")) 'センターに戻る．
                                     Exit While   '’おおもとのＷＨＡＬＥに戻る
                                 End If
 
                             End While
-                            Dd.WriteLine("G01X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000")) 'センターによるあえず戻って該当半径の外周へ
+                            sw.WriteLine("G01X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000")) 'センターによるあえず戻って該当半径の外周へ
                         End If
 
                         'ここが端数の考慮．端数の時は、その数値で割り込む
@@ -727,20 +728,20 @@ Partial Public Class FormCirDownC
                     End While
 
 
-                    Dd.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-Rv, "0.000"))
+                    sw.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-Rv, "0.000"))
 
-                    Dd.WriteLine("G03X" & Format(Xv - mk2, "0.000") & "Y" & Format(Yv + MinusRr + mk2, "0.000") & "I0J" & Format(-MK, "0.000"))
-                    Dd.WriteLine("G01X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
+                    sw.WriteLine("G03X" & Format(Xv - Approach45, "0.000") & "Y" & Format(Yv + MinusRr + Approach45, "0.000") & "I0J" & Format(-ApproachR, "0.000"))
+                    sw.WriteLine("G01X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
                     GoTo 15000
 
                 End If
                 GoTo 20000
 
-25:             Dd.WriteLine("G01Z" & Format(Zv - SiagePitch, "0.000"))
+25:             sw.WriteLine("G01Z" & Format(Zv - SiagePitch, "0.000"))
 
-                Dd.WriteLine("G01X" & Format(Xv + mk2, "0.000") & "Y" & Format(Yv + MinusRr + mk2, "0.000"))
-                Dd.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I" & Format(-mk2, "0.000") & "J" & Format(-mk2, "0.000"))
-                Dd.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-Rv, "0.000"))
+                sw.WriteLine("G01X" & Format(Xv + Approach45, "0.000") & "Y" & Format(Yv + MinusRr + Approach45, "0.000"))
+                sw.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I" & Format(-Approach45, "0.000") & "J" & Format(-Approach45, "0.000"))
+                sw.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-Rv, "0.000"))
 
                 If NokoriFlag = True And Ss > (Ss1 / 2) Then
 
@@ -752,19 +753,19 @@ Partial Public Class FormCirDownC
                         If A1 > Ss1 / 2 Then
                             A2 = A2 - Ss1
                             A1 = A1 - Ss1
-                            Dd.WriteLine("G01X" & Format(Xv, "0.000") & "Y" & Format(Yv + A2, "0.000"))
-                            Dd.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + A2, "0.000") & "I0J" & Format(-A2, "0.000"))
+                            sw.WriteLine("G01X" & Format(Xv, "0.000") & "Y" & Format(Yv + A2, "0.000"))
+                            sw.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + A2, "0.000") & "I0J" & Format(-A2, "0.000"))
                         Else
 
                             Exit While   '’おおもとのＷＨＡＬＥに戻る
                         End If
                     End While
-                    Dd.WriteLine("G01X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
+                    sw.WriteLine("G01X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
 
                 Else
 
-                    Dd.WriteLine("G03X" & Format(Xv - mk2, "0.000") & "Y" & Format(Yv + MinusRr + mk2, "0.000") & "I0J" & Format(-MK, "0.000"))
-                    Dd.WriteLine("G01X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
+                    sw.WriteLine("G03X" & Format(Xv - Approach45, "0.000") & "Y" & Format(Yv + MinusRr + Approach45, "0.000") & "I0J" & Format(-ApproachR, "0.000"))
+                    sw.WriteLine("G01X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
 
                 End If
 
@@ -781,14 +782,14 @@ Partial Public Class FormCirDownC
 
 15000:
 
-                Dd.WriteLine("G00Z" & Format(RapidZ, "0.000"))
+                sw.WriteLine("G00Z" & Format(RapidZ, "0.000"))
             Next
 
-            If G92 = 1 Or X0Y0 = 1 Then Dd.WriteLine("G00X0Y0")
-            Dd.WriteLine("M05")
-            Dd.WriteLine("M02")
-            Dd.WriteLine("%")
-            Dd.Close()
+            If G92 = 1 Or X0Y0 = 1 Then sw.WriteLine("G00X0Y0")
+            sw.WriteLine("M05")
+            sw.WriteLine("M02")
+            sw.WriteLine("%")
+            sw.Close()
 
             If English = True Then
                 MessageBox.Show("finished!", "Confirmation")

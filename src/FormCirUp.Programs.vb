@@ -14,11 +14,11 @@ Partial Public Class FormCirUp
         Dim ZAx As Double
         Dim RA As Double
         Dim LoopSW As Integer
-        Dim Rr1 As Double
-        Dim Rr2 As Double
-        ' Aa is the square root of two. Dividing the approach radius by it gives the equal X and Y
-        ' offsets of the 45-degree point on that arc.
-        Dim Aa As Double = 1.41421356
+        Dim Approach45 As Double
+        Dim ApproachR As Double
+        ' Root2 is the square root of two. Dividing the approach radius by it gives the equal X and
+        ' Y offsets of the 45-degree point on that arc.
+        Dim Root2 As Double = 1.41421356
         Try
             ' Nothing is written unless analysis(1) returns True.
             If Not analysis(1) Then Exit Sub
@@ -39,21 +39,21 @@ Partial Public Class FormCirUp
 
             'メイン
             '1段ずつ掘り込み
-            Dim S1 As New StreamWriter(FilePath)
-            S1.WriteLine("%")
-            S1.WriteLine("(CIRCLE CUT DEEP. Z IS DOWN  --G41)")
+            Dim sw As New StreamWriter(FilePath)
+            sw.WriteLine("%")
+            sw.WriteLine("(CIRCLE CUT DEEP. Z IS DOWN  --G41)")
             If Herical = 1 Then
-                S1.WriteLine("(HERICAL CUT)")
+                sw.WriteLine("(HERICAL CUT)")
             Else
-                S1.WriteLine("(CONSTANT INTERVAL CUT)")
+                sw.WriteLine("(CONSTANT INTERVAL CUT)")
             End If
             If DeepMode = 1 Then
 
-                S1.WriteLine("(CUT DEEP INTERMITTENT MODE)")
+                sw.WriteLine("(CUT DEEP INTERMITTENT MODE)")
             End If
-            S1.WriteLine("(------------------------------------------)")
-            S1.WriteLine("(TOOL " & Format(CutD, "0.00") & " PAI  D" & Format(OfsD, "0") & ")")
-            S1.WriteLine("(RAPID MOVE Z HEIGHT " & Format(RapidZ, "0.00") & ")")
+            sw.WriteLine("(------------------------------------------)")
+            sw.WriteLine("(TOOL " & Format(CutD, "0.00") & " PAI  D" & Format(OfsD, "0") & ")")
+            sw.WriteLine("(RAPID MOVE Z HEIGHT " & Format(RapidZ, "0.00") & ")")
             If DeepMode = 1 Then
                 If ZUpFlag = 1 Then
                     ' This header line records the pass depth, the retract height between passes
@@ -72,18 +72,18 @@ Partial Public Class FormCirUp
                 Else
                     StrK1 = " NONE"
                 End If
-                S1.WriteLine("(DEPTH AT 1 TIME: " & Format(DepthPich, "0.00") & "  Z UP POINT: " & StrD1 & "  INSERT:" & StrK1 & " )")
+                sw.WriteLine("(DEPTH AT 1 TIME: " & Format(DepthPich, "0.00") & "  Z UP POINT: " & StrD1 & "  INSERT:" & StrK1 & " )")
             End If
             If G92 = 1 Then
                 ' With G92, the current position becomes X0 Y0 at RapidZ, and the program returns
                 ' to X0 Y0 at the end.
-                S1.WriteLine("G90G92X0Y0Z" & Format(RapidZ, "0.000"))
+                sw.WriteLine("G90G92X0Y0Z" & Format(RapidZ, "0.000"))
             Else
-                S1.WriteLine("G90G00Z" & Format(RapidZ, "0.000"))
+                sw.WriteLine("G90G00Z" & Format(RapidZ, "0.000"))
             End If
-            S1.WriteLine("S" & Format(Speed, "0"))
-            S1.WriteLine("F" & Format(Feed, "0"))
-            S1.WriteLine("M03")
+            sw.WriteLine("S" & Format(Speed, "0"))
+            sw.WriteLine("F" & Format(Feed, "0"))
+            sw.WriteLine("M03")
             For pRi = 0 To Num - 1
                 Xv = DataGridView1.Item(0, pRi).Value
                 Yv = DataGridView1.Item(1, pRi).Value
@@ -91,21 +91,21 @@ Partial Public Class FormCirUp
                 Dv = DataGridView1.Item(3, pRi).Value
                 Hv = DataGridView1.Item(4, pRi).Value
                 Rv = Dv / 2
-                ' Rr2 is the radius of the lead-in and lead-out arcs. Their centre lies MinusRr
-                ' above the hole centre, so both arcs end exactly on the hole circle.
-                Rr2 = Rv - MinusRr
-                ' Example: Dv 20 and MinusRr 3 give Rv 10, Rr2 7 and Rr1 4.950. The lead-in starts
-                ' at (Xv+4.950, Yv+7.950) and arcs about (Xv, Yv+3) to (Xv, Yv+10). It meets the
-                ' hole circle at its top on a shared tangent, and the lead-out mirrors it to
-                ' (Xv-4.950, Yv+7.950).
-                Rr1 = Rr2 / Aa
+                ' ApproachR is the radius of the lead-in and lead-out arcs. Their centre lies
+                ' MinusRr above the hole centre, so both arcs end exactly on the hole circle.
+                ApproachR = Rv - MinusRr
+                ' Example: Dv 20 and MinusRr 3 give Rv 10, ApproachR 7 and Approach45 4.950. The
+                ' lead-in starts at (Xv+4.950, Yv+7.950) and arcs about (Xv, Yv+3) to (Xv, Yv+10).
+                ' It meets the hole circle at its top on a shared tangent, and the lead-out mirrors
+                ' it to (Xv-4.950, Yv+7.950).
+                Approach45 = ApproachR / Root2
                 ' Cutting starts at ZDn and each depth is subtracted from it, so the full depth Hv
                 ' ends at Zv.
                 ZDn = Zv + Hv
-                S1.WriteLine("(----  NO " & Format(pRi + 1, "0") & "  ----)")
-                S1.WriteLine("(X " & Format(Xv, "0.000") & "  Y " & Format(Yv, "0.000") & "  Z " & Format(Zv, "0.000") & ")")
-                S1.WriteLine("(CIRCLE " & Format(Dv, "0.000") & " PAI  DEPTH " & Format(Hv, "0.000") & "  APPROACH " & Format(Rr2, "0.000") & " R)")
-                S1.WriteLine("G00X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
+                sw.WriteLine("(----  NO " & Format(pRi + 1, "0") & "  ----)")
+                sw.WriteLine("(X " & Format(Xv, "0.000") & "  Y " & Format(Yv, "0.000") & "  Z " & Format(Zv, "0.000") & ")")
+                sw.WriteLine("(CIRCLE " & Format(Dv, "0.000") & " PAI  DEPTH " & Format(Hv, "0.000") & "  APPROACH " & Format(ApproachR, "0.000") & " R)")
+                sw.WriteLine("G00X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
                 zPicht = Pitch
                 ZAx = DepthPich
                 RA = ZDn
@@ -132,22 +132,22 @@ Partial Public Class FormCirUp
                         If G01Mode = 1 Then
                             ' F is modal, so Feed is re-sent right after the ZFeed approach.
                             ' Otherwise the XY cuts would run at ZFeed.
-                            S1.WriteLine("G01Z" & Format(ZU, "0.000") & "F" & Format(ZFeed, "0"))
-                            S1.WriteLine("F" & Format(Feed, "0"))
+                            sw.WriteLine("G01Z" & Format(ZU, "0.000") & "F" & Format(ZFeed, "0"))
+                            sw.WriteLine("F" & Format(Feed, "0"))
                         Else
-                            S1.WriteLine("G00Z" & Format(ZU, "0.000"))
+                            sw.WriteLine("G00Z" & Format(ZU, "0.000"))
                         End If
                         If ZFchange > 0 Then
-                            S1.WriteLine("G01Z" & Format(RA, "0.000"))
+                            sw.WriteLine("G01Z" & Format(RA, "0.000"))
                         End If
                         If Herical = 1 Then
                             ' G41 is switched on during the straight move to the lead-in start, so
                             ' offset D is applied before the arc reaches the hole wall.
-                            S1.WriteLine("G01G41X" & Format(Xv + Rr1, "0.000") & "Y" & Format(Yv + MinusRr + Rr1, "0.000") & "D" & Format(OfsD, "0"))
-                            S1.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I" & Format(-Rr1, "0.000") & "J" & Format(-Rr1, "0.000"))
+                            sw.WriteLine("G01G41X" & Format(Xv + Approach45, "0.000") & "Y" & Format(Yv + MinusRr + Approach45, "0.000") & "D" & Format(OfsD, "0"))
+                            sw.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I" & Format(-Approach45, "0.000") & "J" & Format(-Approach45, "0.000"))
 
                             Do While zPicht <= ZAx
-                                S1.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-Rv, "0.000") & "Z" & Format(ZDn - zPicht, "0.000"))
+                                sw.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-Rv, "0.000") & "Z" & Format(ZDn - zPicht, "0.000"))
                                 ' A full Pitch is taken while more than Pitch remains, then one
                                 ' partial step to exactly ZAx. The extra Pitch on equality only
                                 ' ends the loop. Example with ZAx 5 and Pitch 2: depths 2, 4, 5.
@@ -162,23 +162,23 @@ Partial Public Class FormCirUp
 
                             ' One more full circle at the final depth without Z motion cuts the
                             ' bottom level after the last helical turn, before the lead-out.
-                            S1.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-Rv, "0.000"))
-                            S1.WriteLine("G03X" & Format(Xv - Rr1, "0.000") & "Y" & Format(Yv + MinusRr + Rr1, "0.000") & "I0J" & Format(-Rr2, "0.000"))
+                            sw.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-Rv, "0.000"))
+                            sw.WriteLine("G03X" & Format(Xv - Approach45, "0.000") & "Y" & Format(Yv + MinusRr + Approach45, "0.000") & "I0J" & Format(-ApproachR, "0.000"))
                             ' Compensation is cancelled on the move back to the centre, away from
                             ' the wall.
-                            S1.WriteLine("G01G40X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
+                            sw.WriteLine("G01G40X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
                         Else
                             Do While zPicht <= ZAx
 
                                 ' Constant-interval mode plunges at the hole centre while
                                 ' compensation is off. It then cuts a flat circle at each depth
                                 ' and returns to the centre with G40 every time.
-                                S1.WriteLine("G01Z" & Format(ZDn - zPicht, "0.000"))
-                                S1.WriteLine("G01G41X" & Format(Xv + Rr1, "0.000") & "Y" & Format(Yv + MinusRr + Rr1, "0.000") & "D" & Format(OfsD, "0"))
-                                S1.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I" & Format(-Rr1, "0.000") & "J" & Format(-Rr1, "0.000"))
-                                S1.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-Rv, "0.000"))
-                                S1.WriteLine("G03X" & Format(Xv - Rr1, "0.000") & "Y" & Format(Yv + MinusRr + Rr1, "0.000") & "I0J" & Format(-Rr2, "0.000"))
-                                S1.WriteLine("G01G40X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
+                                sw.WriteLine("G01Z" & Format(ZDn - zPicht, "0.000"))
+                                sw.WriteLine("G01G41X" & Format(Xv + Approach45, "0.000") & "Y" & Format(Yv + MinusRr + Approach45, "0.000") & "D" & Format(OfsD, "0"))
+                                sw.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I" & Format(-Approach45, "0.000") & "J" & Format(-Approach45, "0.000"))
+                                sw.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-Rv, "0.000"))
+                                sw.WriteLine("G03X" & Format(Xv - Approach45, "0.000") & "Y" & Format(Yv + MinusRr + Approach45, "0.000") & "I0J" & Format(-ApproachR, "0.000"))
+                                sw.WriteLine("G01G40X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
                                 If (ZAx - zPicht) > Pitch Then
                                     zPicht = zPicht + Pitch
                                 ElseIf ZAx = zPicht Then
@@ -192,13 +192,13 @@ Partial Public Class FormCirUp
                         ' pass retracts to RapidZ after the loop.
                         If ZAx < Hv Then
                             If ZUpFlag = 1 Then
-                                S1.WriteLine("G00Z" & Format(ZDn + Zup, "0.000"))
+                                sw.WriteLine("G00Z" & Format(ZDn + Zup, "0.000"))
                             Else
-                                S1.WriteLine("G00Z" & Format(RapidZ, "0.000"))
+                                sw.WriteLine("G00Z" & Format(RapidZ, "0.000"))
                             End If
                             If DwellFlag = 1 Then
                                 For i = 1 To ListCount
-                                    S1.WriteLine(DwellStr(i))
+                                    sw.WriteLine(DwellStr(i))
                                 Next
                             End If
                         End If
@@ -221,23 +221,23 @@ Partial Public Class FormCirUp
                         ZU = ZDn
                     End If
                     If G01Mode = 1 Then
-                        S1.WriteLine("G01Z" & Format(ZU, "0.000") & "F" & Format(ZFeed, "0"))
-                        S1.WriteLine("F" & Format(Feed, "0"))
+                        sw.WriteLine("G01Z" & Format(ZU, "0.000") & "F" & Format(ZFeed, "0"))
+                        sw.WriteLine("F" & Format(Feed, "0"))
                     Else
-                        S1.WriteLine("G00Z" & Format(ZU, "0.000"))
+                        sw.WriteLine("G00Z" & Format(ZU, "0.000"))
                     End If
                     If ZFchange > 0 Then
-                        S1.WriteLine("G01Z" & Format(ZDn, "0.000"))
+                        sw.WriteLine("G01Z" & Format(ZDn, "0.000"))
                     End If
                     ' A depth smaller than Pitch is cut in one step, as in intermittent mode.
                     If zPicht > Hv Then zPicht = Hv
                     If Herical = 1 Then
-                        S1.WriteLine("G01G41X" & Format(Xv + Rr1, "0.000") & "Y" & Format(Yv + MinusRr + Rr1, "0.000") & "D" & Format(OfsD, "0"))
-                        S1.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I" & Format(-Rr1, "0.000") & "J" & Format(-Rr1, "0.000"))
+                        sw.WriteLine("G01G41X" & Format(Xv + Approach45, "0.000") & "Y" & Format(Yv + MinusRr + Approach45, "0.000") & "D" & Format(OfsD, "0"))
+                        sw.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I" & Format(-Approach45, "0.000") & "J" & Format(-Approach45, "0.000"))
 
                         Do While zPicht <= Hv
 
-                            S1.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-Rv, "0.000") & "Z" & Format(ZDn - zPicht, "0.000"))
+                            sw.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-Rv, "0.000") & "Z" & Format(ZDn - zPicht, "0.000"))
                             If (Hv - zPicht) > Pitch Then
                                 zPicht = zPicht + Pitch
                             ElseIf Hv = zPicht Then
@@ -249,20 +249,20 @@ Partial Public Class FormCirUp
                         Loop
 
 
-                        S1.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-Rv, "0.000"))
-                        S1.WriteLine("G03X" & Format(Xv - Rr1, "0.000") & "Y" & Format(Yv + MinusRr + Rr1, "0.000") & "I0J" & Format(-Rr2, "0.000"))
-                        S1.WriteLine("G01G40X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
+                        sw.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-Rv, "0.000"))
+                        sw.WriteLine("G03X" & Format(Xv - Approach45, "0.000") & "Y" & Format(Yv + MinusRr + Approach45, "0.000") & "I0J" & Format(-ApproachR, "0.000"))
+                        sw.WriteLine("G01G40X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
 
                     Else
 
                         Do While zPicht <= Hv
 
-                            S1.WriteLine("G01Z" & Format(ZDn - zPicht, "0.000"))
-                            S1.WriteLine("G01G41X" & Format(Xv + Rr1, "0.000") & "Y" & Format(Yv + MinusRr + Rr1, "0.000") & "D" & Format(OfsD, "0"))
-                            S1.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I" & Format(-Rr1, "0.000") & "J" & Format(-Rr1, "0.000"))
-                            S1.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-Rv, "0.000"))
-                            S1.WriteLine("G03X" & Format(Xv - Rr1, "0.000") & "Y" & Format(Yv + MinusRr + Rr1, "0.000") & "I0J" & Format(-Rr2, "0.000"))
-                            S1.WriteLine("G01G40X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
+                            sw.WriteLine("G01Z" & Format(ZDn - zPicht, "0.000"))
+                            sw.WriteLine("G01G41X" & Format(Xv + Approach45, "0.000") & "Y" & Format(Yv + MinusRr + Approach45, "0.000") & "D" & Format(OfsD, "0"))
+                            sw.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I" & Format(-Approach45, "0.000") & "J" & Format(-Approach45, "0.000"))
+                            sw.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-Rv, "0.000"))
+                            sw.WriteLine("G03X" & Format(Xv - Approach45, "0.000") & "Y" & Format(Yv + MinusRr + Approach45, "0.000") & "I0J" & Format(-ApproachR, "0.000"))
+                            sw.WriteLine("G01G40X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
                             If (Hv - zPicht) > Pitch Then
                                 zPicht = zPicht + Pitch
                             ElseIf Hv = zPicht Then
@@ -276,33 +276,33 @@ Partial Public Class FormCirUp
                     End If
                 End If
                 ' Every hole ends at RapidZ before the rapid move to the next one.
-                S1.WriteLine("G00Z" & Format(RapidZ, "0.000"))
+                sw.WriteLine("G00Z" & Format(RapidZ, "0.000"))
             Next
-            If G92 = 1 Then S1.WriteLine("G00X0Y0")
-            S1.WriteLine("M05")
-            S1.WriteLine("M02")
-            S1.WriteLine("%")
-            S1.Close()
+            If G92 = 1 Then sw.WriteLine("G00X0Y0")
+            sw.WriteLine("M05")
+            sw.WriteLine("M02")
+            sw.WriteLine("%")
+            sw.Close()
 
-            Dim S2 As New StreamWriter(FilePath2)
-            S2.WriteLine("%")
-            S2.WriteLine("(CONFIRMATION.  CIRCLE CUT DEEP.  Z IS DOWN  --G41)")
+            Dim sw2 As New StreamWriter(FilePath2)
+            sw2.WriteLine("%")
+            sw2.WriteLine("(CONFIRMATION.  CIRCLE CUT DEEP.  Z IS DOWN  --G41)")
             If Herical = 1 Then
-                S2.WriteLine("(HERICAL CUT)")
+                sw2.WriteLine("(HERICAL CUT)")
             Else
-                S2.WriteLine("(CONSTANT INTERVAL CUT)")
+                sw2.WriteLine("(CONSTANT INTERVAL CUT)")
             End If
-            S2.WriteLine("(------------------------------------------)")
-            S2.WriteLine("(TOOL " & Format(CutD, "0.00") & " PAI  D" & Format(OfsD, "0") & ")")
-            S2.WriteLine("(RAPID MOVE Z HEIGHT " & Format(RapidZ, "0.00") & ")")
+            sw2.WriteLine("(------------------------------------------)")
+            sw2.WriteLine("(TOOL " & Format(CutD, "0.00") & " PAI  D" & Format(OfsD, "0") & ")")
+            sw2.WriteLine("(RAPID MOVE Z HEIGHT " & Format(RapidZ, "0.00") & ")")
             If G92 = 1 Then
-                S2.WriteLine("G90G92X0Y0Z" & Format(RapidZ, "0.000"))
+                sw2.WriteLine("G90G92X0Y0Z" & Format(RapidZ, "0.000"))
             Else
-                S2.WriteLine("G90G00Z" & Format(RapidZ, "0.000"))
+                sw2.WriteLine("G90G00Z" & Format(RapidZ, "0.000"))
             End If
-            S2.WriteLine("S" & Format(Speed, "0"))
-            S2.WriteLine("F" & Format(Feed, "0"))
-            S2.WriteLine("M03")
+            sw2.WriteLine("S" & Format(Speed, "0"))
+            sw2.WriteLine("F" & Format(Feed, "0"))
+            sw2.WriteLine("M03")
             For pRi = 0 To Num - 1
                 Xv = DataGridView1.Item(0, pRi).Value
                 Yv = DataGridView1.Item(1, pRi).Value
@@ -310,67 +310,67 @@ Partial Public Class FormCirUp
                 Dv = DataGridView1.Item(3, pRi).Value
                 Hv = DataGridView1.Item(4, pRi).Value
                 Rv = Dv / 2
-                Rr2 = Rv - MinusRr
-                Rr1 = Rr2 / Aa
+                ApproachR = Rv - MinusRr
+                Approach45 = ApproachR / Root2
                 ZDn = Zv + Hv
                 If ZFchange > 0 Then
                     ZU = ZDn + ZFchange
                 Else
                     ZU = ZDn
                 End If
-                S2.WriteLine("(----  NO " & Format(pRi + 1, "0") & "  ----)")
-                S2.WriteLine("(X " & Format(Xv, "0.000") & "  Y " & Format(Yv, "0.000") & "  Z " & Format(Zv, "0.000") & ")")
-                S2.WriteLine("(CIRCLE " & Format(Dv, "0.000") & " PAI  DEPTH " & Format(Hv, "0.000") & "  APPROACH " & Format(Rr2, "0.000") & " R)")
-                S2.WriteLine("G00X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
+                sw2.WriteLine("(----  NO " & Format(pRi + 1, "0") & "  ----)")
+                sw2.WriteLine("(X " & Format(Xv, "0.000") & "  Y " & Format(Yv, "0.000") & "  Z " & Format(Zv, "0.000") & ")")
+                sw2.WriteLine("(CIRCLE " & Format(Dv, "0.000") & " PAI  DEPTH " & Format(Hv, "0.000") & "  APPROACH " & Format(ApproachR, "0.000") & " R)")
+                sw2.WriteLine("G00X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
                 If G01Mode = 1 Then
-                    S2.WriteLine("G01Z" & Format(ZU, "0.000") & "F" & Format(ZFeed, "0"))
-                    S2.WriteLine("F" & Format(Feed, "0"))
+                    sw2.WriteLine("G01Z" & Format(ZU, "0.000") & "F" & Format(ZFeed, "0"))
+                    sw2.WriteLine("F" & Format(Feed, "0"))
                 Else
-                    S2.WriteLine("G00Z" & Format(ZU, "0.000"))
+                    sw2.WriteLine("G00Z" & Format(ZU, "0.000"))
                 End If
                 If ZFchange > 0 Then
-                    S2.WriteLine("G01Z" & Format(ZDn, "0.000"))
+                    sw2.WriteLine("G01Z" & Format(ZDn, "0.000"))
                 End If
                 ' This program cuts one flat circle at the hole top for each hole, to check
                 ' positions. M01 gives an optional stop before each hole's cut, and M03 is re-sent
                 ' after it so the spindle is on when the cut starts.
-                S2.WriteLine("M01")
-                S2.WriteLine("M03")
-                S2.WriteLine("G01G41X" & Format(Xv + Rr1, "0.000") & "Y" & Format(Yv + MinusRr + Rr1, "0.000") & "D" & Format(OfsD, "0"))
-                S2.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I" & Format(-Rr1, "0.000") & "J" & Format(-Rr1, "0.000"))
-                S2.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-Rv, "0.000"))
-                S2.WriteLine("G03X" & Format(Xv - Rr1, "0.000") & "Y" & Format(Yv + MinusRr + Rr1, "0.000") & "I0J" & Format(-Rr2, "0.000"))
-                S2.WriteLine("G01G40X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
-                S2.WriteLine("G00Z" & Format(RapidZ, "0.000"))
+                sw2.WriteLine("M01")
+                sw2.WriteLine("M03")
+                sw2.WriteLine("G01G41X" & Format(Xv + Approach45, "0.000") & "Y" & Format(Yv + MinusRr + Approach45, "0.000") & "D" & Format(OfsD, "0"))
+                sw2.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I" & Format(-Approach45, "0.000") & "J" & Format(-Approach45, "0.000"))
+                sw2.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-Rv, "0.000"))
+                sw2.WriteLine("G03X" & Format(Xv - Approach45, "0.000") & "Y" & Format(Yv + MinusRr + Approach45, "0.000") & "I0J" & Format(-ApproachR, "0.000"))
+                sw2.WriteLine("G01G40X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
+                sw2.WriteLine("G00Z" & Format(RapidZ, "0.000"))
 
             Next
 
 
-            If G92 = 1 Then S2.WriteLine("G00X0Y0")
-            S2.WriteLine("M05")
-            S2.WriteLine("M02")
-            S2.WriteLine("%")
-            S2.Close()
+            If G92 = 1 Then sw2.WriteLine("G00X0Y0")
+            sw2.WriteLine("M05")
+            sw2.WriteLine("M02")
+            sw2.WriteLine("%")
+            sw2.Close()
 
-            Dim S3 As New StreamWriter(FilePath3)
-            S3.WriteLine("%")
-            S3.WriteLine("(CONFIRMATION2.  CIRCLE CUT DEEP. Z IS DOWN  --G41)")
+            Dim sw3 As New StreamWriter(FilePath3)
+            sw3.WriteLine("%")
+            sw3.WriteLine("(CONFIRMATION2.  CIRCLE CUT DEEP. Z IS DOWN  --G41)")
             If Herical = 1 Then
-                S3.WriteLine("(HERICAL CUT)")
+                sw3.WriteLine("(HERICAL CUT)")
             Else
-                S3.WriteLine("(CONSTANT INTERVAL CUT)")
+                sw3.WriteLine("(CONSTANT INTERVAL CUT)")
             End If
-            S3.WriteLine("(------------------------------------------)")
-            S3.WriteLine("(TOOL " & Format(CutD, "0.00") & " PAI  D" & Format(OfsD, "0") & ")")
-            S3.WriteLine("(RAPID MOVE Z HEIGHT " & Format(RapidZ, "0.00") & ")")
+            sw3.WriteLine("(------------------------------------------)")
+            sw3.WriteLine("(TOOL " & Format(CutD, "0.00") & " PAI  D" & Format(OfsD, "0") & ")")
+            sw3.WriteLine("(RAPID MOVE Z HEIGHT " & Format(RapidZ, "0.00") & ")")
             If G92 = 1 Then
-                S3.WriteLine("G90G92X0Y0Z" & Format(RapidZ, "0.000"))
+                sw3.WriteLine("G90G92X0Y0Z" & Format(RapidZ, "0.000"))
             Else
-                S3.WriteLine("G90G00Z" & Format(RapidZ, "0.000"))
+                sw3.WriteLine("G90G00Z" & Format(RapidZ, "0.000"))
             End If
-            S3.WriteLine("S" & Format(Speed, "0"))
-            S3.WriteLine("F" & Format(Feed, "0"))
-            S3.WriteLine("M03")
+            sw3.WriteLine("S" & Format(Speed, "0"))
+            sw3.WriteLine("F" & Format(Feed, "0"))
+            sw3.WriteLine("M03")
             For pRi = 0 To Num - 1
                 Xv = DataGridView1.Item(0, pRi).Value
                 Yv = DataGridView1.Item(1, pRi).Value
@@ -378,15 +378,15 @@ Partial Public Class FormCirUp
                 Dv = DataGridView1.Item(3, pRi).Value
                 Hv = DataGridView1.Item(4, pRi).Value
                 Rv = Dv / 2
-                Rr2 = Rv - MinusRr
-                Rr1 = Rr2 / Aa
+                ApproachR = Rv - MinusRr
+                Approach45 = ApproachR / Root2
                 ZDn = Zv + Hv
-                S3.WriteLine("(----  NO " & Format(pRi + 1, "0") & "  ----)")
-                S3.WriteLine("(X " & Format(Xv, "0.000") & "  Y " & Format(Yv, "0.000") & "  Z " & Format(Zv, "0.000") & ")")
+                sw3.WriteLine("(----  NO " & Format(pRi + 1, "0") & "  ----)")
+                sw3.WriteLine("(X " & Format(Xv, "0.000") & "  Y " & Format(Yv, "0.000") & "  Z " & Format(Zv, "0.000") & ")")
                 ' This trial cut goes only to depth NumUp, which is printed here as the depth
                 ' instead of Hv.
-                S3.WriteLine("(CIRCLE " & Format(Dv, "0.000") & " PAI  DEPTH " & Format(NumUp, "0.000") & "  APPROACH " & Format(Rr2, "0.000") & " R)")
-                S3.WriteLine("G00X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
+                sw3.WriteLine("(CIRCLE " & Format(Dv, "0.000") & " PAI  DEPTH " & Format(NumUp, "0.000") & "  APPROACH " & Format(ApproachR, "0.000") & " R)")
+                sw3.WriteLine("G00X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
 
                 zPicht = Pitch
 
@@ -396,24 +396,24 @@ Partial Public Class FormCirUp
                     ZU = ZDn
                 End If
                 If G01Mode = 1 Then
-                    S3.WriteLine("G01Z" & Format(ZU, "0.000") & "F" & Format(ZFeed, "0"))
-                    S3.WriteLine("F" & Format(Feed, "0"))
+                    sw3.WriteLine("G01Z" & Format(ZU, "0.000") & "F" & Format(ZFeed, "0"))
+                    sw3.WriteLine("F" & Format(Feed, "0"))
                 Else
-                    S3.WriteLine("G00Z" & Format(ZU, "0.000"))
+                    sw3.WriteLine("G00Z" & Format(ZU, "0.000"))
                 End If
                 If ZFchange > 0 Then
-                    S3.WriteLine("G01Z" & Format(ZDn, "0.000"))
+                    sw3.WriteLine("G01Z" & Format(ZDn, "0.000"))
                 End If
 
                 If zPicht > NumUp Then zPicht = NumUp
                 If Herical = 1 Then
-                    S3.WriteLine("G01G41X" & Format(Xv + Rr1, "0.000") & "Y" & Format(Yv + MinusRr + Rr1, "0.000") & "D" & Format(OfsD, "0"))
-                    S3.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I" & Format(-Rr1, "0.000") & "J" & Format(-Rr1, "0.000"))
+                    sw3.WriteLine("G01G41X" & Format(Xv + Approach45, "0.000") & "Y" & Format(Yv + MinusRr + Approach45, "0.000") & "D" & Format(OfsD, "0"))
+                    sw3.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I" & Format(-Approach45, "0.000") & "J" & Format(-Approach45, "0.000"))
 
                     ' This uses the same stepping as the main program, limited to NumUp.
                     Do While zPicht <= NumUp
 
-                        S3.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-Rv, "0.000") & "Z" & Format(ZDn - zPicht, "0.000"))
+                        sw3.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-Rv, "0.000") & "Z" & Format(ZDn - zPicht, "0.000"))
                         If (NumUp - zPicht) > Pitch Then
                             zPicht = zPicht + Pitch
                         ElseIf NumUp = zPicht Then
@@ -423,18 +423,18 @@ Partial Public Class FormCirUp
                         End If
                     Loop
 
-                    S3.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-Rv, "0.000"))
-                    S3.WriteLine("G03X" & Format(Xv - Rr1, "0.000") & "Y" & Format(Yv + MinusRr + Rr1, "0.000") & "I0J" & Format(-Rr2, "0.000"))
-                    S3.WriteLine("G01G40X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
+                    sw3.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-Rv, "0.000"))
+                    sw3.WriteLine("G03X" & Format(Xv - Approach45, "0.000") & "Y" & Format(Yv + MinusRr + Approach45, "0.000") & "I0J" & Format(-ApproachR, "0.000"))
+                    sw3.WriteLine("G01G40X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
                 Else
                     Do While zPicht <= NumUp
 
-                        S3.WriteLine("G01Z" & Format(ZDn - zPicht, "0.000"))
-                        S3.WriteLine("G01G41X" & Format(Xv + Rr1, "0.000") & "Y" & Format(Yv + MinusRr + Rr1, "0.000") & "D" & Format(OfsD, "0"))
-                        S3.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I" & Format(-Rr1, "0.000") & "J" & Format(-Rr1, "0.000"))
-                        S3.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-Rv, "0.000"))
-                        S3.WriteLine("G03X" & Format(Xv - Rr1, "0.000") & "Y" & Format(Yv + MinusRr + Rr1, "0.000") & "I0J" & Format(-Rr2, "0.000"))
-                        S3.WriteLine("G01G40X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
+                        sw3.WriteLine("G01Z" & Format(ZDn - zPicht, "0.000"))
+                        sw3.WriteLine("G01G41X" & Format(Xv + Approach45, "0.000") & "Y" & Format(Yv + MinusRr + Approach45, "0.000") & "D" & Format(OfsD, "0"))
+                        sw3.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I" & Format(-Approach45, "0.000") & "J" & Format(-Approach45, "0.000"))
+                        sw3.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-Rv, "0.000"))
+                        sw3.WriteLine("G03X" & Format(Xv - Approach45, "0.000") & "Y" & Format(Yv + MinusRr + Approach45, "0.000") & "I0J" & Format(-ApproachR, "0.000"))
+                        sw3.WriteLine("G01G40X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
                         If (NumUp - zPicht) > Pitch Then
                             zPicht = zPicht + Pitch
                         ElseIf NumUp = zPicht Then
@@ -445,16 +445,16 @@ Partial Public Class FormCirUp
 
                     Loop
                 End If
-                S3.WriteLine("G00Z" & Format(RapidZ, "0.000"))
+                sw3.WriteLine("G00Z" & Format(RapidZ, "0.000"))
 
             Next
 
 
-            If G92 = 1 Then S3.WriteLine("G00X0Y0")
-            S3.WriteLine("M05")
-            S3.WriteLine("M02")
-            S3.WriteLine("%")
-            S3.Close()
+            If G92 = 1 Then sw3.WriteLine("G00X0Y0")
+            sw3.WriteLine("M05")
+            sw3.WriteLine("M02")
+            sw3.WriteLine("%")
+            sw3.Close()
 
             If English Then MessageBox.Show("finished!", "Confirmation") Else MessageBox.Show("完了！", "確認")
 

@@ -253,14 +253,14 @@ Partial Public Class FormCircle
 
         Dim i As Integer
         Dim j As Integer
-        Dim rr As Double
-        Dim l As Double
+        Dim ApproachR As Double
+        Dim Approach45 As Double
         Dim z As Double
         Dim zc As Double
         Dim p As Double
         ' This is the square root of 2. Dividing the approach radius by it gives the X and Y legs
         ' of a 45-degree point on the approach arc.
-        Dim sq2 As Double = 1.41421356
+        Dim Root2 As Double = 1.41421356
 
         Try
             If analysis(1) = False Then Exit Sub 'データのチェック
@@ -305,16 +305,16 @@ Partial Public Class FormCircle
                 Yv = DataGridView1(1, i).Value()
                 Zv = DataGridView1(2, i).Value()
                 Dv = DataGridView1(3, i).Value()
-                ' Worked example for D 20 and R-r 5: p = 10, rr = 5, l ≈ 3.536. The approach point
-                ' is (X+3.536, Y+8.536), the approach arc centre is (X, Y+5), and the arc ends at
-                ' the top of the circle (X, Y+10).
+                ' Worked example for D 20 and R-r 5: p = 10, ApproachR = 5, Approach45 ≈ 3.536. The
+                ' approach point is (X+3.536, Y+8.536), the approach arc centre is (X, Y+5), and the
+                ' arc ends at the top of the circle (X, Y+10).
                 p = Dv / 2
-                rr = p - MinusRr  'アプローチ円弧
-                l = rr / sq2      '左右Xの長さ
+                ApproachR = p - MinusRr  'アプローチ円弧
+                Approach45 = ApproachR / Root2      '左右Xの長さ
 
                 sw.WriteLine("(----  NO " & Format(i + 1, "0") & "  ----)")
                 sw.WriteLine("(X " & Format(Xv, "0.000") & "  Y " & Format(Yv, "0.000") & "  Z " & Format(Zv, "0.000") & ")")
-                sw.WriteLine("(Circle " & Format(Dv, "0.000") & " Pai    Approach " & Format(rr, "0.000") & " R)")
+                sw.WriteLine("(Circle " & Format(Dv, "0.000") & " Pai    Approach " & Format(ApproachR, "0.000") & " R)")
                 ' Each circle starts and ends at its own centre, so the G41 entry and the G40 exit
                 ' happen inside the circle.
                 sw.WriteLine("G00X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000")) '始めの位置へ
@@ -347,8 +347,8 @@ Partial Public Class FormCircle
                 ' Compensation switches on during the straight move to the approach point. The arc
                 ' that follows, with centre (X, Y+MinusRr), reaches the circle tangentially at its
                 ' top.
-                sw.WriteLine("G01G41X" & Format(Xv + l, "0.000") & "Y" & Format(Yv + MinusRr + l, "0.000") & "D" & Format(OfsD, "0")) 'アプローチ
-                sw.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + p, "0.000") & "I" & Format(-l, "0.000") & "J" & Format(-l, "0.000")) '円インプット 
+                sw.WriteLine("G01G41X" & Format(Xv + Approach45, "0.000") & "Y" & Format(Yv + MinusRr + Approach45, "0.000") & "D" & Format(OfsD, "0")) 'アプローチ
+                sw.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + p, "0.000") & "I" & Format(-Approach45, "0.000") & "J" & Format(-Approach45, "0.000")) '円インプット 
 
                 ' Each pass is a full G03 circle, with the same start and end point and the centre
                 ' at the data X and Y. Kaisu sets how many laps are cut.
@@ -357,8 +357,8 @@ Partial Public Class FormCircle
                 Next
 
                 ' The exit arc mirrors the entry arc around the same centre (X, Y+MinusRr), ending
-                ' at X-l. This keeps the departure tangent before G40 cancels the offset.
-                sw.WriteLine("G03X" & Format(Xv - l, "0.000") & "Y" & Format(Yv + MinusRr + l, "0.000") & "I0J" & Format(-rr, "0.000"))  '円インプット
+                ' at X-Approach45. This keeps the departure tangent before G40 cancels the offset.
+                sw.WriteLine("G03X" & Format(Xv - Approach45, "0.000") & "Y" & Format(Yv + MinusRr + Approach45, "0.000") & "I0J" & Format(-ApproachR, "0.000"))  '円インプット
                 sw.WriteLine("G01G40X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
                 If RapidZ > Zv Then  'データが早送り高さより高い時
                     sw.WriteLine("G00Z" & Format(RapidZ, "0.000")) 'Ｚ追加した高さ
@@ -406,8 +406,8 @@ Partial Public Class FormCircle
                 Zv = DataGridView1(2, i).Value()
                 Dv = DataGridView1(3, i).Value()
                 p = Dv / 2
-                rr = p - MinusRr  'アプローチ円弧
-                l = rr / sq2      '左右Xの長さ
+                ApproachR = p - MinusRr  'アプローチ円弧
+                Approach45 = ApproachR / Root2      '左右Xの長さ
                 ' zc is the height at which the checking program runs the circle, so the tool
                 ' travels ZConf above the data surface.
                 zc = Zv + ZConf    'データの上の高さ
@@ -438,15 +438,15 @@ Partial Public Class FormCircle
                 ' The pause comes after the tool reaches the data height, so the position can be
                 ' checked there before the move up to zc.
                 sw2.WriteLine("M01") '確認用一旦停止
-                sw2.WriteLine("(Circle " & Format(Dv, "0.000") & " Pai    Approach " & Format(rr, "0.000") & " R)")
+                sw2.WriteLine("(Circle " & Format(Dv, "0.000") & " Pai    Approach " & Format(ApproachR, "0.000") & " R)")
                 sw2.WriteLine("M03") '確認用一旦停止後、スピンドルの再起動。テスト用
                 If RapidZ > Zv Then  'データが早送り高さより高い時
                     sw2.WriteLine("G00Z" & Format(zc, "0.000")) ' データより ZConf 分上
                 End If
-                sw2.WriteLine("G01G41X" & Format(Xv + l, "0.000") & "Y" & Format(Yv + MinusRr + l, "0.000") & "D" & Format(OfsD, "0")) 'アプローチ
-                sw2.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + p, "0.000") & "I" & Format(-l, "0.000") & "J" & Format(-l, "0.000")) '円インプット 
+                sw2.WriteLine("G01G41X" & Format(Xv + Approach45, "0.000") & "Y" & Format(Yv + MinusRr + Approach45, "0.000") & "D" & Format(OfsD, "0")) 'アプローチ
+                sw2.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + p, "0.000") & "I" & Format(-Approach45, "0.000") & "J" & Format(-Approach45, "0.000")) '円インプット 
                 sw2.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + p, "0.000") & "I0J" & Format(-p, "0.000"))
-                sw2.WriteLine("G03X" & Format(Xv - l, "0.000") & "Y" & Format(Yv + MinusRr + l, "0.000") & "I0J" & Format(-rr, "0.000"))  '円インプット
+                sw2.WriteLine("G03X" & Format(Xv - Approach45, "0.000") & "Y" & Format(Yv + MinusRr + Approach45, "0.000") & "I0J" & Format(-ApproachR, "0.000"))  '円インプット
                 sw2.WriteLine("G01G40X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
                 If RapidZ > Zv Then  'データが早送り高さより高い時
                     sw2.WriteLine("G00Z" & Format(RapidZ, "0.000")) 'Ｚ追加した高さ

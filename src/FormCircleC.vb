@@ -245,8 +245,8 @@ Public Class FormCircleC
     End Function
 
     Private Sub btnExe_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnExe.Click
-        ' Square root of 2 to eight places, used to get the 45-degree offset Aproach = Kyorikei /
-        ' Root2.
+        ' Square root of 2 to eight places, used to get the 45-degree offset Approach45 = ApproachR
+        ' / Root2.
         Dim Root2 As Double = 1.41421356
 
         Try
@@ -263,35 +263,35 @@ Public Class FormCircleC
                     End If
                 End If
             End If  'ファイルの存在確定チェック
-            Dim curR, curR1, Aproach, Kyorikei, zpint As Double
+            Dim curR, curR1, Approach45, ApproachR, zpint As Double
             Dim Count As Integer
             ' The NC file is written and closed before the confirm file is opened. Both use the
             ' same header rules and the same per-row geometry.
-            Dim sr As New System.IO.StreamWriter(FilePath)
+            Dim sw As New System.IO.StreamWriter(FilePath)
             Dim sw2 As System.IO.StreamWriter
-            sr.WriteLine("%")
-            sr.WriteLine("(Circle Fixed Cycle  --TOOL CENTER)")
-            sr.WriteLine("(TOOL " & Format(CutD, "0.00") & " PAI  LEFT FOR FINISH " & Format(SiageSiro, "0.00") & " MM)")
-            sr.WriteLine("(Rapid Move Z Height " & Format(RapidZ, "0.00") & ")")
+            sw.WriteLine("%")
+            sw.WriteLine("(Circle Fixed Cycle  --TOOL CENTER)")
+            sw.WriteLine("(TOOL " & Format(CutD, "0.00") & " PAI  LEFT FOR FINISH " & Format(SiageSiro, "0.00") & " MM)")
+            sw.WriteLine("(Rapid Move Z Height " & Format(RapidZ, "0.00") & ")")
             If G92 = 1 Then
                 ' G92 declares the current position as X0 Y0 at the rapid height, so the program
                 ' starts from wherever the tool stands.
-                sr.WriteLine("G90G92X0Y0Z" & Format(RapidZ, "0.000"))
+                sw.WriteLine("G90G92X0Y0Z" & Format(RapidZ, "0.000"))
             Else
                 ' Zv still holds the values from the last row analysis read. That is the all-zero
                 ' end row whenever one was reached.
                 If RapidZ > Zv Then
-                    sr.WriteLine("G90G00Z" & Format(RapidZ, "0.000"))
+                    sw.WriteLine("G90G00Z" & Format(RapidZ, "0.000"))
                 End If
                 ' When G92 is not used, X0Y0 = 1 adds an opening rapid to X0 Y0.
                 If X0Y0 = 1 Then
-                    sr.WriteLine("G90G00X0Y0")
+                    sw.WriteLine("G90G00X0Y0")
                 End If
             End If
             ' S and F are modal, so they are set once here for every circle.
-            sr.WriteLine("S" & Format(Speed, "0"))
-            sr.WriteLine("F" & Format(Feed, "0"))
-            sr.WriteLine("M03")
+            sw.WriteLine("S" & Format(Speed, "0"))
+            sw.WriteLine("F" & Format(Feed, "0"))
+            sw.WriteLine("M03")
 
             For i As Integer = 0 To Num - 1
                 Xv = DataGridView1.Item(0, i).Value
@@ -300,18 +300,18 @@ Public Class FormCircleC
                 Dv = DataGridView1.Item(3, i).Value
 
                 ' curR is the tool-centre radius of the cutting lap: circle radius, less tool
-                ' radius, less finish stock. Kyorikei is the approach-arc radius, and Aproach is
+                ' radius, less finish stock. ApproachR is the approach-arc radius, and Approach45 is
                 ' the X and Y offset of its 45-degree point. Example: diameter 20, tool 6, stock
-                ' 0.5 and R-r 2 give curR 6.5, Kyorikei 4.5 and Aproach 3.182.
+                ' 0.5 and R-r 2 give curR 6.5, ApproachR 4.5 and Approach45 3.182.
                 curR = Dv / 2 - CutR - SiageSiro
-                Kyorikei = curR - MinusRr
-                Aproach = Kyorikei / Root2
+                ApproachR = curR - MinusRr
+                Approach45 = ApproachR / Root2
 
-                sr.WriteLine("(----  NO " & Format(i + 1, "0") & "  ----)")
-                sr.WriteLine("(X " & Format(Xv, "0.000") & "  Y " & Format(Yv, "0.000") & "  Z " & Format(Zv, "0.000") & ")")
-                sr.WriteLine("(Circle " & Format(Dv, "0.000") & " Pai  " & "  Approach " & Format(Kyorikei, "0.000") & " R)")
+                sw.WriteLine("(----  NO " & Format(i + 1, "0") & "  ----)")
+                sw.WriteLine("(X " & Format(Xv, "0.000") & "  Y " & Format(Yv, "0.000") & "  Z " & Format(Zv, "0.000") & ")")
+                sw.WriteLine("(Circle " & Format(Dv, "0.000") & " Pai  " & "  Approach " & Format(ApproachR, "0.000") & " R)")
 
-                sr.WriteLine("G00X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
+                sw.WriteLine("G00X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
                 ' zpint is where the G01 plunge or G00 drop ends. With ZFchange 0 it is the depth
                 ' itself.
                 If ZFchange > 0 Then
@@ -323,53 +323,53 @@ Public Class FormCircleC
                     If G01Mode = 1 Then
                         ' F is modal, so the cutting feed is issued again right after the Z
                         ' plunge. Without it, the circle moves would run at ZFeed.
-                        sr.WriteLine("G01Z" & Format(zpint, "0.000") & "F" & Format(ZFeed, "0"))
-                        sr.WriteLine("F" & Format(Feed, "0"))
+                        sw.WriteLine("G01Z" & Format(zpint, "0.000") & "F" & Format(ZFeed, "0"))
+                        sw.WriteLine("F" & Format(Feed, "0"))
                     Else
-                        sr.WriteLine("G00Z" & Format(zpint, "0.000"))
+                        sw.WriteLine("G00Z" & Format(zpint, "0.000"))
                     End If
                     If ZFchange > 0 Then
                         ' With a feed-change height set, the drop stops ZFchange above the depth.
                         ' The rest is fed at the current F.
-                        sr.WriteLine("G01Z" & Format(Zv, "0.000"))
+                        sw.WriteLine("G01Z" & Format(Zv, "0.000"))
                     End If
                 Else
                     ' When the rapid height is not above the depth, no Z moves are written. The
                     ' program pauses at an optional stop, and M03 starts the spindle again before
                     ' cutting.
-                    sr.WriteLine("M01")
-                    sr.WriteLine("M03")
+                    sw.WriteLine("M01")
+                    sw.WriteLine("M03")
                 End If
                 ' The entry point is on the approach arc, 45 degrees off its top. With the example
                 ' above it is X+3.182, Y+5.182, which is 4.5 from the arc centre (Xv, Yv+2).
-                sr.WriteLine("G01X" & Format(Xv + Aproach, "0.000") & "Y" & Format(Yv + MinusRr + Aproach, "0.000"))
-                sr.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + curR, "0.000") & "I" & Format(-Aproach, "0.000") & "J" & Format(-Aproach, "0.000"))
+                sw.WriteLine("G01X" & Format(Xv + Approach45, "0.000") & "Y" & Format(Yv + MinusRr + Approach45, "0.000"))
+                sw.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + curR, "0.000") & "I" & Format(-Approach45, "0.000") & "J" & Format(-Approach45, "0.000"))
                 For Count = 1 To Kaisu
                     ' Start and end are the same point, so each block is one full
                     ' counter-clockwise lap about (Xv, Yv). Kaisu is at least 1 after analysis, so
                     ' at least one lap is always written.
-                    sr.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + curR, "0.000") & "I0J" & Format(-curR, "0.000"))
+                    sw.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + curR, "0.000") & "I0J" & Format(-curR, "0.000"))
                 Next
 
                 ' The exit arc mirrors the entry about the vertical line through the circle
-                ' centre. It uses the same centre (Xv, Yv+MinusRr) and radius Kyorikei. The next
+                ' centre. It uses the same centre (Xv, Yv+MinusRr) and radius ApproachR. The next
                 ' line takes the tool straight back to the centre.
-                sr.WriteLine("G03X" & Format(Xv - Aproach, "0.000") & "Y" & Format(Yv + MinusRr + Aproach, "0.000") & "I0J" & Format(-(Kyorikei), "0.000"))
-                sr.WriteLine("G01X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
+                sw.WriteLine("G03X" & Format(Xv - Approach45, "0.000") & "Y" & Format(Yv + MinusRr + Approach45, "0.000") & "I0J" & Format(-(ApproachR), "0.000"))
+                sw.WriteLine("G01X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
                 If RapidZ > Zv Then
-                    sr.WriteLine("G00Z" & Format(RapidZ, "0.000"))
+                    sw.WriteLine("G00Z" & Format(RapidZ, "0.000"))
                 Else
-                    sr.WriteLine("M01")
-                    sr.WriteLine("M03")
+                    sw.WriteLine("M01")
+                    sw.WriteLine("M03")
                 End If
 
             Next i
             ' The return to X0 Y0 is written only when the start set or moved to that origin.
-            If G92 = 1 Or X0Y0 = 1 Then sr.WriteLine("G00X0Y0")
-            sr.WriteLine("M05")
-            sr.WriteLine("M02")
-            sr.WriteLine("%")
-            sr.Close()
+            If G92 = 1 Or X0Y0 = 1 Then sw.WriteLine("G00X0Y0")
+            sw.WriteLine("M05")
+            sw.WriteLine("M02")
+            sw.WriteLine("%")
+            sw.Close()
 
             '次に確認NCを書く
             sw2 = New System.IO.StreamWriter(FilePath2)
@@ -398,8 +398,8 @@ Public Class FormCircleC
                 Dv = DataGridView1.Item(3, i).Value
 
                 curR = Dv / 2 - CutR - SiageSiro
-                Kyorikei = curR - MinusRr
-                Aproach = Kyorikei / Root2
+                ApproachR = curR - MinusRr
+                Approach45 = ApproachR / Root2
                 ' The confirm program takes the tool down to the cutting depth at the centre and
                 ' pauses at M01. It then rises to ZConf above the depth and traces one lap there.
                 ' curR1 holds the feed-change height here, not a radius.
@@ -426,16 +426,16 @@ Public Class FormCircleC
                     End If
                 End If
                 sw2.WriteLine("M01")
-                sw2.WriteLine("(Circle " & Format(Dv, "0.000") & " Pai  " & "  Approach " & Format(Kyorikei, "0.000") & " R)")
+                sw2.WriteLine("(Circle " & Format(Dv, "0.000") & " Pai  " & "  Approach " & Format(ApproachR, "0.000") & " R)")
                 sw2.WriteLine("M03")
                 ' The trace is lifted to the confirm height only when RapidZ is above Zv.
                 ' Otherwise it runs at whatever Z is already in place.
                 If RapidZ > Zv Then sw2.WriteLine("G00Z" & Format(zpint, "0.000"))
 
-                sw2.WriteLine("G01X" & Format(Xv + Aproach, "0.000") & "Y" & Format(Yv + MinusRr + Aproach, "0.000"))
-                sw2.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + curR, "0.000") & "I" & Format(-Aproach, "0.000") & "J" & Format(-Aproach, "0.000"))
+                sw2.WriteLine("G01X" & Format(Xv + Approach45, "0.000") & "Y" & Format(Yv + MinusRr + Approach45, "0.000"))
+                sw2.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + curR, "0.000") & "I" & Format(-Approach45, "0.000") & "J" & Format(-Approach45, "0.000"))
                 sw2.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + curR, "0.000") & "I0J" & Format(-curR, "0.000"))
-                sw2.WriteLine("G03X" & Format(Xv - Aproach, "0.000") & "Y" & Format(Yv + MinusRr + Aproach, "0.000") & "I0J" & Format(-(Kyorikei), "0.000"))
+                sw2.WriteLine("G03X" & Format(Xv - Approach45, "0.000") & "Y" & Format(Yv + MinusRr + Approach45, "0.000") & "I0J" & Format(-(ApproachR), "0.000"))
                 sw2.WriteLine("G01X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
                 If RapidZ > Zv Then
                     sw2.WriteLine("G00Z" & Format(RapidZ, "0.000"))
