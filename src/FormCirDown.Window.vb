@@ -597,10 +597,8 @@ Partial Public Class FormCirDown
     ''' Rows from the chosen NC file are appended after the existing rows, not replacing them.
     ''' </summary>
     Private Sub btnRead_Click(sender As System.Object, e As System.EventArgs) Handles btnRead.Click
-        Dim sr As StreamReader
         Dim textdata As String
         Dim buff As String
-        Dim TXT() As String
         Dim datas(5) As Double
 
         Dim num As Integer

@@ -13,8 +13,8 @@ Partial Public Class FormCirDownC
         Dim Depth As Double
         Dim Ss As Double
         'ファイル出力用
-        Dim Code As String
-        Dim Code2 As String
+        Dim ZUpStr As String
+        Dim DwellsAll As String
 
         Dim ApproachR As Double
         Dim Approach45 As Double
@@ -72,20 +72,20 @@ Partial Public Class FormCirDownC
             ' between segments.
             If DeepMode = 1 Then
                 If ZUpFlag = 1 Then
-                    Code = Format(Zup, "0.00") & " UP"
+                    ZUpStr = Format(Zup, "0.00") & " UP"
                 Else
-                    Code = "RAPID MOVE Z HEIGHT"
+                    ZUpStr = "RAPID MOVE Z HEIGHT"
                 End If
-                Code2 = ""
+                DwellsAll = ""
                 If DwellFlag = 1 Then
                     For I = 1 To ListCount
-                        Code2 = Code2 & " " & DwellStr(I)
+                        DwellsAll = DwellsAll & " " & DwellStr(I)
                     Next I
                 Else
-                    Code2 = " NONE"
+                    DwellsAll = " NONE"
                 End If
 
-                sw.WriteLine("(DEPTH AT 1 TIME: " & Format(DepthPich, "0.00") & "  Z UP POINT: " & Code & "  INSERT:" & Code2 & " )")
+                sw.WriteLine("(DEPTH AT 1 TIME: " & Format(DepthPich, "0.00") & "  Z UP POINT: " & ZUpStr & "  INSERT:" & DwellsAll & " )")
             End If
 
             ' With G92, the current position becomes X0 Y0 at Z RapidZ. Otherwise the program

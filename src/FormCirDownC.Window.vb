@@ -29,7 +29,7 @@ Partial Public Class FormCirDownC
     ''' line by line in the same order, so adding, removing or moving a line here needs the same
     ''' change there.
     ''' </summary>
-    Private Sub FormCirDown_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub FormCirDownC_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
         '終了時のイベント（データを保存)
 
@@ -147,7 +147,7 @@ Partial Public Class FormCirDownC
         End Try
     End Sub
 
-    Private Sub FormCirDown_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FormCirDownC_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         ' フォームロード時のイベント（データの読み込み）
         Dim val As String, i As Integer

@@ -9,8 +9,8 @@ Partial Public Class FormCirUp
         Dim pRi As Integer
         Dim ZDn As Double
         Dim ZU As Double
-        Dim StrD1 As String
-        Dim StrK1 As String
+        Dim ZUpStr As String
+        Dim DwellsAll As String
         Dim ZAx As Double
         Dim RA As Double
         Dim LoopSW As Integer
@@ -58,21 +58,21 @@ Partial Public Class FormCirUp
                 If ZUpFlag = 1 Then
                     ' This header line records the pass depth, the retract height between passes
                     ' and the lines inserted there.
-                    StrD1 = Format(Zup, "0.00") & " UP"
+                    ZUpStr = Format(Zup, "0.00") & " UP"
                 Else
-                    StrD1 = "RAPID MOVE Z HEIGHT"
+                    ZUpStr = "RAPID MOVE Z HEIGHT"
                 End If
-                StrK1 = ""
+                DwellsAll = ""
                 If DwellFlag = 1 Then
                     ' DwellStr is read from 1 to ListCount, both here and where the lines are
                     ' inserted between passes.
                     For pRi = 1 To ListCount
-                        StrK1 = StrK1 & " " & DwellStr(pRi)
+                        DwellsAll = DwellsAll & " " & DwellStr(pRi)
                     Next pRi
                 Else
-                    StrK1 = " NONE"
+                    DwellsAll = " NONE"
                 End If
-                sw.WriteLine("(DEPTH AT 1 TIME: " & Format(DepthPich, "0.00") & "  Z UP POINT: " & StrD1 & "  INSERT:" & StrK1 & " )")
+                sw.WriteLine("(DEPTH AT 1 TIME: " & Format(DepthPich, "0.00") & "  Z UP POINT: " & ZUpStr & "  INSERT:" & DwellsAll & " )")
             End If
             If G92 = 1 Then
                 ' With G92, the current position becomes X0 Y0 at RapidZ, and the program returns
