@@ -15,7 +15,7 @@ Public Class CircleTests
     End Function
 
     ''' <summary>
-    ''' Job 6: FormCircle writes both programs, previews them as the tool-centre path, times them,
+    ''' FormCircle writes both programs, previews them as the tool-centre path, times them,
     ''' edits, reads and writes data files, and keeps its settings for the next opening.
     ''' </summary>
     <Fact>

@@ -1,6 +1,6 @@
 Public Class HelicalTests
     ''' <summary>
-    ''' Job 8: FormCirDown writes its three programs with the deep-cut settings, mirrors the table,
+    ''' FormCirDown writes its three programs with the deep-cut settings, mirrors the table,
     ''' writes the low data, previews each program and keeps its settings.
     ''' </summary>
     <Fact>
@@ -75,7 +75,7 @@ Public Class HelicalTests
     End Sub
 
     ''' <summary>
-    ''' Job 10 (issue 6): FormCirUp, behind the check, writes its programs from a small table.
+    ''' FormCirUp, behind the check, writes its programs from a small table.
     ''' </summary>
     <Fact>
     Public Sub FormCirUp_Job()
@@ -127,7 +127,7 @@ Public Class HelicalTests
     End Sub
 
     ''' <summary>
-    ''' Job 9: FormCirDownC writes the tool-centre helical programs and previews them.
+    ''' FormCirDownC writes the tool-centre helical programs and previews them.
     ''' </summary>
     <Fact>
     Public Sub FormCirDownC_Job()

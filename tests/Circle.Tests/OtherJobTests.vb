@@ -1,6 +1,6 @@
 Public Class OtherJobTests
     ''' <summary>
-    ''' Job 7: FormCircleC writes tool-centre programs (no G41) and previews and times them.
+    ''' FormCircleC writes tool-centre programs (no G41) and previews and times them.
     ''' </summary>
     <Fact>
     Public Sub FormCircleC_Job()
@@ -38,7 +38,7 @@ Public Class OtherJobTests
     End Sub
 
     ''' <summary>
-    ''' Job 11: FormLocate writes the point table between the saved header and trailer, and previews
+    ''' FormLocate writes the point table between the saved header and trailer, and previews
     ''' it.
     ''' </summary>
     <Fact>
@@ -80,7 +80,7 @@ Public Class OtherJobTests
     End Sub
 
     ''' <summary>
-    ''' Job 12 and 13: FormNCdisp draws two files in their units into one view, times each, and keeps
+    ''' FormNCdisp draws two files in their units into one view, times each, and keeps
     ''' DispNC.ini, shipped with the program; the viewer redraws every view and toggle.
     ''' </summary>
     <Fact>

@@ -62,7 +62,7 @@ Public Class RuleTests
     End Sub
 
     ''' <summary>
-    ''' Job 14: FormNcTime shows the file name and the rapid and cutting figures that GetNcTime
+    ''' FormNcTime shows the file name and the rapid and cutting figures that GetNcTime
     ''' works out from the rapid speeds and the fixed revisions of Parameter.ini.
     ''' </summary>
     <Fact>

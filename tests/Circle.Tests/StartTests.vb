@@ -1,6 +1,6 @@
 Public Class StartTests
     ''' <summary>
-    ''' Job 1 and 2: FormMain reads Language.ini and Parameter.ini from the start folder, switches
+    ''' FormMain reads Language.ini and Parameter.ini from the start folder, switches
     ''' the language, and saves Parameter.ini on close in the order it reads it.
     ''' </summary>
     <Fact>
@@ -36,7 +36,7 @@ Public Class StartTests
     End Sub
 
     ''' <summary>
-    ''' Job 3: the first check writes both management files, and today the check refuses with its
+    ''' The first check writes both management files, and today the check refuses with its
     ''' message, as every machining button of FormMain does.
     ''' </summary>
     <Fact>
@@ -59,7 +59,7 @@ Public Class StartTests
         Assert.DoesNotContain("FormCirUp", Boxes.Shown)
         m.Close()
 
-        ' Job 4: maintenance lists the dates and the management files' contents.
+        ' Maintenance lists the dates and the management files' contents.
         Dim mt As New FormMaintenance
         Boxes.Show(mt)
         Assert.Contains("使用終了日 : " & RightCheck.MaxLimit.ToLongDateString, mt.ListBox1.Items.Cast(Of String)())
@@ -68,7 +68,7 @@ Public Class StartTests
     End Sub
 
     ''' <summary>
-    ''' Job 5: FormSet shows the parameters and SET stores them.
+    ''' FormSet shows the parameters and SET stores them.
     ''' </summary>
     <Fact>
     Public Sub FormSet_StoresParameters()
@@ -96,7 +96,7 @@ Public Class StartTests
     End Sub
 
     ''' <summary>
-    ''' Job 15: the link opens FormWeb on the link's address.
+    ''' The link opens FormWeb on the link's address.
     ''' </summary>
     <Fact>
     Public Sub Link_OpensFormWeb()
