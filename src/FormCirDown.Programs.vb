@@ -30,7 +30,7 @@ Partial Public Class FormCirDown
                 End If
             End If
 
-            Dim ZPicth As Double
+            Dim ZPitch As Double
             Dim ZNum As Double
             Dim ZSS As Double
             Dim DeepModeN As Integer
@@ -109,7 +109,7 @@ Partial Public Class FormCirDown
                             "  APPROACH " & Format(ApproachR, "0.000") & " R)")
 
                 sw.WriteLine("G00X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
-                ZPicth = Pitch
+                ZPitch = Pitch
                 ZSS = DepthPich
                 ZNum = Zv
                 DeepModeN = DeepMode
@@ -120,16 +120,16 @@ Partial Public Class FormCirDown
                 If DeepModeN = 1 Then           '間欠あり-------------------------------------------
 
                     ' ZSS is the bottom of the current depth step. It grows by DepthPich and is
-                    ' clamped to Hv by the same rule as ZPicth, so the last step ends exactly at
+                    ' clamped to Hv by the same rule as ZPitch, so the last step ends exactly at
                     ' Hv.
                     While ZSS <= Hv
 
-                        ' ZPicth is not reset between depth steps, so each step resumes one Pitch
+                        ' ZPitch is not reset between depth steps, so each step resumes one Pitch
                         ' below the previous step's bottom. This clamp stops that first pass from
                         ' going past ZSS when Pitch exceeds DepthPich. Example with DepthPich 3,
                         ' Pitch 2 and Hv 7: passes at 2 and 3, then 5 and 6, then 8 is clamped to
                         ' 7.
-                        If ZPicth > ZSS Then ZPicth = ZSS
+                        If ZPitch > ZSS Then ZPitch = ZSS
 
                         ' With ZFchange above zero, the fast move stops ZFchange above the target
                         ' and the last stretch is a G01 at the modal feed, which is Feed at this
@@ -162,21 +162,21 @@ Partial Public Class FormCirDown
                             ' ApproachR, and ends at the top of the hole (Xv, Yv+Rv). It only has a
                             ' positive radius while MinusRr is less than Rv.
                             sw.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I" & Format(-1 * Approach45, "0.000") & "J" & Format(-1 * Approach45, "0.000"))
-                            While ZPicth <= ZSS
+                            While ZPitch <= ZSS
                                 ' Each full circle ends at the next depth, so the helix drops one
                                 ' step per turn.
-                                sw.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-1 * Rv, "0.000") & "Z" & Format(Zv - ZPicth, "0.000"))
+                                sw.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-1 * Rv, "0.000") & "Z" & Format(Zv - ZPitch, "0.000"))
                                 ' Add Pitch while more than one Pitch remains, otherwise land
-                                ' exactly on ZSS; once ZPicth equals ZSS, adding Pitch ends the
+                                ' exactly on ZSS; once ZPitch equals ZSS, adding Pitch ends the
                                 ' loop. Example with ZSS 5 and Pitch 2: passes at 2, 4 and 5.
                                 ' Pitch must be above zero or this loop never ends.
-                                If ZSS - ZPicth > Pitch Then
-                                    ZPicth += Pitch
+                                If ZSS - ZPitch > Pitch Then
+                                    ZPitch += Pitch
                                 Else
-                                    If ZSS = ZPicth Then
-                                        ZPicth += Pitch
+                                    If ZSS = ZPitch Then
+                                        ZPitch += Pitch
                                     Else
-                                        ZPicth = ZSS
+                                        ZPitch = ZSS
                                     End If
                                 End If
                             End While
@@ -187,23 +187,23 @@ Partial Public Class FormCirDown
                             sw.WriteLine("G01G40X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
 
                         Else
-                            While ZPicth <= ZSS
+                            While ZPitch <= ZSS
                                 ' Stepped cut: plunge at the centre to each depth, then cut one
                                 ' full compensated contour there with its own lead-in and
                                 ' lead-out.
-                                sw.WriteLine("G01Z" & Format(Zv - ZPicth, "0.000"))
+                                sw.WriteLine("G01Z" & Format(Zv - ZPitch, "0.000"))
                                 sw.WriteLine("G01G41X" & Format(Xv + Approach45, "0.000") & "Y" & Format(Yv + MinusRr + Approach45, "0.000") & "D" & Format(OfsD, "0"))
                                 sw.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I" & Format(-1 * Approach45, "0.000") & "J" & Format(-1 * Approach45, "0.000"))
                                 sw.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-1 * Rv, "0.000"))
                                 sw.WriteLine("G03X" & Format(Xv - Approach45, "0.000") & "Y" & Format(Yv + MinusRr + Approach45, "0.000") & "I0J" & Format(-1 * ApproachR, "0.000"))
                                 sw.WriteLine("G01G40X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
-                                If ZSS - ZPicth > Pitch Then
-                                    ZPicth += Pitch
+                                If ZSS - ZPitch > Pitch Then
+                                    ZPitch += Pitch
                                 Else
-                                    If ZSS = ZPicth Then
-                                        ZPicth += Pitch
+                                    If ZSS = ZPitch Then
+                                        ZPitch += Pitch
                                     Else
-                                        ZPicth = ZSS
+                                        ZPitch = ZSS
                                     End If
                                 End If
                             End While
@@ -258,19 +258,19 @@ Partial Public Class FormCirDown
                     End If
 
                     ' A depth smaller than Pitch is cut in one step, as in intermittent mode.
-                    If ZPicth > Hv Then ZPicth = Hv
+                    If ZPitch > Hv Then ZPitch = Hv
                     If Herical = 1 Then
                         sw.WriteLine("G01G41X" & Format(Xv + Approach45, "0.000") & "Y" & Format(Yv + MinusRr + Approach45, "0.000") & "D" & Format(OfsD, "0"))
                         sw.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I" & Format(-1 * Approach45, "0.000") & "J" & Format(-1 * Approach45, "0.000"))
-                        While ZPicth <= Hv
-                            sw.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-1 * Rv, "0.000") & "Z" & Format(Zv - ZPicth, "0.000"))
-                            If Hv - ZPicth > Pitch Then
-                                ZPicth += Pitch
+                        While ZPitch <= Hv
+                            sw.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-1 * Rv, "0.000") & "Z" & Format(Zv - ZPitch, "0.000"))
+                            If Hv - ZPitch > Pitch Then
+                                ZPitch += Pitch
                             Else
-                                If Hv = ZPicth Then
-                                    ZPicth += Pitch
+                                If Hv = ZPitch Then
+                                    ZPitch += Pitch
                                 Else
-                                    ZPicth = Hv
+                                    ZPitch = Hv
                                 End If
                             End If
                         End While
@@ -278,20 +278,20 @@ Partial Public Class FormCirDown
                         sw.WriteLine("G03X" & Format(Xv - Approach45, "0.000") & "Y" & Format(Yv + MinusRr + Approach45, "0.000") & "I0J" & Format(-1 * ApproachR, "0.000"))
                         sw.WriteLine("G01G40X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
                     Else
-                        While ZPicth <= Hv
-                            sw.WriteLine("G01Z" & Format(Zv - ZPicth, "0.000"))
+                        While ZPitch <= Hv
+                            sw.WriteLine("G01Z" & Format(Zv - ZPitch, "0.000"))
                             sw.WriteLine("G01G41X" & Format(Xv + Approach45, "0.000") & "Y" & Format(Yv + MinusRr + Approach45, "0.000") & "D" & Format(OfsD, "0"))
                             sw.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I" & Format(-1 * Approach45, "0.000") & "J" & Format(-1 * Approach45, "0.000"))
                             sw.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-1 * Rv, "0.000"))
                             sw.WriteLine("G03X" & Format(Xv - Approach45, "0.000") & "Y" & Format(Yv + MinusRr + Approach45, "0.000") & "I0J" & Format(-1 * ApproachR, "0.000"))
                             sw.WriteLine("G01G40X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
-                            If Hv - ZPicth > Pitch Then
-                                ZPicth += Pitch
+                            If Hv - ZPitch > Pitch Then
+                                ZPitch += Pitch
                             Else
-                                If Hv = ZPicth Then
-                                    ZPicth += Pitch
+                                If Hv = ZPitch Then
+                                    ZPitch += Pitch
                                 Else
-                                    ZPicth = Hv
+                                    ZPitch = Hv
                                 End If
                             End If
                         End While
@@ -448,7 +448,7 @@ Partial Public Class FormCirDown
 
                 sw3.WriteLine("G00X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
 
-                ZPicth = Pitch
+                ZPitch = Pitch
                 If ZFchange > 0 Then
                     Zf = Zv + ZFchange
                 Else
@@ -465,19 +465,19 @@ Partial Public Class FormCirDown
                     sw3.WriteLine("G01Z" & Format(Zv, "0.000"))
                 End If
 
-                If ZPicth > NumUp Then ZPicth = NumUp
+                If ZPitch > NumUp Then ZPitch = NumUp
                 If Herical = 1 Then
                     sw3.WriteLine("G01G41X" & Format(Xv + Approach45, "0.000") & "Y" & Format(Yv + MinusRr + Approach45, "0.000") & "D" & Format(OfsD, "0"))
                     sw3.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I" & Format(-1 * Approach45, "0.000") & "J" & Format(-1 * Approach45, "0.000"))
-                    While ZPicth <= NumUp
-                        sw3.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-1 * Rv, "0.000") & "Z" & Format(Zv - ZPicth, "0.000"))
-                        If NumUp - ZPicth > Pitch Then
-                            ZPicth += Pitch
+                    While ZPitch <= NumUp
+                        sw3.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-1 * Rv, "0.000") & "Z" & Format(Zv - ZPitch, "0.000"))
+                        If NumUp - ZPitch > Pitch Then
+                            ZPitch += Pitch
                         Else
-                            If NumUp = ZPicth Then
-                                ZPicth += Pitch
+                            If NumUp = ZPitch Then
+                                ZPitch += Pitch
                             Else
-                                ZPicth = NumUp
+                                ZPitch = NumUp
                             End If
                         End If
                     End While
@@ -486,20 +486,20 @@ Partial Public Class FormCirDown
                     sw3.WriteLine("G01G40X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
 
                 Else
-                    While ZPicth <= NumUp
-                        sw3.WriteLine("G01Z" & Format(Zv - ZPicth, "0.000"))
+                    While ZPitch <= NumUp
+                        sw3.WriteLine("G01Z" & Format(Zv - ZPitch, "0.000"))
                         sw3.WriteLine("G01G41X" & Format(Xv + Approach45, "0.000") & "Y" & Format(Yv + MinusRr + Approach45, "0.000") & "D" & Format(OfsD, "0"))
                         sw3.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I" & Format(-1 * Approach45, "0.000") & "J" & Format(-1 * Approach45, "0.000"))
                         sw3.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-1 * Rv, "0.000"))
                         sw3.WriteLine("G03X" & Format(Xv - Approach45, "0.000") & "Y" & Format(Yv + MinusRr + Approach45, "0.000") & "I0J" & Format(-1 * ApproachR, "0.000"))
                         sw3.WriteLine("G01G40X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
-                        If NumUp - ZPicth > Pitch Then
-                            ZPicth += Pitch
+                        If NumUp - ZPitch > Pitch Then
+                            ZPitch += Pitch
                         Else
-                            If NumUp = ZPicth Then
-                                ZPicth += Pitch
+                            If NumUp = ZPitch Then
+                                ZPitch += Pitch
                             Else
-                                ZPicth = NumUp
+                                ZPitch = NumUp
                             End If
                         End If
                     End While

@@ -625,15 +625,15 @@ Partial Public Class FormCirDown
             End If
             '*** ファイル名を取得（フルパス）
             textdata = OpenFileDialog1.FileName
-            Dim Kei As Double
+            Dim Tani As Double
             ' This factor scales the values read from the file. With DataUnit 2, 12345 becomes
             ' 12.345. With DataUnit 3, 12345 becomes 123.45. Otherwise values are kept as read.
             If DataUnit = 2 Then
-                Kei = 0.001
+                Tani = 0.001
             ElseIf DataUnit = 3 Then
-                Kei = 0.01
+                Tani = 0.01
             Else
-                Kei = 1
+                Tani = 1
             End If
             Ssr = New StreamReader(textdata)
             ' Rows.Count - 1 is the index of the row that the next Rows.Add fills, so new rows
@@ -648,7 +648,7 @@ Partial Public Class FormCirDown
                     ' Only datas(1) to datas(5) are used. Lines that GetData rejects, and lines
                     ' whose five values are all zero, are skipped, because an all-zero row would
                     ' cut off the table when it is saved.
-                    If GetData(Kei, NCflag, buff, 5, datas) = True Then
+                    If GetData(Tani, NCflag, buff, 5, datas) = True Then
                         If datas(1) = 0 And datas(2) = 0 And datas(3) = 0 And datas(4) = 0 And datas(5) = 0 Then
                         Else
                             DataGridView1.Rows.Add()

@@ -740,13 +740,13 @@ Partial Public Class FormCirDownC
 
             ' DataUnit maps to the scale passed to GetData: 1 gives 1, 2 (rbnUnit1000) gives
             ' 0.001, and 3 (rbnUnit100) gives 0.01.
-            Dim DataUnit1 As Double
+            Dim Tani As Double
             If DataUnit = 2 Then
-                DataUnit1 = 0.001 'Unit=mmの場合は0.001にする
+                Tani = 0.001 'Unit=mmの場合は0.001にする
             ElseIf DataUnit = 3 Then
-                DataUnit1 = 0.01
+                Tani = 0.01
             Else
-                DataUnit1 = 1
+                Tani = 1
 
             End If
 
@@ -762,7 +762,7 @@ Partial Public Class FormCirDownC
                 If (s1 Is Nothing) = True Then Exit Do
 
                 ' The five values come back in xx(1) to xx(5). xx(0) is not used here.
-                If GetData(DataUnit1, NCflag, s1, 5, xx) Then
+                If GetData(Tani, NCflag, s1, 5, xx) Then
                     'データにプラスされたらデータ書き込み
 
                     If (xx(1) = 0.0 And xx(2) = 0.0 And xx(3) = 0.0 And xx(4) = 0.0 And xx(5) = 0.0) = False Then

@@ -34,7 +34,7 @@ Partial Public Class FormCirUp
                     If res = DialogResult.Cancel Then Exit Sub
                 End If
             End If
-            Dim zPicht As Double
+            Dim ZPitch As Double
             Dim i As Integer
 
             'メイン
@@ -106,7 +106,7 @@ Partial Public Class FormCirUp
                 sw.WriteLine("(X " & Format(Xv, "0.000") & "  Y " & Format(Yv, "0.000") & "  Z " & Format(Zv, "0.000") & ")")
                 sw.WriteLine("(CIRCLE " & Format(Dv, "0.000") & " PAI  DEPTH " & Format(Hv, "0.000") & "  APPROACH " & Format(ApproachR, "0.000") & " R)")
                 sw.WriteLine("G00X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
-                zPicht = Pitch
+                ZPitch = Pitch
                 ZAx = DepthPich
                 RA = ZDn
                 LoopSW = DeepMode
@@ -118,10 +118,10 @@ Partial Public Class FormCirUp
                     ' with Hv 10, DepthPich 4 and Pitch 1.5: pass depths are 4, 8 and 10, with
                     ' helix turns at 1.5, 3, 4, then 5.5, 7, 8, then 9.5, 10.
                     Do While ZAx <= Hv
-                        ' zPicht is not reset between passes, so the helix continues from where
+                        ' ZPitch is not reset between passes, so the helix continues from where
                         ' the previous pass stopped. This clamp keeps the first turn of a pass
                         ' from going below that pass's depth ZAx.
-                        If zPicht > ZAx Then zPicht = ZAx
+                        If ZPitch > ZAx Then ZPitch = ZAx
                         If ZFchange > 0 Then
                             ' ZFchange leaves a clearance above the entry height. The approach
                             ' stops there, and the rest is fed with G01 at the cutting feed.
@@ -146,17 +146,17 @@ Partial Public Class FormCirUp
                             sw.WriteLine("G01G41X" & Format(Xv + Approach45, "0.000") & "Y" & Format(Yv + MinusRr + Approach45, "0.000") & "D" & Format(OfsD, "0"))
                             sw.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I" & Format(-Approach45, "0.000") & "J" & Format(-Approach45, "0.000"))
 
-                            Do While zPicht <= ZAx
-                                sw.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-Rv, "0.000") & "Z" & Format(ZDn - zPicht, "0.000"))
+                            Do While ZPitch <= ZAx
+                                sw.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-Rv, "0.000") & "Z" & Format(ZDn - ZPitch, "0.000"))
                                 ' A full Pitch is taken while more than Pitch remains, then one
                                 ' partial step to exactly ZAx. The extra Pitch on equality only
                                 ' ends the loop. Example with ZAx 5 and Pitch 2: depths 2, 4, 5.
-                                If (ZAx - zPicht) > Pitch Then
-                                    zPicht = zPicht + Pitch
-                                ElseIf ZAx = zPicht Then
-                                    zPicht = zPicht + Pitch
+                                If (ZAx - ZPitch) > Pitch Then
+                                    ZPitch = ZPitch + Pitch
+                                ElseIf ZAx = ZPitch Then
+                                    ZPitch = ZPitch + Pitch
                                 Else
-                                    zPicht = ZAx
+                                    ZPitch = ZAx
                                 End If
                             Loop
 
@@ -168,23 +168,23 @@ Partial Public Class FormCirUp
                             ' the wall.
                             sw.WriteLine("G01G40X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
                         Else
-                            Do While zPicht <= ZAx
+                            Do While ZPitch <= ZAx
 
                                 ' Constant-interval mode plunges at the hole centre while
                                 ' compensation is off. It then cuts a flat circle at each depth
                                 ' and returns to the centre with G40 every time.
-                                sw.WriteLine("G01Z" & Format(ZDn - zPicht, "0.000"))
+                                sw.WriteLine("G01Z" & Format(ZDn - ZPitch, "0.000"))
                                 sw.WriteLine("G01G41X" & Format(Xv + Approach45, "0.000") & "Y" & Format(Yv + MinusRr + Approach45, "0.000") & "D" & Format(OfsD, "0"))
                                 sw.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I" & Format(-Approach45, "0.000") & "J" & Format(-Approach45, "0.000"))
                                 sw.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-Rv, "0.000"))
                                 sw.WriteLine("G03X" & Format(Xv - Approach45, "0.000") & "Y" & Format(Yv + MinusRr + Approach45, "0.000") & "I0J" & Format(-ApproachR, "0.000"))
                                 sw.WriteLine("G01G40X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
-                                If (ZAx - zPicht) > Pitch Then
-                                    zPicht = zPicht + Pitch
-                                ElseIf ZAx = zPicht Then
-                                    zPicht = zPicht + Pitch
+                                If (ZAx - ZPitch) > Pitch Then
+                                    ZPitch = ZPitch + Pitch
+                                ElseIf ZAx = ZPitch Then
+                                    ZPitch = ZPitch + Pitch
                                 Else
-                                    zPicht = ZAx
+                                    ZPitch = ZAx
                                 End If
                             Loop
                         End If
@@ -230,20 +230,20 @@ Partial Public Class FormCirUp
                         sw.WriteLine("G01Z" & Format(ZDn, "0.000"))
                     End If
                     ' A depth smaller than Pitch is cut in one step, as in intermittent mode.
-                    If zPicht > Hv Then zPicht = Hv
+                    If ZPitch > Hv Then ZPitch = Hv
                     If Herical = 1 Then
                         sw.WriteLine("G01G41X" & Format(Xv + Approach45, "0.000") & "Y" & Format(Yv + MinusRr + Approach45, "0.000") & "D" & Format(OfsD, "0"))
                         sw.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I" & Format(-Approach45, "0.000") & "J" & Format(-Approach45, "0.000"))
 
-                        Do While zPicht <= Hv
+                        Do While ZPitch <= Hv
 
-                            sw.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-Rv, "0.000") & "Z" & Format(ZDn - zPicht, "0.000"))
-                            If (Hv - zPicht) > Pitch Then
-                                zPicht = zPicht + Pitch
-                            ElseIf Hv = zPicht Then
-                                zPicht = zPicht + Pitch
+                            sw.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-Rv, "0.000") & "Z" & Format(ZDn - ZPitch, "0.000"))
+                            If (Hv - ZPitch) > Pitch Then
+                                ZPitch = ZPitch + Pitch
+                            ElseIf Hv = ZPitch Then
+                                ZPitch = ZPitch + Pitch
                             Else
-                                zPicht = Hv
+                                ZPitch = Hv
                             End If
 
                         Loop
@@ -255,20 +255,20 @@ Partial Public Class FormCirUp
 
                     Else
 
-                        Do While zPicht <= Hv
+                        Do While ZPitch <= Hv
 
-                            sw.WriteLine("G01Z" & Format(ZDn - zPicht, "0.000"))
+                            sw.WriteLine("G01Z" & Format(ZDn - ZPitch, "0.000"))
                             sw.WriteLine("G01G41X" & Format(Xv + Approach45, "0.000") & "Y" & Format(Yv + MinusRr + Approach45, "0.000") & "D" & Format(OfsD, "0"))
                             sw.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I" & Format(-Approach45, "0.000") & "J" & Format(-Approach45, "0.000"))
                             sw.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-Rv, "0.000"))
                             sw.WriteLine("G03X" & Format(Xv - Approach45, "0.000") & "Y" & Format(Yv + MinusRr + Approach45, "0.000") & "I0J" & Format(-ApproachR, "0.000"))
                             sw.WriteLine("G01G40X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
-                            If (Hv - zPicht) > Pitch Then
-                                zPicht = zPicht + Pitch
-                            ElseIf Hv = zPicht Then
-                                zPicht = zPicht + Pitch
+                            If (Hv - ZPitch) > Pitch Then
+                                ZPitch = ZPitch + Pitch
+                            ElseIf Hv = ZPitch Then
+                                ZPitch = ZPitch + Pitch
                             Else
-                                zPicht = Hv
+                                ZPitch = Hv
                             End If
                         Loop
 
@@ -388,7 +388,7 @@ Partial Public Class FormCirUp
                 sw3.WriteLine("(CIRCLE " & Format(Dv, "0.000") & " PAI  DEPTH " & Format(NumUp, "0.000") & "  APPROACH " & Format(ApproachR, "0.000") & " R)")
                 sw3.WriteLine("G00X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
 
-                zPicht = Pitch
+                ZPitch = Pitch
 
                 If ZFchange > 0 Then
                     ZU = ZDn + ZFchange
@@ -405,21 +405,21 @@ Partial Public Class FormCirUp
                     sw3.WriteLine("G01Z" & Format(ZDn, "0.000"))
                 End If
 
-                If zPicht > NumUp Then zPicht = NumUp
+                If ZPitch > NumUp Then ZPitch = NumUp
                 If Herical = 1 Then
                     sw3.WriteLine("G01G41X" & Format(Xv + Approach45, "0.000") & "Y" & Format(Yv + MinusRr + Approach45, "0.000") & "D" & Format(OfsD, "0"))
                     sw3.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I" & Format(-Approach45, "0.000") & "J" & Format(-Approach45, "0.000"))
 
                     ' This uses the same stepping as the main program, limited to NumUp.
-                    Do While zPicht <= NumUp
+                    Do While ZPitch <= NumUp
 
-                        sw3.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-Rv, "0.000") & "Z" & Format(ZDn - zPicht, "0.000"))
-                        If (NumUp - zPicht) > Pitch Then
-                            zPicht = zPicht + Pitch
-                        ElseIf NumUp = zPicht Then
-                            zPicht = zPicht + Pitch
+                        sw3.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-Rv, "0.000") & "Z" & Format(ZDn - ZPitch, "0.000"))
+                        If (NumUp - ZPitch) > Pitch Then
+                            ZPitch = ZPitch + Pitch
+                        ElseIf NumUp = ZPitch Then
+                            ZPitch = ZPitch + Pitch
                         Else
-                            zPicht = NumUp
+                            ZPitch = NumUp
                         End If
                     Loop
 
@@ -427,20 +427,20 @@ Partial Public Class FormCirUp
                     sw3.WriteLine("G03X" & Format(Xv - Approach45, "0.000") & "Y" & Format(Yv + MinusRr + Approach45, "0.000") & "I0J" & Format(-ApproachR, "0.000"))
                     sw3.WriteLine("G01G40X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
                 Else
-                    Do While zPicht <= NumUp
+                    Do While ZPitch <= NumUp
 
-                        sw3.WriteLine("G01Z" & Format(ZDn - zPicht, "0.000"))
+                        sw3.WriteLine("G01Z" & Format(ZDn - ZPitch, "0.000"))
                         sw3.WriteLine("G01G41X" & Format(Xv + Approach45, "0.000") & "Y" & Format(Yv + MinusRr + Approach45, "0.000") & "D" & Format(OfsD, "0"))
                         sw3.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I" & Format(-Approach45, "0.000") & "J" & Format(-Approach45, "0.000"))
                         sw3.WriteLine("G03X" & Format(Xv, "0.000") & "Y" & Format(Yv + Rv, "0.000") & "I0J" & Format(-Rv, "0.000"))
                         sw3.WriteLine("G03X" & Format(Xv - Approach45, "0.000") & "Y" & Format(Yv + MinusRr + Approach45, "0.000") & "I0J" & Format(-ApproachR, "0.000"))
                         sw3.WriteLine("G01G40X" & Format(Xv, "0.000") & "Y" & Format(Yv, "0.000"))
-                        If (NumUp - zPicht) > Pitch Then
-                            zPicht = zPicht + Pitch
-                        ElseIf NumUp = zPicht Then
-                            zPicht = zPicht + Pitch
+                        If (NumUp - ZPitch) > Pitch Then
+                            ZPitch = ZPitch + Pitch
+                        ElseIf NumUp = ZPitch Then
+                            ZPitch = ZPitch + Pitch
                         Else
-                            zPicht = NumUp
+                            ZPitch = NumUp
                         End If
 
                     Loop

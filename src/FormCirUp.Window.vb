@@ -582,7 +582,7 @@ Partial Public Class FormCirUp
 		Dim strline As String
 		Dim Num As Integer
 		Dim GetV(5) As Double ' 需要は5個.要素0は未使用
-		Dim ScaleRate As Double
+		Dim Tani As Double
 
 		Try
 			If rbnUnit1.Checked = True Then
@@ -606,11 +606,11 @@ Partial Public Class FormCirUp
 			' The scale goes to GetData with the unit code: 2 gives 0.001, 3 gives 0.01, anything
 			' else gives 1.
 			If DataUnit = 2 Then
-				ScaleRate = 0.001
+				Tani = 0.001
 			ElseIf DataUnit = 3 Then
-				ScaleRate = 0.01
+				Tani = 0.01
 			Else
-				ScaleRate = 1.0#
+				Tani = 1.0#
 			End If
 			Ssr = New System.IO.StreamReader(SelectFileName)
 			' Starting at RowCount - 1 appends after the existing rows. This assumes the last grid
@@ -624,7 +624,7 @@ Partial Public Class FormCirUp
 				' NC_Dataかどうか判定するのに、"NC_Data"の7文字で判定している。
 				' このため、コメントでNC_Dataを追加した場合や
 				' ファイル名等をコメント行に追加した場合にNC_Dataと扱うようになってしまう
-				If GetData(ScaleRate, NCflag, strline, 5, GetV) = True Then
+				If GetData(Tani, NCflag, strline, 5, GetV) = True Then
 					' All-zero results are skipped. Otherwise they would act as the end marker and
 					' cut off every row after them when saving or editing.
 					If GetV(1) = 0.0# And GetV(2) = 0.0# And GetV(3) = 0.0# And GetV(4) = 0.0# And GetV(5) = 0.0# Then

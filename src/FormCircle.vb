@@ -949,16 +949,16 @@ Partial Public Class FormCircle
             End If
             filepass = OpenFileDialog1.FileName
 
-            Dim nondiv As Double
+            Dim Tani As Double
 
-            ' nondiv is the scale passed to GetData for the unit option chosen in the
+            ' Tani is the scale passed to GetData for the unit option chosen in the
             ' decimal-point group: 0.001 for 1/1000, 0.01 for 1/100, otherwise 1.
             If DataUnit = 2 Then
-                nondiv = 0.001
+                Tani = 0.001
             ElseIf DataUnit = 3 Then
-                nondiv = 0.01
+                Tani = 0.01
             Else
-                nondiv = 1
+                Tani = 1
             End If
 
 
@@ -970,7 +970,7 @@ Partial Public Class FormCircle
             While True
                 buf = Ssr.ReadLine()
                 If buf Is Nothing Then Exit While
-                If GetData(nondiv, NCflag, buf, 4, px) Then
+                If GetData(Tani, NCflag, buf, 4, px) Then
                     ' All-zero lines are skipped because an all-zero row would end every scan of
                     ' the table.
                     If Not (px(1) = 0 And px(2) = 0 And px(3) = 0 And px(4) = 0) Then

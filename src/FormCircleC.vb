@@ -867,7 +867,7 @@ Public Class FormCircleC
     Private Sub btnRead_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnRead.Click
         Dim reads As String
         Dim fn As String
-        Dim Kaku As Double
+        Dim Tani As Double
         Dim stArray(4) As Double
         Try
             If rbnUnit1.Checked = True Then
@@ -885,14 +885,14 @@ Public Class FormCircleC
             End If
             If OpenFileDialog1.ShowDialog() = DialogResult.Cancel Then Exit Sub
             fn = OpenFileDialog1.FileName
-            ' Kaku is the scale passed to GetData for the no-decimal-point choice: 0.001 for
+            ' Tani is the scale passed to GetData for the no-decimal-point choice: 0.001 for
             ' 1/1000, 0.01 for 1/100, otherwise 1.
             If DataUnit = 2 Then
-                Kaku = 0.001
+                Tani = 0.001
             ElseIf DataUnit = 3 Then
-                Kaku = 0.01
+                Tani = 0.01
             Else
-                Kaku = 1
+                Tani = 1
             End If
             Ssr = New System.IO.StreamReader(fn)
             ' New rows go after the existing ones, so j starts at the current row count. The final
@@ -902,7 +902,7 @@ Public Class FormCircleC
                 reads = Ssr.ReadLine()
                 If reads Is Nothing Then Exit Do
                 'シミュレーションで回転やG68,G51を取り込んで計算
-                If GetData(Kaku, NCflag, reads, 4, stArray) = True Then
+                If GetData(Tani, NCflag, reads, 4, stArray) = True Then
                     ' An all-zero line would act as the end row and hide every row after it, so
                     ' such lines are skipped.
                     If stArray(1) = 0 And stArray(2) = 0 And stArray(3) = 0 And stArray(4) = 0 Then Continue Do
