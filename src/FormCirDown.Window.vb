@@ -397,7 +397,7 @@ Partial Public Class FormCirDown
 
     Private Sub btnZadd_Click(sender As System.Object, e As System.EventArgs) Handles btnZadd.Click
         Dim i As Integer
-        Dim Z As Double
+        Dim AddZ As Double
 
         If Not IsNumeric(TxtZadd.Text) Then
             If English Then
@@ -408,7 +408,7 @@ Partial Public Class FormCirDown
             Exit Sub
         End If
         ' Text that is not a number is rejected before the conversion to Double.
-        Z = TxtZadd.Text
+        AddZ = TxtZadd.Text
         ' Num counts the rows before the first all-zero row. Only those rows are changed below,
         ' the same rows that closing the form would save.
         Num = 0
@@ -437,17 +437,17 @@ Partial Public Class FormCirDown
         Else
             MsgBox("データは " & CStr(Num) & " 行です。")
         End If
-        ' This is an offset, not an overwrite. For example, Z = -0.5 turns a Z of 10 into 9.5.
+        ' This is an offset, not an overwrite. For example, AddZ = -0.5 turns a Z of 10 into 9.5.
         ' Pressing the button twice applies the offset twice.
         For i = 0 To Num - 1
-            DataGridView1.Item(2, i).Value = DataGridView1.Item(2, i).Value + Z
+            DataGridView1.Item(2, i).Value = DataGridView1.Item(2, i).Value + AddZ
         Next
 
     End Sub
 
     Private Sub btnInputZ_Click(sender As System.Object, e As System.EventArgs) Handles btnInputZ.Click
         Dim i As Integer
-        Dim Z As Double
+        Dim ValueZ As Double
 
         If Not IsNumeric(TextZ.Text) Then
             If English Then
@@ -457,7 +457,7 @@ Partial Public Class FormCirDown
             End If
             Exit Sub
         End If
-        Z = TextZ.Text
+        ValueZ = TextZ.Text
         Num = 0
         Num2 = DataGridView1.RowCount
         For i = 0 To Num2 - 1
@@ -487,14 +487,14 @@ Partial Public Class FormCirDown
         ' Every counted row gets the same Z. Zero and negative values are accepted here, unlike
         ' depth.
         For i = 0 To Num - 1
-            DataGridView1.Item(2, i).Value = Z
+            DataGridView1.Item(2, i).Value = ValueZ
         Next
 
     End Sub
 
     Private Sub btnInputD_Click(sender As System.Object, e As System.EventArgs) Handles btnInputD.Click
         Dim i As Integer
-        Dim D As Double
+        Dim ValueD As Double
 
         If Not IsNumeric(TextD.Text) Then
             If English Then
@@ -504,7 +504,7 @@ Partial Public Class FormCirDown
             End If
             Exit Sub
         End If
-        D = TextD.Text
+        ValueD = TextD.Text
         Num = 0
         Num2 = DataGridView1.RowCount
         For i = 0 To Num2 - 1
@@ -533,14 +533,14 @@ Partial Public Class FormCirDown
         End If
         ' Every counted row gets the same diameter, with no range check.
         For i = 0 To Num - 1
-            DataGridView1.Item(3, i).Value = D
+            DataGridView1.Item(3, i).Value = ValueD
         Next
 
     End Sub
 
     Private Sub btnInputH_Click(sender As System.Object, e As System.EventArgs) Handles btnInputH.Click
         Dim i As Integer
-        Dim H As Double
+        Dim ValueH As Double
 
         If Not IsNumeric(TextH.Text) Then
             If English Then
@@ -550,10 +550,10 @@ Partial Public Class FormCirDown
             End If
             Exit Sub
         End If
-        H = TextH.Text
+        ValueH = TextH.Text
         ' Depth must be strictly positive. Zero and negative values are refused before any row is
         ' touched.
-        If H <= 0 Then
+        If ValueH <= 0 Then
             If English Then
                 MsgBox("Depth need to be bigger than 0.", , "Error!")
             Else
@@ -588,7 +588,7 @@ Partial Public Class FormCirDown
             MsgBox("データは " & CStr(Num) & " 行です。")
         End If
         For i = 0 To Num - 1
-            DataGridView1.Item(4, i).Value = H
+            DataGridView1.Item(4, i).Value = ValueH
         Next
 
     End Sub

@@ -468,7 +468,7 @@ Partial Public Class FormCirDownC
         ' Ｚ上げ
 
         Dim i As Integer
-        Dim ValueZ As Double
+        Dim AddZ As Double
 
         If Not IsNumeric(TxtZadd.Text) Then
             If English = True Then
@@ -478,7 +478,7 @@ Partial Public Class FormCirDownC
             End If
             Exit Sub
         End If
-        ValueZ = CDbl(TxtZadd.Text)
+        AddZ = CDbl(TxtZadd.Text)
 
         ' Num ends as the number of data rows before the all-zero marker, and only rows 0 to Num -
         ' 1 are changed below.
@@ -517,7 +517,7 @@ Partial Public Class FormCirDownC
 
         For i = 0 To Num - 1
 
-            DataGridView1.Item(2, i).Value = DataGridView1.Item(2, i).Value + ValueZ
+            DataGridView1.Item(2, i).Value = DataGridView1.Item(2, i).Value + AddZ
 
         Next i
 

@@ -388,7 +388,7 @@ Partial Public Class FormCirUp
 	End Sub
 
 	Private Sub btnZadd_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btnZadd.Click
-		Dim zadd As Double
+		Dim AddZ As Double
 		Dim index As Integer
 
 		' Empty text and text that is not a number are refused here, before CDbl.
@@ -400,7 +400,7 @@ Partial Public Class FormCirUp
 			End If
 			Exit Sub
 		End If
-		zadd = CDbl(TxtZadd.Text)
+		AddZ = CDbl(TxtZadd.Text)
 		Num = 0
 		Num2 = DataGridView1.RowCount
 		' Rows are counted up to the first all-zero row, the same end marker the save uses, so the
@@ -430,13 +430,13 @@ Partial Public Class FormCirUp
 			MsgBox("データは " & Num & " 行です。",)
 		End If
 		For index = 0 To Num - 1
-			' Z is shifted by zadd. For example, Z = -2 with zadd = 0.5 becomes -1.5.
-			DataGridView1(2, index).Value = DataGridView1(2, index).Value + zadd
+			' Z is shifted by AddZ. For example, Z = -2 with AddZ = 0.5 becomes -1.5.
+			DataGridView1(2, index).Value = DataGridView1(2, index).Value + AddZ
 		Next
 	End Sub
 
 	Private Sub btnInputZ_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btnInputZ.Click
-		Dim inputV As Double
+		Dim ValueZ As Double
 		Dim index As Integer
 
 		If Not IsNumeric(TextZ.Text) Then
@@ -447,7 +447,7 @@ Partial Public Class FormCirUp
 			End If
 			Exit Sub
 		End If
-		inputV = CDbl(TextZ.Text)
+		ValueZ = CDbl(TextZ.Text)
 		Num = 0
 		Num2 = DataGridView1.RowCount
 		For index = 0 To Num2 - 1
@@ -476,12 +476,12 @@ Partial Public Class FormCirUp
 		End If
 		For index = 0 To Num - 1
 			' Every counted row gets the same Z. Unlike the depth, any value is accepted.
-			DataGridView1(2, index).Value = inputV
+			DataGridView1(2, index).Value = ValueZ
 		Next
 	End Sub
 
 	Private Sub btnInputD_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btnInputD.Click
-		Dim inputV As Double
+		Dim ValueD As Double
 		Dim index As Integer
 
 		If Not IsNumeric(TextD.Text) Then
@@ -492,7 +492,7 @@ Partial Public Class FormCirUp
 			End If
 			Exit Sub
 		End If
-		inputV = CDbl(TextD.Text)
+		ValueD = CDbl(TextD.Text)
 		Num = 0
 		Num2 = DataGridView1.RowCount
 		For index = 0 To Num2 - 1
@@ -520,12 +520,12 @@ Partial Public Class FormCirUp
 			MsgBox("データは " & Num & " 行です。",)
 		End If
 		For index = 0 To Num - 1
-			DataGridView1(3, index).Value = inputV
+			DataGridView1(3, index).Value = ValueD
 		Next
 	End Sub
 
 	Private Sub btnInputH_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btnInputH.Click
-		Dim inputV As Double
+		Dim ValueH As Double
 		Dim index As Integer
 
 		If Not IsNumeric(TextH.Text) Then
@@ -536,9 +536,9 @@ Partial Public Class FormCirUp
 			End If
 			Exit Sub
 		End If
-		inputV = CDbl(TextH.Text)
+		ValueH = CDbl(TextH.Text)
 		' The depth must be positive. A zero or negative value leaves the grid unchanged.
-		If inputV <= 0.0# Then
+		If ValueH <= 0.0# Then
 			If English = True Then
 				MsgBox("Depth need to be bigger than 0.", MsgBoxStyle.OkOnly, "Error!")
 			Else
@@ -573,7 +573,7 @@ Partial Public Class FormCirUp
 			MsgBox("データは " & Num & " 行です。",)
 		End If
 		For index = 0 To Num - 1
-			DataGridView1(4, index).Value = inputV
+			DataGridView1(4, index).Value = ValueH
 		Next
 	End Sub
 

@@ -771,7 +771,7 @@ Partial Public Class FormCircle
     ''' </summary>
     Private Sub btnZadd_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnZadd.Click
         Dim i As Integer
-        Dim zz As Double
+        Dim AddZ As Double
 
         If Not IsNumeric(TxtZadd.Text) Then
             If English Then
@@ -781,7 +781,7 @@ Partial Public Class FormCircle
             End If
             Exit Sub
         Else
-            zz = CDbl(TxtZadd.Text) 'データに対して追加する値
+            AddZ = CDbl(TxtZadd.Text) 'データに対して追加する値
         End If
 
         Num = 0
@@ -814,7 +814,7 @@ Partial Public Class FormCircle
         ' The row count is taken before any change, so an all-zero row that the shift moves off
         ' zero stays counted as data.
         For i = 0 To Num - 1
-            DataGridView1(2, i).Value() = DataGridView1(2, i).Value() + zz
+            DataGridView1(2, i).Value() = DataGridView1(2, i).Value() + AddZ
         Next
     End Sub
 
@@ -823,7 +823,7 @@ Partial Public Class FormCircle
     ''' </summary>
     Private Sub btnInputZ_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnInputZ.Click
         Dim i As Integer
-        Dim zz As Double
+        Dim ValueZ As Double
 
         If Not IsNumeric(TextZ.Text) Then
             If English Then
@@ -833,7 +833,7 @@ Partial Public Class FormCircle
             End If
             Exit Sub
         Else
-            zz = CDbl(TextZ.Text) 'データに一律に入れるＺ値
+            ValueZ = CDbl(TextZ.Text) 'データに一律に入れるＺ値
         End If
 
         Num = 0
@@ -864,7 +864,7 @@ Partial Public Class FormCircle
         End If
 
         For i = 0 To Num - 1
-            DataGridView1(2, i).Value() = zz
+            DataGridView1(2, i).Value() = ValueZ
         Next
     End Sub
 
@@ -873,7 +873,7 @@ Partial Public Class FormCircle
     ''' </summary>
     Private Sub btnInputD_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnInputD.Click
         Dim i As Integer
-        Dim zz As Double
+        Dim ValueD As Double
 
         If Not IsNumeric(TextD.Text) Then
             If English Then
@@ -883,7 +883,7 @@ Partial Public Class FormCircle
             End If
             Exit Sub
         Else
-            zz = CDbl(TextD.Text) 'データに一律に入れる直径
+            ValueD = CDbl(TextD.Text) 'データに一律に入れる直径
         End If
 
         Num = 0
@@ -914,7 +914,7 @@ Partial Public Class FormCircle
         End If
 
         For i = 0 To Num - 1
-            DataGridView1(3, i).Value() = zz
+            DataGridView1(3, i).Value() = ValueD
         Next
     End Sub
 

@@ -730,8 +730,8 @@ Public Class FormCircleC
             End If
             Exit Sub
         End If
-        Dim addval As Double
-        addval = TxtZadd.Text
+        Dim AddZ As Double
+        AddZ = TxtZadd.Text
         Num = 0
         Num2 = DataGridView1.RowCount
         For i As Integer = 0 To Num2 - 1
@@ -764,13 +764,13 @@ Public Class FormCircleC
         For i As Integer = 0 To Num - 1
             ' Only rows above the end row change, and the count is shown before the change is
             ' applied.
-            DataGridView1.Item(2, i).Value += addval
+            DataGridView1.Item(2, i).Value += AddZ
         Next
 
     End Sub
 
     Private Sub btnInputZ_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnInputZ.Click
-        Dim Zvalue As Double
+        Dim ValueZ As Double
         If Not IsNumeric(TextZ.Text) Then
             If English Then
                 MsgBox("There is no Z Value.", , "Error!")
@@ -779,7 +779,7 @@ Public Class FormCircleC
             End If
             Exit Sub
         End If
-        Zvalue = TextZ.Text
+        ValueZ = TextZ.Text
         Num = 0
         Num2 = DataGridView1.RowCount
         For i As Integer = 0 To Num2 - 1
@@ -811,13 +811,13 @@ Public Class FormCircleC
 
         For i As Integer = 0 To Num - 1
             ' The same Z is written to every data row above the end row.
-            DataGridView1.Item(2, i).Value = Zvalue
+            DataGridView1.Item(2, i).Value = ValueZ
         Next
 
     End Sub
 
     Private Sub btnInputD_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnInputD.Click
-        Dim Dvalue As Double
+        Dim ValueD As Double
         If Not IsNumeric(TextD.Text) Then
             If English Then
                 MsgBox("There is no Circle Diameter.", , "Error!")
@@ -826,7 +826,7 @@ Public Class FormCircleC
             End If
             Exit Sub
         End If
-        Dvalue = TextD.Text
+        ValueD = TextD.Text
         Num = 0
         Num2 = DataGridView1.RowCount
         For i As Integer = 0 To Num2 - 1
@@ -858,7 +858,7 @@ Public Class FormCircleC
 
         For i As Integer = 0 To Num - 1
             ' The same diameter is written to every data row above the end row.
-            DataGridView1.Item(3, i).Value = Dvalue
+            DataGridView1.Item(3, i).Value = ValueD
         Next
 
     End Sub

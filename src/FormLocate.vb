@@ -382,7 +382,7 @@ Public Class FormLocate
 	'<Ｚ一定値代入>ボタン押下
 	Private Sub btnInputZ_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
 	Handles btnInputZ.Click
-		Dim goukei As Double
+		Dim ValueZ As Double
 		If Not IsNumeric(TextZ.Text) Then
 			If English = True Then
 				MsgBox("There is no Z Value.", , "Error!")
@@ -391,7 +391,7 @@ Public Class FormLocate
 			End If
 			Exit Sub
 		End If
-		goukei = CDbl(TextZ.Text)
+		ValueZ = CDbl(TextZ.Text)
 		Num = 0														'誤入力No
 		Num2 = DataGridView1.RowCount									'行数
 		For i As Integer = 0 To Num2 - 1
@@ -418,7 +418,7 @@ Public Class FormLocate
 		End If
 		' Only rows before the first all-zero row get the new Z value.
 		For i As Integer = 0 To Num - 1
-			DataGridView1.Item(2, i).Value = goukei		'データを取り込む
+			DataGridView1.Item(2, i).Value = ValueZ		'データを取り込む
 		Next
 	End Sub
 
