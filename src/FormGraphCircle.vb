@@ -8,7 +8,6 @@ Public Class FormGraphCircle
     Dim angL(6) As Double
     Dim type As Integer
     Dim nxtPen As New Pen(Color.Silver, 1)
-    Dim myBrush As New SolidBrush(Color.Red)
     Dim Pwidth, Pheight As Integer
     Private isDrag As Boolean = False     '現在ドラッグ中かどうか
     Private theRectangle As New Rectangle(New Point(0, 0), New Size(0, 0))    '   be drawn Rectangle object 

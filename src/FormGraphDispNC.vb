@@ -7,7 +7,6 @@ Public Class FormGraphDispNC
     Dim angL(6) As Double
     Dim type As Integer
     Dim nxtPen As New Pen(Color.Silver, 1)
-    Dim myBrush As New SolidBrush(Color.Red)
     Dim Pwidth As Integer          'Picture Boxの幅
     Dim Pheight As Integer         'Picture Boxの高さ
     Dim isDrag As Boolean = False
