@@ -17,7 +17,6 @@ Public Class FormMaintenance
         Dim ReadFileATX As String = System.Windows.Forms.Application.StartupPath & "\\Circle2.atx"
         Dim Ary(5) As String    'ファイルから読み出した値を入れる
         Dim Ary2(5) As String    'ファイルから読み出した値を入れる
-        Dim FilenameList As String
 
         Dim sr As StreamReader
         Dim sr2 As StreamReader
@@ -28,10 +27,6 @@ Public Class FormMaintenance
         Dim Key = "YOUR_ENCRYPTION_KEY"
         Dim AA As New Simple3Des(Key)
 
-        Dim AppPath As String
-
-        AppPath = Application.StartupPath
-
         ' These texts replace the designer's Japanese texts, and the list lines below use the same
         ' flag.
         If English = True Then
@@ -40,11 +35,9 @@ Public Class FormMaintenance
             btnNo.Text = "Cancel"
         End If
 
-        FilenameList = CStr(ReadFromFileDESC)
-
         ' All list content, including the two dates, appears only when the log file exists.
         ' Otherwise the list stays empty.
-        If System.IO.File.Exists(FilenameList) = True Then
+        If System.IO.File.Exists(ReadFromFileDESC) = True Then
 
             ListBox1.Items.Clear()
 
