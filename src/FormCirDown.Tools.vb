@@ -177,7 +177,7 @@ Partial Public Class FormCirDown
 
     Private Sub BtnTimeA_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnTimeA.Click
 
-        Dim Fr As New FormNcTime
+        Dim f As New FormNcTime
 
         If analysis(0) = False Then Exit Sub
 
@@ -204,8 +204,8 @@ Partial Public Class FormCirDown
 
         ' The label shows the text box as it is now, which can differ from the FilePath that was
         ' timed.
-        Fr.LblFile.Text = txtFile.Text
-        Fr.ShowDialog()
+        f.LblFile.Text = txtFile.Text
+        f.ShowDialog()
 
     End Sub
 

@@ -16,8 +16,7 @@ Partial Public Class FormCirDownC
             If SaveFileDialog1.ShowDialog() = System.Windows.Forms.DialogResult.Cancel Then
                 Exit Sub
             End If
-            Dim MyStr As String
-            Dim inFileSteam As New StreamWriter(SaveFileDialog1.FileName)
+            Dim sw As New StreamWriter(SaveFileDialog1.FileName)
 
             Num2 = DataGridView1.RowCount
             For J As Integer = 0 To Num2 - 1 Step 1
@@ -34,10 +33,9 @@ Partial Public Class FormCirDownC
 
                 ' The & operator formats each Double with the current culture, so the decimal
                 ' separator in the file follows the system settings.
-                MyStr = Xv & " " & Yv & " " & Zv & " " & Dv & " " & Hv
-                inFileSteam.WriteLine(MyStr)
+                sw.WriteLine(Xv & " " & Yv & " " & Zv & " " & Dv & " " & Hv)
             Next J
-            inFileSteam.Close()
+            sw.Close()
 
         Catch e2 As Exception
             MsgBox(e2.Message)
@@ -52,8 +50,7 @@ Partial Public Class FormCirDownC
             If SaveFileDialog1.ShowDialog() = System.Windows.Forms.DialogResult.Cancel Then
                 Exit Sub
             End If
-            Dim MyStr As String
-            Dim inFileSteam As New StreamWriter(SaveFileDialog1.FileName)
+            Dim sw As New StreamWriter(SaveFileDialog1.FileName)
 
             Num2 = DataGridView1.RowCount
             For J As Integer = 0 To Num2 - 1 Step 1
@@ -68,10 +65,9 @@ Partial Public Class FormCirDownC
 
                 ' The third field is the depth minus the cut height, and no height column is
                 ' written. For example, Z = -5 and H = 2 give -7, so the line reads "10 20 -7 6".
-                MyStr = Xv & " " & Yv & " " & (Zv - Hv) & " " & Dv
-                inFileSteam.WriteLine(MyStr)
+                sw.WriteLine(Xv & " " & Yv & " " & (Zv - Hv) & " " & Dv)
             Next J
-            inFileSteam.Close()
+            sw.Close()
 
         Catch e2 As Exception
             MsgBox(e2.Message)
@@ -163,7 +159,7 @@ Partial Public Class FormCirDownC
     End Sub
 
     Private Sub BtnTimeA_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnTimeA.Click
-        Dim frmT As New FormNcTime
+        Dim f As New FormNcTime
 
         If analysis(0) = True Then
             If System.IO.File.Exists(FilePath) = False Then
@@ -187,8 +183,8 @@ Partial Public Class FormCirDownC
 
                 Exit Sub
             End If
-            frmT.LblFile.Text = txtFile.Text
-            frmT.ShowDialog()
+            f.LblFile.Text = txtFile.Text
+            f.ShowDialog()
         End If
     End Sub
     Private Sub BtnSet_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnSet.Click

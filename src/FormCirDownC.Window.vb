@@ -356,7 +356,7 @@ Partial Public Class FormCirDownC
 
         ' ＮＣ（Ｚ上げ）
 
-        Dim NCgraph As New FormGraphCircle
+        Dim f As New FormGraphCircle
 
         If analysis(0) = True Then
 
@@ -380,7 +380,7 @@ Partial Public Class FormCirDownC
                 Exit Sub
             End If
 
-            NCgraph.ShowDialog()
+            f.ShowDialog()
 
         End If
 
@@ -393,7 +393,7 @@ Partial Public Class FormCirDownC
 
         'Ｚ上げＮＣの加工結果
 
-        Dim NCgraph As New FormGraphCircle
+        Dim f As New FormGraphCircle
 
         If analysis(0) = True Then
 
@@ -417,7 +417,7 @@ Partial Public Class FormCirDownC
                 Exit Sub
             End If
 
-            NCgraph.ShowDialog()
+            f.ShowDialog()
 
         End If
     End Sub
@@ -429,7 +429,7 @@ Partial Public Class FormCirDownC
 
         '確認ファイル２
 
-        Dim NCgraph As New FormGraphCircle
+        Dim f As New FormGraphCircle
 
         If analysis(0) = True Then
 
@@ -453,7 +453,7 @@ Partial Public Class FormCirDownC
                 Exit Sub
             End If
 
-            NCgraph.ShowDialog()
+            f.ShowDialog()
 
         End If
 

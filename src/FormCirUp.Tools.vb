@@ -66,7 +66,7 @@ Partial Public Class FormCirUp
 
     Private Sub BtnTimeA_Click(sender As Object, e As EventArgs) Handles BtnTimeA.Click
 
-        Dim NCF As New FormNcTime
+        Dim f As New FormNcTime
 
         If analysis(0) = True Then
 
@@ -94,8 +94,8 @@ Partial Public Class FormCirUp
             End If
 
             ' The label shows the current text box, which can differ from the file just estimated.
-            NCF.LblFile.Text = txtFile.Text
-            NCF.ShowDialog()
+            f.LblFile.Text = txtFile.Text
+            f.ShowDialog()
         End If
 
     End Sub

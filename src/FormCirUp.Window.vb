@@ -282,7 +282,7 @@ Partial Public Class FormCirUp
 	End Sub
 
 	Private Sub BtnDisp_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles BtnDisp.Click
-		Dim Dform As FormGraphCircle = New FormGraphCircle
+		Dim f As FormGraphCircle = New FormGraphCircle
 		Dim Msg As String
 		Dim Title As String
 		Dim ParamFlag As Boolean
@@ -314,11 +314,11 @@ Partial Public Class FormCirUp
 			System.Windows.Forms.MessageBox.Show(Msg, Title)
 			Exit Sub
 		End If
-		Dform.ShowDialog()
+		f.ShowDialog()
 	End Sub
 
 	Private Sub btnKakunin_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btnKakunin.Click
-		Dim Dform As FormGraphCircle = New FormGraphCircle
+		Dim f As FormGraphCircle = New FormGraphCircle
 		Dim Msg As String
 		Dim Title As String
 		Dim ParamFlag As Boolean
@@ -349,11 +349,11 @@ Partial Public Class FormCirUp
 			System.Windows.Forms.MessageBox.Show(Msg, Title)
 			Exit Sub
 		End If
-		Dform.ShowDialog()
+		f.ShowDialog()
 	End Sub
 
 	Private Sub btnKakunin2_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btnKakunin2.Click
-		Dim Dform As FormGraphCircle = New FormGraphCircle
+		Dim f As FormGraphCircle = New FormGraphCircle
 		Dim Msg As String
 		Dim Title As String
 		Dim ParamFlag As Boolean
@@ -384,7 +384,7 @@ Partial Public Class FormCirUp
 			System.Windows.Forms.MessageBox.Show(Msg, Title)
 			Exit Sub
 		End If
-		Dform.ShowDialog()
+		f.ShowDialog()
 	End Sub
 
 	Private Sub btnZadd_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btnZadd.Click

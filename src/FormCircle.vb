@@ -713,7 +713,7 @@ Partial Public Class FormCircle
     ''' current folder and file boxes.
     ''' </summary>
     Private Sub BtnDisp_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnDisp.Click
-        Dim pic As New FormGraphCircle
+        Dim f As New FormGraphCircle
         'データに間違いがないか確認。
         If analysis(0) = False Then Exit Sub
         If Not File.Exists(FilePath) Then
@@ -734,14 +734,14 @@ Partial Public Class FormCircle
             End If
             Exit Sub
         End If
-        pic.ShowDialog() '描画部の表示
+        f.ShowDialog() '描画部の表示
     End Sub
 
     ''' <summary>
     ''' The same as BtnDisp_Click, but for the checking program at FilePath2.
     ''' </summary>
     Private Sub btnKakunin_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnKakunin.Click
-        Dim pic As New FormGraphCircle
+        Dim f As New FormGraphCircle
 
         'データに間違いがないか確認。
         If analysis(0) = False Then Exit Sub
@@ -762,7 +762,7 @@ Partial Public Class FormCircle
             End If
             Exit Sub
         End If
-        pic.ShowDialog() '描画部の表示
+        f.ShowDialog() '描画部の表示
     End Sub
 
     ''' <summary>
@@ -1094,7 +1094,7 @@ Partial Public Class FormCircle
     End Sub
 
     Private Sub BtnTimeA_Click(sender As Object, e As EventArgs) Handles BtnTimeA.Click
-        Dim tf As New FormNcTime
+        Dim f As New FormNcTime
         'データに間違いがないか確認。
         If analysis(0) = False Then Exit Sub
         If Not File.Exists(FilePath) Then
@@ -1117,7 +1117,7 @@ Partial Public Class FormCircle
             End If
             Exit Sub
         End If
-        tf.LblFile.Text = txtFile.Text
-        tf.ShowDialog() '描画部の表示
+        f.LblFile.Text = txtFile.Text
+        f.ShowDialog() '描画部の表示
     End Sub
 End Class

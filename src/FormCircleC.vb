@@ -1029,7 +1029,7 @@ Public Class FormCircleC
 
     Private Sub BtnTimeA_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnTimeA.Click
 
-        Dim Ftmp As New FormNcTime()
+        Dim f As New FormNcTime()
         If analysis(0) = False Then Exit Sub
 
         If System.IO.File.Exists(FilePath) Then
@@ -1042,8 +1042,8 @@ Public Class FormCircleC
                     MessageBox.Show("エラーがあるので実行できません。", "確認")
                 End If
             Else
-                Ftmp.LblFile.Text = txtFile.Text
-                Ftmp.ShowDialog()
+                f.LblFile.Text = txtFile.Text
+                f.ShowDialog()
             End If
 
         Else

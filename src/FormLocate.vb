@@ -356,7 +356,7 @@ Public Class FormLocate
 
 	'<ＮＣ表示>ボタン押下
 	Private Sub BtnDisp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnDisp.Click
-		Dim DataDisp As New FormGraphCircle
+		Dim f As New FormGraphCircle
 		If Not analysis(0) Then Exit Sub
 		If Not File.Exists(FilePath) Then
 			If English Then
@@ -376,7 +376,7 @@ Public Class FormLocate
 			End If
 			Exit Sub
 		End If
-		DataDisp.ShowDialog()
+		f.ShowDialog()
 	End Sub
 
 	'<Ｚ一定値代入>ボタン押下

@@ -272,7 +272,7 @@ Public Class FormNCdisp
     End Sub
 
     Private Sub btnTime_Click(sender As Object, e As EventArgs) Handles btnTime.Click
-        Dim Nctimef As New FormNcTime
+        Dim f As New FormNcTime
         Dim Nnm As String
         Dim Os As Double
         Dim fPos As Integer, fLen As Integer
@@ -310,12 +310,12 @@ Public Class FormNCdisp
         ' 6, fLen 4 gives "a.nc". With no "\", fPos is 0 and the whole text is kept.
         fPos = Nnm.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1
         fLen = fLen - fPos
-        Nctimef.LblFile.Text = Nnm.Substring(fPos, fLen)
-        Nctimef.ShowDialog()
+        f.LblFile.Text = Nnm.Substring(fPos, fLen)
+        f.ShowDialog()
     End Sub
 
     Private Sub btnTime2_Click(sender As Object, e As EventArgs) Handles btnTime2.Click
-        Dim Nctimef As New FormNcTime
+        Dim f As New FormNcTime
         Dim Nnm As String
         Dim Os As Double
         Dim fPos As Integer, fLen As Integer
@@ -349,8 +349,8 @@ Public Class FormNCdisp
         fLen = Nnm.Length
         fPos = Nnm.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1
         fLen = fLen - fPos
-        Nctimef.LblFile.Text = Nnm.Substring(fPos, fLen)
-        Nctimef.ShowDialog()
+        f.LblFile.Text = Nnm.Substring(fPos, fLen)
+        f.ShowDialog()
     End Sub
 
     Private Sub BtnColSel1_Click(sender As Object, e As EventArgs) Handles BtnColSel1.Click
