@@ -433,9 +433,9 @@ Partial Public Class FormCirDown
             Exit Sub
         End If
         If English Then
-            MsgBox("Data is " & CStr(Num) & " Lines.")
+            MsgBox("Data is " & Num & " Lines.")
         Else
-            MsgBox("データは " & CStr(Num) & " 行です。")
+            MsgBox("データは " & Num & " 行です。")
         End If
         ' This is an offset, not an overwrite. For example, AddZ = -0.5 turns a Z of 10 into 9.5.
         ' Pressing the button twice applies the offset twice.
@@ -480,9 +480,9 @@ Partial Public Class FormCirDown
             Exit Sub
         End If
         If English Then
-            MsgBox("Data is " & CStr(Num) & " Lines.")
+            MsgBox("Data is " & Num & " Lines.")
         Else
-            MsgBox("データは " & CStr(Num) & " 行です。")
+            MsgBox("データは " & Num & " 行です。")
         End If
         ' Every counted row gets the same Z. Zero and negative values are accepted here, unlike
         ' depth.
@@ -527,9 +527,9 @@ Partial Public Class FormCirDown
             Exit Sub
         End If
         If English Then
-            MsgBox("Data is " & CStr(Num) & " Lines.")
+            MsgBox("Data is " & Num & " Lines.")
         Else
-            MsgBox("データは " & CStr(Num) & " 行です。")
+            MsgBox("データは " & Num & " 行です。")
         End If
         ' Every counted row gets the same diameter, with no range check.
         For i = 0 To Num - 1
@@ -583,9 +583,9 @@ Partial Public Class FormCirDown
             Exit Sub
         End If
         If English Then
-            MsgBox("Data is " & CStr(Num) & " Lines.")
+            MsgBox("Data is " & Num & " Lines.")
         Else
-            MsgBox("データは " & CStr(Num) & " 行です。")
+            MsgBox("データは " & Num & " 行です。")
         End If
         For i = 0 To Num - 1
             DataGridView1.Item(4, i).Value = ValueH

@@ -29,7 +29,7 @@ Partial Public Class FormCirUp
         FilePath = txtDir.Text & "\" & txtFile.Text
         ' Quotes keep a path with spaces as one argument. Window style 1 opens the editor in a
         ' normal window with focus.
-        Call Shell(CStr(UseEditor & " " & Chr(34) & FilePath.Replace("\", IO.Path.DirectorySeparatorChar) & Chr(34) & " "), 1)
+        Call Shell(UseEditor & " " & Chr(34) & FilePath.Replace("\", IO.Path.DirectorySeparatorChar) & Chr(34) & " ", AppWinStyle.NormalFocus)
     End Sub
 
     Private Sub btnEditC_Click(sender As Object, e As EventArgs) Handles btnEditC.Click
@@ -44,7 +44,7 @@ Partial Public Class FormCirUp
         End If
 
         FilePath2 = txtDir.Text & "\" & txtFile2.Text
-        Call Shell(CStr(UseEditor & " " & Chr(34) & FilePath2.Replace("\", IO.Path.DirectorySeparatorChar) & Chr(34) & " "), 1)
+        Call Shell(UseEditor & " " & Chr(34) & FilePath2.Replace("\", IO.Path.DirectorySeparatorChar) & Chr(34) & " ", AppWinStyle.NormalFocus)
 
     End Sub
 
@@ -60,7 +60,7 @@ Partial Public Class FormCirUp
         End If
 
         FilePath3 = txtDir.Text & "\" & txtFile3.Text
-        Call Shell(CStr(UseEditor & " " & Chr(34) & FilePath3.Replace("\", IO.Path.DirectorySeparatorChar) & Chr(34) & " "), 1)
+        Call Shell(UseEditor & " " & Chr(34) & FilePath3.Replace("\", IO.Path.DirectorySeparatorChar) & Chr(34) & " ", AppWinStyle.NormalFocus)
     End Sub
 
 
