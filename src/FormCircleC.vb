@@ -245,8 +245,8 @@ Public Class FormCircleC
     End Function
 
     Private Sub btnExe_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnExe.Click
-        ' Square root of 2 to eight places, used to get the 45-degree offset Approach45 = ApproachR
-        ' / Root2.
+        ' Square root of 2 to eight places, used to get the 45-degree offset
+        ' Approach45 = ApproachR / Root2.
         Dim Root2 As Double = 1.41421356
 
         Try
