@@ -37,10 +37,7 @@ Partial Public Class FormCirDownC
         Try
 
             ' When Analysis(1) returns False, no file is written.
-            If Analysis(1) = True Then
-            Else
-                Exit Sub
-            End If
+            If Analysis(1) = False Then Exit Sub
 
 
             ' One prompt covers all three files. Cancel leaves them all as they are, and OK lets
