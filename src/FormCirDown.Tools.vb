@@ -211,8 +211,8 @@ Partial Public Class FormCirDown
 
     Private Sub BtnSet_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnSet.Click
 
-        Dim Fr As New FormDeepSet
-        Fr.ShowDialog()
+        Dim f As New FormDeepSet
+        f.ShowDialog()
 
     End Sub
 

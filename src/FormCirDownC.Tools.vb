@@ -188,8 +188,8 @@ Partial Public Class FormCirDownC
         End If
     End Sub
     Private Sub BtnSet_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnSet.Click
-        Dim fds As New FormDeepSet
-        fds.ShowDialog()
+        Dim f As New FormDeepSet
+        f.ShowDialog()
     End Sub
 
     Private Sub RbnDeepYes_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles RbnDeepYes.CheckedChanged

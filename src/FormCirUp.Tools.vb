@@ -140,8 +140,8 @@ Partial Public Class FormCirUp
 
     Private Sub BtnSet_Click(sender As Object, e As EventArgs) Handles BtnSet.Click
 
-        Dim dpf As New FormDeepSet
-        dpf.ShowDialog()
+        Dim f As New FormDeepSet
+        f.ShowDialog()
     End Sub
     '---- 複数の深彫を行う -----
     Private Sub RbnDeepYes_CheckedChanged(sender As Object, e As EventArgs) Handles RbnDeepYes.CheckedChanged
