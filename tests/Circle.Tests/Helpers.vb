@@ -40,7 +40,7 @@ Public Class Boxes
 
     ''' <summary>
     ''' A fresh start folder state: Curdr as FormMain_Load sets it, no Language.ini or Parameter.ini,
-    ''' rapid speeds as Parameter.ini would set them.
+    ''' rapid speeds and the X0-Y0 choice as Parameter.ini would set them.
     ''' </summary>
     Public Shared Function Start() As String
         Shown.Clear()
@@ -50,7 +50,7 @@ Public Class Boxes
         File.Delete(Curdr & "\Parameter.ini")
         English = False
         FastX = 6000 : FastY = 6000 : FastZ = 3000
-        G00Hosei = 0 : G01Hosei = 0
+        G00Hosei = 0 : G01Hosei = 0 : X0Y0 = 0
         Dim work As String = Path.Combine(Path.GetTempPath(), "circle-test")
         If Directory.Exists(work) Then Directory.Delete(work, True)
         Directory.CreateDirectory(work)

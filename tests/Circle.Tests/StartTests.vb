@@ -92,7 +92,6 @@ Public Class StartTests
         Assert.Equal(1.5, G00Hosei)
         Assert.Equal(1, X0Y0)
         Assert.Equal("/usr/bin/touch", UseEditor)
-        X0Y0 = 0
     End Sub
 
     ''' <summary>
