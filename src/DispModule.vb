@@ -1949,7 +1949,7 @@ Module DispModule
             hpp(1) = 0
             hpp(2) = 0
             hpp(3) = 0
-            movf(3, hpp, Pmd)
+            movf(2, hpp, Pmd)
 
             Do
                 StrLineX = Ssr.ReadLine
@@ -2095,7 +2095,7 @@ Module DispModule
             hpp(1) = 0
             hpp(2) = 0
             hpp(3) = 0
-            movf(3, hpp, Pmd)
+            movf(2, hpp, Pmd)
 
             Do
                 StrLineX = Ssr.ReadLine
@@ -2323,7 +2323,7 @@ Module DispModule
             hpp(1) = 0
             hpp(2) = 0
             hpp(3) = 0
-            movf(3, hpp, Pmd)
+            movf(2, hpp, Pmd)
 
             Do
                 StrLineX = Ssr.ReadLine

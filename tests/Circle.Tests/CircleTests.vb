@@ -41,6 +41,9 @@ Public Class CircleTests
         Dim tf As FormNcTime = Boxes.Windows.OfType(Of FormNcTime)().Single()
         Assert.Equal("cut.nc", tf.LblFile.Text)
         Assert.Contains(Format(NcTime, "0.0"), tf.LblTime.Text)
+        ' The program starts at the rapid height, so its first G00Z50 travels nothing: the rapid
+        ' length is the move to the hole and the two Z moves of 50.
+        Assert.Equal(Math.Sqrt(10 ^ 2 + 20 ^ 2) + 50 + 50, NcLeng0, 6)
 
         ' Data files: write the table, clear it, read it back.
         f.SaveFileDialog1.InitialDirectory = work
